@@ -1,0 +1,125 @@
+Partial Class w_base_maintenance
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    '必須
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents dw_1 As Sybase.DataWindow.DataWindowControl
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+
+    Friend WithEvents cb_update As System.Windows.Forms.Button
+    Friend WithEvents cb_delete As System.Windows.Forms.Button
+    Friend WithEvents cb_close As System.Windows.Forms.Button
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.cb_close = New System.Windows.Forms.Button
+        Me.cb_delete = New System.Windows.Forms.Button
+        Me.cb_update = New System.Windows.Forms.Button
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.dw_1 = New Sybase.DataWindow.DataWindowControl
+        Me.Panel1.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.Lavender
+        Me.Panel1.Controls.Add(Me.cb_close)
+        Me.Panel1.Controls.Add(Me.cb_delete)
+        Me.Panel1.Controls.Add(Me.cb_update)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(560, 48)
+        Me.Panel1.TabIndex = 0
+        '
+        'cb_close
+        '
+        Me.cb_close.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_close.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_close.Dock = System.Windows.Forms.DockStyle.Right
+        Me.cb_close.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_close.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_close.Location = New System.Drawing.Point(440, 0)
+        Me.cb_close.Name = "cb_close"
+        Me.cb_close.Size = New System.Drawing.Size(120, 48)
+        Me.cb_close.TabIndex = 2
+        Me.cb_close.Text = "F6:閉じる"
+        '
+        'cb_delete
+        '
+        Me.cb_delete.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_delete.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_delete.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_delete.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_delete.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_delete.Location = New System.Drawing.Point(120, 0)
+        Me.cb_delete.Name = "cb_delete"
+        Me.cb_delete.Size = New System.Drawing.Size(120, 48)
+        Me.cb_delete.TabIndex = 1
+        Me.cb_delete.Text = "F3:行削除"
+        '
+        'cb_update
+        '
+        Me.cb_update.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_update.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_update.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_update.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_update.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_update.Location = New System.Drawing.Point(0, 0)
+        Me.cb_update.Name = "cb_update"
+        Me.cb_update.Size = New System.Drawing.Size(120, 48)
+        Me.cb_update.TabIndex = 0
+        Me.cb_update.Text = "F2:登録"
+        '
+        'Panel2
+        '
+        Me.Panel2.Controls.Add(Me.dw_1)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel2.Location = New System.Drawing.Point(0, 48)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(560, 294)
+        Me.Panel2.TabIndex = 1
+        '
+        'dw_1
+        '
+        Me.dw_1.DataWindowObject = ""
+        Me.dw_1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dw_1.LibraryList = ""
+        Me.dw_1.Location = New System.Drawing.Point(0, 0)
+        Me.dw_1.Name = "dw_1"
+        Me.dw_1.ScrollBars = Sybase.DataWindow.DataWindowScrollBars.HorizontalAndVertical
+        Me.dw_1.Size = New System.Drawing.Size(560, 294)
+        Me.dw_1.TabIndex = 0
+        Me.dw_1.Text = "DataWindowControl1"
+        '
+        'w_base_maintenance
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.ClientSize = New System.Drawing.Size(560, 342)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel1)
+        Me.KeyPreview = True
+        Me.Name = "w_base_maintenance"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,300 @@
+Partial Class w_kaisyujokyo
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cb_print As System.Windows.Forms.Button
+    Friend WithEvents cb_zoom As System.Windows.Forms.Button
+    Friend WithEvents cb_preview As System.Windows.Forms.Button
+    Friend WithEvents cb_close As System.Windows.Forms.Button
+    Friend WithEvents dw_1 As Sybase.DataWindow.DataWindowControl
+    Friend WithEvents cb_top As System.Windows.Forms.Button
+    Friend WithEvents cb_front As System.Windows.Forms.Button
+    Friend WithEvents cb_next As System.Windows.Forms.Button
+    Friend WithEvents cb_last As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents rb1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents cb_query As System.Windows.Forms.Button
+    Friend WithEvents dt_e As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dt_s As System.Windows.Forms.DateTimePicker
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.cb_last = New System.Windows.Forms.Button
+        Me.cb_next = New System.Windows.Forms.Button
+        Me.cb_front = New System.Windows.Forms.Button
+        Me.cb_top = New System.Windows.Forms.Button
+        Me.cb_close = New System.Windows.Forms.Button
+        Me.cb_preview = New System.Windows.Forms.Button
+        Me.cb_zoom = New System.Windows.Forms.Button
+        Me.cb_print = New System.Windows.Forms.Button
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.dw_1 = New Sybase.DataWindow.DataWindowControl
+        Me.Panel3 = New System.Windows.Forms.Panel
+        Me.cb_query = New System.Windows.Forms.Button
+        Me.dt_e = New System.Windows.Forms.DateTimePicker
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.dt_s = New System.Windows.Forms.DateTimePicker
+        Me.Panel4 = New System.Windows.Forms.Panel
+        Me.rb2 = New System.Windows.Forms.RadioButton
+        Me.rb1 = New System.Windows.Forms.RadioButton
+        Me.Panel1.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.Panel4.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.Lavender
+        Me.Panel1.Controls.Add(Me.cb_last)
+        Me.Panel1.Controls.Add(Me.cb_next)
+        Me.Panel1.Controls.Add(Me.cb_front)
+        Me.Panel1.Controls.Add(Me.cb_top)
+        Me.Panel1.Controls.Add(Me.cb_preview)
+        Me.Panel1.Controls.Add(Me.cb_zoom)
+        Me.Panel1.Controls.Add(Me.cb_print)
+        Me.Panel1.Controls.Add(Me.cb_close)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(840, 48)
+        Me.Panel1.TabIndex = 0
+        '
+        'cb_last
+        '
+        Me.cb_last.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_last.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_last.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_last.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_last.Location = New System.Drawing.Point(440, 0)
+        Me.cb_last.Name = "cb_last"
+        Me.cb_last.Size = New System.Drawing.Size(88, 48)
+        Me.cb_last.TabIndex = 8
+        Me.cb_last.Text = "最後のページ"
+        '
+        'cb_next
+        '
+        Me.cb_next.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_next.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_next.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_next.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_next.Location = New System.Drawing.Point(352, 0)
+        Me.cb_next.Name = "cb_next"
+        Me.cb_next.Size = New System.Drawing.Size(88, 48)
+        Me.cb_next.TabIndex = 7
+        Me.cb_next.Text = "次のページ"
+        '
+        'cb_front
+        '
+        Me.cb_front.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_front.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_front.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_front.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_front.Location = New System.Drawing.Point(264, 0)
+        Me.cb_front.Name = "cb_front"
+        Me.cb_front.Size = New System.Drawing.Size(88, 48)
+        Me.cb_front.TabIndex = 6
+        Me.cb_front.Text = "前のページ"
+        '
+        'cb_top
+        '
+        Me.cb_top.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_top.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_top.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_top.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_top.Location = New System.Drawing.Point(176, 0)
+        Me.cb_top.Name = "cb_top"
+        Me.cb_top.Size = New System.Drawing.Size(88, 48)
+        Me.cb_top.TabIndex = 5
+        Me.cb_top.Text = "最初のページ"
+        '
+        'cb_close
+        '
+        Me.cb_close.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_close.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_close.Dock = System.Windows.Forms.DockStyle.Right
+        Me.cb_close.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_close.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_close.Location = New System.Drawing.Point(752, 0)
+        Me.cb_close.Name = "cb_close"
+        Me.cb_close.Size = New System.Drawing.Size(88, 48)
+        Me.cb_close.TabIndex = 4
+        Me.cb_close.Text = "閉じる"
+        '
+        'cb_preview
+        '
+        Me.cb_preview.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_preview.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_preview.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_preview.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_preview.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_preview.Location = New System.Drawing.Point(88, 0)
+        Me.cb_preview.Name = "cb_preview"
+        Me.cb_preview.Size = New System.Drawing.Size(88, 48)
+        Me.cb_preview.TabIndex = 2
+        Me.cb_preview.Text = "プレビュー"
+        '
+        'cb_zoom
+        '
+        Me.cb_zoom.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_zoom.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_zoom.Dock = System.Windows.Forms.DockStyle.Left
+        Me.cb_zoom.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_zoom.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_zoom.Location = New System.Drawing.Point(0, 0)
+        Me.cb_zoom.Name = "cb_zoom"
+        Me.cb_zoom.Size = New System.Drawing.Size(88, 48)
+        Me.cb_zoom.TabIndex = 1
+        Me.cb_zoom.Text = "倍率変更"
+        '
+        'cb_print
+        '
+        Me.cb_print.BackColor = System.Drawing.Color.MediumSpringGreen
+        Me.cb_print.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_print.Dock = System.Windows.Forms.DockStyle.Right
+        Me.cb_print.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_print.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_print.Location = New System.Drawing.Point(664, 0)
+        Me.cb_print.Name = "cb_print"
+        Me.cb_print.Size = New System.Drawing.Size(88, 48)
+        Me.cb_print.TabIndex = 0
+        Me.cb_print.Text = "印刷"
+        '
+        'Panel2
+        '
+        Me.Panel2.Controls.Add(Me.dw_1)
+        Me.Panel2.Controls.Add(Me.Panel3)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel2.Location = New System.Drawing.Point(0, 48)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(840, 422)
+        Me.Panel2.TabIndex = 1
+        '
+        'dw_1
+        '
+        Me.dw_1.DataWindowObject = ""
+        Me.dw_1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dw_1.LibraryList = ""
+        Me.dw_1.Location = New System.Drawing.Point(0, 56)
+        Me.dw_1.Name = "dw_1"
+        Me.dw_1.ScrollBars = Sybase.DataWindow.DataWindowScrollBars.Both
+        Me.dw_1.Size = New System.Drawing.Size(840, 366)
+        Me.dw_1.TabIndex = 0
+        Me.dw_1.Text = "発送日"
+        '
+        'Panel3
+        '
+        Me.Panel3.BackColor = System.Drawing.Color.Lavender
+        Me.Panel3.Controls.Add(Me.cb_query)
+        Me.Panel3.Controls.Add(Me.dt_e)
+        Me.Panel3.Controls.Add(Me.Label2)
+        Me.Panel3.Controls.Add(Me.dt_s)
+        Me.Panel3.Controls.Add(Me.Panel4)
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel3.Location = New System.Drawing.Point(0, 0)
+        Me.Panel3.Name = "Panel3"
+        Me.Panel3.Size = New System.Drawing.Size(840, 56)
+        Me.Panel3.TabIndex = 2
+        '
+        'cb_query
+        '
+        Me.cb_query.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_query.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_query.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_query.Location = New System.Drawing.Point(536, 8)
+        Me.cb_query.Name = "cb_query"
+        Me.cb_query.Size = New System.Drawing.Size(80, 32)
+        Me.cb_query.TabIndex = 11
+        Me.cb_query.Text = "表示"
+        '
+        'dt_e
+        '
+        Me.dt_e.CalendarFont = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.dt_e.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.dt_e.Location = New System.Drawing.Point(368, 13)
+        Me.dt_e.Name = "dt_e"
+        Me.dt_e.Size = New System.Drawing.Size(144, 23)
+        Me.dt_e.TabIndex = 10
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label2.Location = New System.Drawing.Point(336, 13)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(32, 24)
+        Me.Label2.TabIndex = 9
+        Me.Label2.Text = "～"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'dt_s
+        '
+        Me.dt_s.CalendarFont = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.dt_s.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.dt_s.Location = New System.Drawing.Point(192, 13)
+        Me.dt_s.Name = "dt_s"
+        Me.dt_s.Size = New System.Drawing.Size(144, 23)
+        Me.dt_s.TabIndex = 1
+        '
+        'Panel4
+        '
+        Me.Panel4.Controls.Add(Me.rb2)
+        Me.Panel4.Controls.Add(Me.rb1)
+        Me.Panel4.Location = New System.Drawing.Point(8, 10)
+        Me.Panel4.Name = "Panel4"
+        Me.Panel4.Size = New System.Drawing.Size(176, 32)
+        Me.Panel4.TabIndex = 0
+        '
+        'rb2
+        '
+        Me.rb2.Dock = System.Windows.Forms.DockStyle.Left
+        Me.rb2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.rb2.Location = New System.Drawing.Point(88, 0)
+        Me.rb2.Name = "rb2"
+        Me.rb2.Size = New System.Drawing.Size(88, 32)
+        Me.rb2.TabIndex = 1
+        Me.rb2.Text = "発送日"
+        '
+        'rb1
+        '
+        Me.rb1.Checked = True
+        Me.rb1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.rb1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.rb1.Location = New System.Drawing.Point(0, 0)
+        Me.rb1.Name = "rb1"
+        Me.rb1.Size = New System.Drawing.Size(88, 32)
+        Me.rb1.TabIndex = 0
+        Me.rb1.TabStop = True
+        Me.rb1.Text = "受付日"
+        '
+        'w_kaisyujokyo
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.ClientSize = New System.Drawing.Size(840, 470)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel1)
+        Me.Name = "w_kaisyujokyo"
+        Me.Text = "w_base_preview"
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.Panel3.ResumeLayout(False)
+        Me.Panel4.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class

@@ -1,0 +1,119 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class w_print_denpyo
+    Inherits System.Windows.Forms.Form
+
+    'Form は dispose をオーバーライドしてコンポーネントの一覧をクリーンアップします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents cb_ok As System.Windows.Forms.Button
+    Friend WithEvents cb_cancel As System.Windows.Forms.Button
+    '注意: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.dw_1 = New Sybase.DataWindow.DataWindowControl
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.dw_2 = New Sybase.DataWindow.DataWindowControl
+        Me.cb_ok = New System.Windows.Forms.Button
+        Me.cb_cancel = New System.Windows.Forms.Button
+        Me.Panel1.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Panel1
+        '
+        Me.Panel1.Controls.Add(Me.dw_1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(376, 334)
+        Me.Panel1.TabIndex = 0
+        '
+        'dw_1
+        '
+        Me.dw_1.DataWindowObject = "d_dentype_denpyo"
+        Me.dw_1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dw_1.LibraryList = "main.pbl"
+        Me.dw_1.Location = New System.Drawing.Point(0, 0)
+        Me.dw_1.Name = "dw_1"
+        Me.dw_1.Size = New System.Drawing.Size(376, 334)
+        Me.dw_1.TabIndex = 0
+        Me.dw_1.Text = "DataWindowControl1"
+        '
+        'Panel2
+        '
+        Me.Panel2.Controls.Add(Me.dw_2)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Panel2.Location = New System.Drawing.Point(376, 0)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(272, 216)
+        Me.Panel2.TabIndex = 1
+        '
+        'dw_2
+        '
+        Me.dw_2.BorderStyle = Sybase.DataWindow.DataWindowBorderStyle.None
+        Me.dw_2.DataWindowObject = "d_print_option"
+        Me.dw_2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dw_2.LibraryList = "main.pbl"
+        Me.dw_2.Location = New System.Drawing.Point(0, 0)
+        Me.dw_2.Name = "dw_2"
+        Me.dw_2.Size = New System.Drawing.Size(272, 216)
+        Me.dw_2.TabIndex = 0
+        Me.dw_2.Text = "DataWindowControl2"
+        '
+        'cb_ok
+        '
+        Me.cb_ok.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_ok.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_ok.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_ok.Location = New System.Drawing.Point(408, 280)
+        Me.cb_ok.Name = "cb_ok"
+        Me.cb_ok.Size = New System.Drawing.Size(88, 40)
+        Me.cb_ok.TabIndex = 2
+        Me.cb_ok.Text = "印刷"
+        '
+        'cb_cancel
+        '
+        Me.cb_cancel.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.cb_cancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.cb_cancel.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.cb_cancel.Location = New System.Drawing.Point(528, 280)
+        Me.cb_cancel.Name = "cb_cancel"
+        Me.cb_cancel.Size = New System.Drawing.Size(88, 40)
+        Me.cb_cancel.TabIndex = 3
+        Me.cb_cancel.Text = "ｷｬﾝｾﾙ"
+        '
+        'w_print_denpyo
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.BackColor = System.Drawing.Color.Lavender
+        Me.ClientSize = New System.Drawing.Size(648, 334)
+        Me.Controls.Add(Me.cb_cancel)
+        Me.Controls.Add(Me.cb_ok)
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Name = "w_print_denpyo"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "宅配伝票印刷"
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents dw_1 As Sybase.DataWindow.DataWindowControl
+    Friend WithEvents dw_2 As Sybase.DataWindow.DataWindowControl
+End Class

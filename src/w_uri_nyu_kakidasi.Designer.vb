@@ -1,0 +1,159 @@
+Partial Class w_uri_nyu_kakidasi
+#Region "Windows フォーム デザイナで生成されたコード "
+	 Inherits System.Windows.Forms.Form
+	Public Sub New()
+		MyBase.New()
+		'この呼び出しは Windows フォーム デザイナで必要です。
+		InitializeComponent()
+		AddHandler dw_1.ButtonClicked, AddressOf dw_1_ButtonClicked
+	End Sub
+	'Form はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+	Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
+	End Sub
+	Private components As System.ComponentModel.IContainer
+
+	Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents dw_1 As Sybase.DataWindow.DataWindowControl
+    Friend WithEvents fbd As System.Windows.Forms.FolderBrowserDialog
+	'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
+	'Windows フォーム デザイナを使用して変更できます。  
+	'コード エディタを使って変更しないでください。
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.ProgressBar1 = New System.Windows.Forms.ProgressBar
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.dw_1 = New Sybase.DataWindow.DataWindowControl
+        Me.fbd = New System.Windows.Forms.FolderBrowserDialog
+        Me.Panel1.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'ProgressBar1
+        '
+        Me.ProgressBar1.Location = New System.Drawing.Point(24, 176)
+        Me.ProgressBar1.Maximum = 120
+        Me.ProgressBar1.Name = "ProgressBar1"
+        Me.ProgressBar1.Size = New System.Drawing.Size(448, 16)
+        Me.ProgressBar1.Step = 30
+        Me.ProgressBar1.TabIndex = 0
+        '
+        'Panel1
+        '
+        Me.Panel1.BackColor = System.Drawing.Color.Lavender
+        Me.Panel1.Controls.Add(Me.Button2)
+        Me.Panel1.Controls.Add(Me.Button1)
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel1.Location = New System.Drawing.Point(0, 222)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(496, 48)
+        Me.Panel1.TabIndex = 1
+        '
+        'Button2
+        '
+        Me.Button2.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.Button2.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Button2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button2.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Button2.Location = New System.Drawing.Point(392, 0)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(104, 48)
+        Me.Button2.TabIndex = 1
+        Me.Button2.Text = "閉じる"
+        '
+        'Button1
+        '
+        Me.Button1.BackColor = System.Drawing.Color.CornflowerBlue
+        Me.Button1.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.Button1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Button1.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Button1.Location = New System.Drawing.Point(0, 0)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(104, 48)
+        Me.Button1.TabIndex = 0
+        Me.Button1.Text = "開始"
+        '
+        'Panel2
+        '
+        Me.Panel2.BackColor = System.Drawing.Color.Lavender
+        Me.Panel2.Controls.Add(Me.Label2)
+        Me.Panel2.Controls.Add(Me.Label1)
+        Me.Panel2.Controls.Add(Me.dw_1)
+        Me.Panel2.Controls.Add(Me.ProgressBar1)
+        Me.Panel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel2.Location = New System.Drawing.Point(0, 0)
+        Me.Panel2.Name = "Panel2"
+        Me.Panel2.Size = New System.Drawing.Size(496, 222)
+        Me.Panel2.TabIndex = 2
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label2.Location = New System.Drawing.Point(16, 200)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(456, 24)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "処理中"
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label1.Location = New System.Drawing.Point(16, 152)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(100, 16)
+        Me.Label1.TabIndex = 2
+        Me.Label1.Text = "進行状況"
+        '
+        'dw_1
+        '
+        Me.dw_1.BorderStyle = Sybase.DataWindow.DataWindowBorderStyle.None
+        Me.dw_1.DataWindowObject = "d_uri_nyu_kakidasi"
+        Me.dw_1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.dw_1.LibraryList = "cmn.pbl"
+        Me.dw_1.Location = New System.Drawing.Point(0, 0)
+        Me.dw_1.Name = "dw_1"
+        Me.dw_1.Size = New System.Drawing.Size(496, 152)
+        Me.dw_1.TabIndex = 1
+        Me.dw_1.Text = "DataWindowControl1"
+        '
+        'fbd
+        '
+        Me.fbd.Description = "保存先のフォルダを指定して下さい。"
+        '
+        'w_uri_nyu_kakidasi
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.ClientSize = New System.Drawing.Size(496, 270)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Panel2)
+        Me.Controls.Add(Me.Panel1)
+        Me.Name = "w_uri_nyu_kakidasi"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "売上・入金データ出力"
+        Me.Panel1.ResumeLayout(False)
+        Me.Panel2.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+End Class
