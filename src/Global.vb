@@ -162,7 +162,7 @@ Module [Global]
 
         ' row_mark.bmp must exist in the startup folder. The Bitmap constructor throws if the file
         ' is missing.
-        img = New Bitmap(Application.StartupPath + "\row_mark.bmp")
+        img = New Bitmap(System.IO.Path.Combine(Application.StartupPath, "row_mark.bmp"))
         gbm_mark = img
         Application.Run(New frm_mdi())
 

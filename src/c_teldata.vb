@@ -125,7 +125,7 @@ Public Class c_teldata
     ''' Count-1. Set ignores i and appends. For example, c(5) = x on an empty list stores x at
     ''' position 0, so items are read back in the order they were assigned.
     ''' </summary>
-    Default Public Property teldata(ByVal i As Integer) As Object
+    Default Public Property Item(ByVal i As Integer) As Object
         Get
             Return CType(teldata_(i), Object)
         End Get

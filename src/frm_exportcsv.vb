@@ -493,4 +493,12 @@ Public Class frm_exportcsv
         End If
     End Sub
 
+    Private Sub dw_1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub dw_1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+
+    End Sub
+
 End Class

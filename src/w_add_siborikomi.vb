@@ -219,4 +219,8 @@ Public Class w_add_siborikomi
 
     End Sub
 
+    Private Sub dw_1_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs)
+
+    End Sub
+
 End Class

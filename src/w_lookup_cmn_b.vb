@@ -12,7 +12,7 @@ Public Class w_lookup_cmn_b
 
         'DWのトランザクション設定
         'DWの初期設定をする
-        dw_1.SetTransaction(Global.SQLCA)
+        dw_1.SetTransaction(SQLCA)
         ' dw_2 needs one blank row before any condition can be typed into it.
         dw_2.InsertRow(0)
         dw_2.Select()

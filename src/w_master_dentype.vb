@@ -557,7 +557,7 @@ Public Class w_master_dentype
         Dim lsinfo As GetPrinterInfo
         lsinfo = New GetPrinterInfo
         Dim port As String
-        lpinfo = GetPrinterInfo.b(item)
+        lpinfo = GetPrinterInfo.GetPrinterInfo2(item)
         port = lpinfo.pPortName
         Try
             ldwc_paper = Me.dw_1.GetChild("papersizeno")

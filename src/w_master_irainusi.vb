@@ -546,4 +546,14 @@ Public Class w_master_irainusi
 
     End Sub
 
+    ''' <summary>
+    ''' 郵便・逆引き検索一覧のボタンで、その行の郵便番号と住所を入力欄へ移す。
+    ''' </summary>
+    Private Sub dw_2_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs)
+        If e.RowNumber < 1 Then Exit Sub
+        dw_1.SetItemString(1, "irai_zip", dw_2.GetItemString(e.RowNumber, "zip"))
+        dw_1.SetItemString(1, "irai_add1", dw_2.GetItemString(e.RowNumber, "ken") & dw_2.GetItemString(e.RowNumber, "city"))
+        dw_1.SetItemString(1, "irai_add2", dw_2.GetItemString(e.RowNumber, "town"))
+    End Sub
+
 End Class

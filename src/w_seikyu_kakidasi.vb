@@ -245,4 +245,11 @@ Public Class w_seikyu_kakidasi
         Return True
     End Function
 
+    Private Sub dw_1_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs)
+        '保存先フォルダの選択
+        If fbd.ShowDialog() = DialogResult.OK Then
+            dw_1.SetItemString(1, "save_path", fbd.SelectedPath)
+        End If
+    End Sub
+
 End Class

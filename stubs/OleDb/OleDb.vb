@@ -1,0 +1,393 @@
+' Stand-in for System.Data.OleDb (Mono's throws NotImplementedException): the types and members the program uses,
+' each handing its calls on to System.Data.Odbc with the OLE DB connection string and procedure calls in ODBC form.
+Imports System.Collections.Generic
+Imports System.ComponentModel
+Imports System.Configuration
+Imports System.Data.Common
+Imports System.Data.Odbc
+Imports System.Linq
+
+Namespace Global.System.Data.OleDb
+
+    Public Class OleDbConnection
+        Inherits Component
+        Friend ReadOnly Odbc As New OdbcConnection
+        Private cs As String = ""
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+
+        ' Provider=SQLOLEDB;Data Source;Initial Catalog;User ID;Password become Server, Database, Uid and Pwd for the
+        ' ODBC driver that appSettings "odbc.Driver" names. A string without Provider is taken as ODBC already.
+        Public Property ConnectionString() As String
+            Get
+                Return cs
+            End Get
+            Set(ByVal value As String)
+                cs = value
+                Dim b As New DbConnectionStringBuilder
+                b.ConnectionString = value
+                If Not b.ContainsKey("Provider") Then Odbc.ConnectionString = value : Return
+                Odbc.ConnectionString = "Driver={" & If(ConfigurationManager.AppSettings("odbc.Driver"), "PostgreSQL Unicode") & _
+                    "};Server=" & V(b, "Data Source") & ";Port=5432;Database=" & V(b, "Initial Catalog") & _
+                    ";Uid=" & V(b, "User ID") & ";Pwd=" & V(b, "Password") & ";"
+            End Set
+        End Property
+
+        Private Shared Function V(ByVal b As DbConnectionStringBuilder, ByVal key As String) As String
+            Dim o As Object = ""
+            b.TryGetValue(key, o)
+            Dim s As String = CStr(o)
+            If s.IndexOfAny(";{}".ToCharArray()) >= 0 Then s = "{" & s.Replace("}", "}}") & "}"
+            Return s
+        End Function
+
+        Public ReadOnly Property State() As ConnectionState
+            Get
+                Return Odbc.State
+            End Get
+        End Property
+
+        Public Sub Open()
+            Odbc.Open()
+        End Sub
+
+        Public Sub Close()
+            Odbc.Close()
+        End Sub
+
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Odbc.BeginTransaction())
+        End Function
+
+        Public Function CreateCommand() As OleDbCommand
+            Return New OleDbCommand("", Me)
+        End Function
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Odbc.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    Public Class OleDbTransaction
+        Friend ReadOnly Odbc As OdbcTransaction
+
+        Friend Sub New(ByVal t As OdbcTransaction)
+            Odbc = t
+        End Sub
+
+        Public Sub Commit()
+            Odbc.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Odbc.Rollback()
+        End Sub
+    End Class
+
+    Public Class OleDbCommand
+        Inherits Component
+        Friend ReadOnly Odbc As New OdbcCommand
+        Private conn As OleDbConnection, tran As OleDbTransaction
+        Public Property CommandText As String = ""
+        Public Property CommandType As CommandType = CommandType.Text
+        Public ReadOnly Property Parameters As New OleDbParameterCollection(Odbc.Parameters)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, Optional ByVal connection As OleDbConnection = Nothing)
+            CommandText = cmdText
+            Me.Connection = connection
+        End Sub
+
+        Public Property Connection() As OleDbConnection
+            Get
+                Return conn
+            End Get
+            Set(ByVal value As OleDbConnection)
+                conn = value
+                Odbc.Connection = value?.Odbc
+            End Set
+        End Property
+
+        Public Property Transaction() As OleDbTransaction
+            Get
+                Return tran
+            End Get
+            Set(ByVal value As OleDbTransaction)
+                tran = value
+                Odbc.Transaction = value?.Odbc
+            End Set
+        End Property
+
+        Public Property CommandTimeout() As Integer
+            Get
+                Return Odbc.CommandTimeout
+            End Get
+            Set(ByVal value As Integer)
+                Odbc.CommandTimeout = value
+            End Set
+        End Property
+
+        ' A stored procedure's bare name becomes the ODBC call escape, one marker per parameter.
+        Friend Function Prep() As OdbcCommand
+            Odbc.CommandText = CommandText
+            If CommandType = CommandType.StoredProcedure AndAlso Not CommandText.TrimStart().StartsWith("{") Then
+                Odbc.CommandText = "{ call " & CommandText & "(" & String.Join(",", Enumerable.Repeat("?", Parameters.Count)) & ") }"
+            End If
+            Return Odbc
+        End Function
+
+        Public Function ExecuteNonQuery() As Integer
+            Return Prep().ExecuteNonQuery()
+        End Function
+
+        Public Function ExecuteScalar() As Object
+            Return Prep().ExecuteScalar()
+        End Function
+
+        Public Function ExecuteReader(Optional ByVal behavior As CommandBehavior = CommandBehavior.Default) As OleDbDataReader
+            Return New OleDbDataReader(Prep().ExecuteReader(behavior))
+        End Function
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Odbc.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+    Public Class OleDbDataReader
+        Private ReadOnly r As OdbcDataReader
+
+        Friend Sub New(ByVal reader As OdbcDataReader)
+            r = reader
+        End Sub
+
+        Public ReadOnly Property HasRows() As Boolean
+            Get
+                Return r.HasRows
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal name As String) As Object
+            Get
+                Return r(name)
+            End Get
+        End Property
+
+        Public Function Read() As Boolean
+            Return r.Read()
+        End Function
+
+        Public Function GetDateTime(ByVal i As Integer) As Date
+            Return r.GetDateTime(i)
+        End Function
+
+        Public Sub Close()
+            r.Close()
+        End Sub
+    End Class
+
+    Public Class OleDbDataAdapter
+        Inherits Component
+        Private ReadOnly a As New OdbcDataAdapter
+        Public Property SelectCommand As OleDbCommand
+        Public Property InsertCommand As OleDbCommand
+        Public Property UpdateCommand As OleDbCommand
+        Public Property DeleteCommand As OleDbCommand
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
+            SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
+        End Sub
+
+        Public ReadOnly Property TableMappings() As DataTableMappingCollection
+            Get
+                Return a.TableMappings
+            End Get
+        End Property
+
+        Private Function Odbc() As OdbcDataAdapter
+            a.SelectCommand = SelectCommand?.Prep()
+            a.InsertCommand = InsertCommand?.Prep()
+            a.UpdateCommand = UpdateCommand?.Prep()
+            a.DeleteCommand = DeleteCommand?.Prep()
+            Return a
+        End Function
+
+        Public Function Fill(ByVal dataSet As DataSet, Optional ByVal srcTable As String = "Table") As Integer
+            Return Odbc().Fill(dataSet, srcTable)
+        End Function
+
+        Public Function Fill(ByVal dataTable As DataTable) As Integer
+            Return Odbc().Fill(dataTable)
+        End Function
+
+        Public Function Update(ByVal dataSet As DataSet, Optional ByVal srcTable As String = "Table") As Integer
+            Return Odbc().Update(dataSet, srcTable)
+        End Function
+
+        Public Function Update(ByVal dataTable As DataTable) As Integer
+            Return Odbc().Update(dataTable)
+        End Function
+    End Class
+
+    Public Class OleDbParameter
+        Friend ReadOnly Odbc As New OdbcParameter
+        Private type As OleDbType
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal name As String, ByVal value As Object)
+            Odbc.ParameterName = name
+            Odbc.Value = value
+        End Sub
+
+        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0, Optional ByVal srcColumn As String = Nothing)
+            Odbc.ParameterName = name
+            OleDbType = dataType
+            Odbc.Size = size
+            Odbc.SourceColumn = srcColumn
+        End Sub
+
+        ' The two long forms a designer writes for adapter commands.
+        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, ByVal size As Integer, ByVal direction As ParameterDirection, ByVal isNullable As Boolean, ByVal precision As Byte, ByVal scale As Byte, ByVal srcColumn As String, ByVal srcVersion As DataRowVersion, ByVal value As Object)
+            Me.New(name, dataType, size, direction, precision, scale, srcColumn, srcVersion, False, value)
+            Odbc.IsNullable = isNullable
+        End Sub
+
+        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, ByVal size As Integer, ByVal direction As ParameterDirection, ByVal precision As Byte, ByVal scale As Byte, ByVal srcColumn As String, ByVal srcVersion As DataRowVersion, ByVal sourceColumnNullMapping As Boolean, ByVal value As Object)
+            Me.New(name, dataType, size, srcColumn)
+            Odbc.Direction = direction
+            Odbc.Precision = precision
+            Odbc.Scale = scale
+            Odbc.SourceVersion = srcVersion
+            Odbc.SourceColumnNullMapping = sourceColumnNullMapping
+            Odbc.Value = value
+        End Sub
+
+        Public ReadOnly Property ParameterName() As String
+            Get
+                Return Odbc.ParameterName
+            End Get
+        End Property
+
+        Public Property Value() As Object
+            Get
+                Return Odbc.Value
+            End Get
+            Set(ByVal v As Object)
+                Odbc.Value = v
+            End Set
+        End Property
+
+        ' OleDbType.Date is a date and time, so it binds as OdbcType.DateTime (OdbcType.Date drops the time).
+        Public Property OleDbType() As OleDbType
+            Get
+                Return type
+            End Get
+            Set(ByVal t As OleDbType)
+                type = t
+                Select Case t
+                    Case OleDbType.BigInt : Odbc.OdbcType = OdbcType.BigInt
+                    Case OleDbType.Integer : Odbc.OdbcType = OdbcType.Int
+                    Case OleDbType.SmallInt : Odbc.OdbcType = OdbcType.SmallInt
+                    Case OleDbType.TinyInt, OleDbType.UnsignedTinyInt : Odbc.OdbcType = OdbcType.TinyInt
+                    Case OleDbType.Boolean : Odbc.OdbcType = OdbcType.Bit
+                    Case OleDbType.Double : Odbc.OdbcType = OdbcType.Double
+                    Case OleDbType.Single : Odbc.OdbcType = OdbcType.Real
+                    Case OleDbType.Currency, OleDbType.Decimal : Odbc.OdbcType = OdbcType.Decimal
+                    Case OleDbType.Numeric, OleDbType.VarNumeric : Odbc.OdbcType = OdbcType.Numeric
+                    Case OleDbType.Date, OleDbType.DBTimeStamp, OleDbType.Filetime : Odbc.OdbcType = OdbcType.DateTime
+                    Case OleDbType.DBDate : Odbc.OdbcType = OdbcType.Date
+                    Case OleDbType.DBTime : Odbc.OdbcType = OdbcType.Time
+                    Case OleDbType.Char : Odbc.OdbcType = OdbcType.Char
+                    Case OleDbType.VarChar : Odbc.OdbcType = OdbcType.VarChar
+                    Case OleDbType.LongVarChar : Odbc.OdbcType = OdbcType.Text
+                    Case OleDbType.WChar : Odbc.OdbcType = OdbcType.NChar
+                    Case OleDbType.LongVarWChar : Odbc.OdbcType = OdbcType.NText
+                    Case OleDbType.Binary : Odbc.OdbcType = OdbcType.Binary
+                    Case OleDbType.VarBinary : Odbc.OdbcType = OdbcType.VarBinary
+                    Case OleDbType.LongVarBinary : Odbc.OdbcType = OdbcType.Image
+                    Case OleDbType.Guid : Odbc.OdbcType = OdbcType.UniqueIdentifier
+                    Case Else : Odbc.OdbcType = OdbcType.NVarChar
+                End Select
+            End Set
+        End Property
+    End Class
+
+    Public Class OleDbParameterCollection
+        Private ReadOnly c As OdbcParameterCollection
+        Private ReadOnly list As New List(Of OleDbParameter)
+
+        Friend Sub New(ByVal odbcParameters As OdbcParameterCollection)
+            c = odbcParameters
+        End Sub
+
+        Public Function Add(ByVal p As OleDbParameter) As OleDbParameter
+            c.Add(p.Odbc)
+            list.Add(p)
+            Return p
+        End Function
+
+        Public Function Add(ByVal name As String, ByVal value As Object) As OleDbParameter
+            Return Add(New OleDbParameter(name, value))
+        End Function
+
+        Public Function Add(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0, Optional ByVal srcColumn As String = Nothing) As OleDbParameter
+            Return Add(New OleDbParameter(name, dataType, size, srcColumn))
+        End Function
+
+        Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
+            Return Add(New OleDbParameter(name, value))
+        End Function
+
+        Public Sub AddRange(ByVal values As OleDbParameter())
+            For Each p As OleDbParameter In values
+                Add(p)
+            Next
+        End Sub
+
+        Public Sub Clear()
+            c.Clear()
+            list.Clear()
+        End Sub
+
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return list.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal index As Integer) As OleDbParameter
+            Get
+                Return list(index)
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(ByVal name As String) As OleDbParameter
+            Get
+                Return list.Find(Function(p) p.ParameterName = name)
+            End Get
+        End Property
+    End Class
+
+    Public Enum OleDbType
+        Empty = 0 : SmallInt = 2 : [Integer] = 3 : [Single] = 4 : [Double] = 5 : Currency = 6 : [Date] = 7 : BSTR = 8
+        IDispatch = 9 : [Error] = 10 : [Boolean] = 11 : [Variant] = 12 : IUnknown = 13 : [Decimal] = 14 : TinyInt = 16
+        UnsignedTinyInt = 17 : UnsignedSmallInt = 18 : UnsignedInt = 19 : BigInt = 20 : UnsignedBigInt = 21
+        Filetime = 64 : Guid = 72 : Binary = 128 : [Char] = 129 : WChar = 130 : Numeric = 131 : DBDate = 133
+        DBTime = 134 : DBTimeStamp = 135 : PropVariant = 138 : VarNumeric = 139 : VarChar = 200 : LongVarChar = 201
+        VarWChar = 202 : LongVarWChar = 203 : VarBinary = 204 : LongVarBinary = 205
+    End Enum
+
+End Namespace
