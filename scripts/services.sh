@@ -1,6 +1,6 @@
 # Sourced by start.sh and test.sh: starts what the program needs when it is not running yet —
 # PostgreSQL with the databases (src/DB/setup.sh), CUPS with the cups-pdf printer "PDF", and Xvfb
-# when there is no DISPLAY.
+# and the window manager openbox (Mono needs one to maximize windows) when there is no DISPLAY.
 bash "$(dirname "${BASH_SOURCE[0]}")/../src/DB/setup.sh"
 if ! lpstat -r >/dev/null 2>&1; then
   (cupsd || /usr/sbin/cupsd) >/dev/null 2>&1
@@ -12,6 +12,6 @@ if ! lpstat -p PDF >/dev/null 2>&1; then
 fi
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; }
+  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; openbox >/dev/null 2>&1 & }
 fi
 export LANG=ja_JP.UTF-8 MONO_IOMAP=all

@@ -214,7 +214,7 @@ Public Class w_add_siborikomi
                 End If
             Next
         Else
-            Exit Sub
+            joken = "0" ' no requester matches: "id in ()" would not narrow at all
         End If
 
     End Sub

@@ -77,6 +77,7 @@ Public Class w_syukei
         ' .Date drops the time part, so only whole days reach the SQL text.
         arg_s = Convert.ToDateTime(dt_s.Value.Date)
         arg_e = Convert.ToDateTime(dt_e.Value.Date)
+        ib_iraidrill = False ' only a requester grouping (4, 5) starts a requester drill-down
 
         If (RadioButton1.Checked = True) Then
             Me.Text = "分類ごと売上集計表"

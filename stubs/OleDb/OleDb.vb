@@ -32,6 +32,13 @@ Namespace Global.System.Data.OleDb
                 Dim b As New DbConnectionStringBuilder
                 b.ConnectionString = value
                 If Not b.ContainsKey("Provider") Then Odbc.ConnectionString = value : Return
+                ' A Jet (Access) file: the ODBC driver appSettings "odbc.Driver.<extension>" names (MDBTools when none).
+                If V(b, "Provider").StartsWith("Microsoft.Jet", StringComparison.OrdinalIgnoreCase) Then
+                    Dim f As String = V(b, "Data Source")
+                    Odbc.ConnectionString = "Driver={" & If(ConfigurationManager.AppSettings("odbc.Driver" & IO.Path.GetExtension(f).ToLower()), "MDBTools") & _
+                        "};DBQ=" & f & ";Database=" & f & ";"
+                    Return
+                End If
                 Odbc.ConnectionString = "Driver={" & If(ConfigurationManager.AppSettings("odbc.Driver"), "PostgreSQL Unicode") & _
                     "};Server=" & V(b, "Data Source") & ";Port=5432;Database=" & V(b, "Initial Catalog") & _
                     ";Uid=" & V(b, "User ID") & ";Pwd=" & V(b, "Password") & ";"

@@ -22,7 +22,9 @@ Namespace Sybase.DataWindow
 
         Public Sub New()
             AddHandler Dw.Changed, AddressOf Invalidate
-            AddHandler Dw.RowChanged, Sub() RaiseEvent RowFocusChanged(Me, New RowFocusChangedEventArgs(Dw.CurrentRow))
+            AddHandler Dw.RowChanged, Sub()
+                                          If Dw.CurrentRow > 0 Then RaiseEvent RowFocusChanged(Me, New RowFocusChangedEventArgs(Dw.CurrentRow))
+                                      End Sub
         End Sub
         Partial Private Sub AcceptTextHook(ByRef ok As Boolean)
         End Sub
@@ -252,8 +254,8 @@ Namespace Sybase.DataWindow
         Friend Function ApplyEditText(row As Integer, column As String, text As String) As Integer
             Dim o As DwObj = Dw.ColDef(column), v As Object = Nothing
             Try
-                If o.Type = 1 AndAlso Trim(text) = "" Then Throw New FormatException()
-                v = DwData.Conv(o, text)
+                If o.Type = 1 AndAlso Trim(text) = "" AndAlso Not o.Flag("nilisnull") Then Throw New FormatException()
+                v = If(text = "", Nothing, DwData.Conv(o, text))
             Catch ex As FormatException
                 Dim ee As New ItemErrorEventArgs(row, o.Name, text)
                 RaiseEvent ItemError(Me, ee)

@@ -51,7 +51,7 @@ Namespace Sybase.DataWindow
         Friend ReadOnly Property Def As DwDef
             Get
                 If Not _loaded Then
-                    _loaded = True : _def = Nothing : _parsed.Clear() : _children.Clear()
+                    _loaded = True : _def = Nothing : _parsed.Clear() : _children.Clear() : _filled = False
                     B = New DwBuf : Cur = 0 : CurCol = 0 : SqlText = Nothing
                     If _obj <> "" Then
                         Try
@@ -111,10 +111,10 @@ Namespace Sybase.DataWindow
             Next
             Return FormatValue(v, o.Attr("format"))
         End Function
-        ' converts a value to a column's type (0 string, 1 number, 2 datetime); "" is null
+        ' converts a value to a column's type (0 string, 1 number, 2 datetime); "" is null but in a string column
         Friend Shared Function Conv(o As DwObj, v As Object) As Object
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return Nothing
-            If TypeOf v Is String AndAlso CStr(v) = "" Then Return Nothing
+            If TypeOf v Is String AndAlso CStr(v).Trim() = "" AndAlso o.Type <> 0 Then Return Nothing
             Select Case o.Type
                 Case 0 : Return If(TypeOf v Is Date, FormatValue(v, Nothing), ToStr(v))
                 Case 1 : Return ToDec(v)
@@ -168,13 +168,11 @@ Namespace Sybase.DataWindow
         Public Function Retrieve(ParamArray args As Object()) As Integer
             If Def Is Nothing OrElse Trans Is Nothing Then Return -1
             If args.Length = 1 AndAlso TypeOf args(0) Is Object() Then args = DirectCast(args(0), Object())
-            Dim ps As New List(Of Object)
-            Dim sql As String = BindArgs(If(SqlText, Def.Sql), args, ps)
-            Dim data As List(Of Object())
+            Dim ps As New List(Of Object), data As List(Of Object())
             Try
-                data = Trans.Query(sql, ps)
-            Catch ex As DbErrorException
-                Console.Error.WriteLine("DataWindow " & _obj & ": " & ex.SqlErrorText)
+                data = Trans.Query(BindArgs(If(SqlText, Def.Sql), args, ps), ps)
+            Catch ex As Exception When TypeOf ex Is DbErrorException OrElse TypeOf ex Is FormatException
+                Console.Error.WriteLine("DataWindow " & _obj & ": " & ex.Message)
                 Return -1
             End Try
             B.Primary.Clear() : B.Filtered.Clear() : B.Deleted.Clear()
@@ -182,28 +180,38 @@ Namespace Sybase.DataWindow
                 Dim r As New DwRow(Def.Cols.Count) With {.Seq = B.NextSeq}
                 B.NextSeq += 1
                 For i As Integer = 0 To Math.Min(d.Length, r.V.Length) - 1
-                    r.V(i) = Conv(Def.Cols(i), d(i)) : r.O(i) = r.V(i)
+                    Try
+                        r.V(i) = Conv(Def.Cols(i), d(i)) : r.O(i) = r.V(i)
+                    Catch ex As FormatException
+                        Console.Error.WriteLine("DataWindow " & _obj & "." & Def.Cols(i).Name & ": " & ex.Message)
+                    End Try
                 Next
                 B.Primary.Add(r)
             Next
-            ' drop-down children with no arguments are filled through this transaction
-            For Each c As DwObj In Def.Cols
-                If c.Attr("edit", "") = "dddw" Then
-                    Try
-                        Dim ch As DataWindowChild = GetChild(c.Name)
-                        If ch.RowCount = 0 AndAlso ch.Def IsNot Nothing AndAlso ch.Def.Args.Count = 0 Then
-                            If ch.Trans Is Nothing Then ch.Trans = Trans
-                            ch.Retrieve()
-                        End If
-                    Catch ex As Exception
-                    End Try
-                End If
-            Next
+            FillChildren(True)
             If FilterExpr.Trim() <> "" Then Filter()
             If SortExpr.Trim() <> "" Then Sort()
             Cur = -1 : SetCurrent(0) : RaiseEvent Changed()
             Return B.Primary.Count
         End Function
+
+        ' drop-down children with no arguments are filled through this transaction (on Retrieve, and the first InsertRow)
+        Private _filled As Boolean
+        Private Sub FillChildren(force As Boolean)
+            If (_filled AndAlso Not force) OrElse Trans Is Nothing OrElse Not Trans.IsConnected Then Return
+            _filled = True
+            For Each c As DwObj In Def.Cols
+                If c.Attr("edit", "") <> "dddw" Then Continue For
+                Try
+                    Dim ch As DataWindowChild = GetChild(c.Name)
+                    If ch.RowCount = 0 AndAlso ch.Def.Args.Count = 0 Then
+                        If ch.Trans Is Nothing Then ch.Trans = Trans
+                        ch.Retrieve()
+                    End If
+                Catch ex As ArgumentException
+                End Try
+            Next
+        End Sub
 
         ' replaces :arg names (outside quotes) with ? and collects the values in order
         Private Function BindArgs(sql As String, args As Object(), ps As List(Of Object)) As String
@@ -222,7 +230,8 @@ Namespace Sybase.DataWindow
                     Dim k As Integer = Def.Args.FindIndex(Function(a) String.Equals(a(0), nm, StringComparison.OrdinalIgnoreCase))
                     If k >= 0 Then
                         Dim v As Object = If(k < args.Length, args(k), Nothing)
-                        If v IsNot Nothing AndAlso Not TypeOf v Is DBNull Then
+                        If TypeOf v Is DBNull OrElse (TypeOf v Is String AndAlso Trim(CStr(v)) = "" AndAlso Not "string char".Contains(Def.Args(k)(1).ToLower())) Then v = Nothing
+                        If v IsNot Nothing Then
                             Select Case Def.Args(k)(1).ToLower()
                                 Case "string", "char" : v = ToStr(v)
                                 Case "long", "int", "integer", "ulong" : v = CLng(ToDec(v))
@@ -240,6 +249,7 @@ Namespace Sybase.DataWindow
 
         Public Function InsertRow(row As Integer) As Integer
             If Def Is Nothing Then Return -1
+            FillChildren(False)
             Dim r As New DwRow(Def.Cols.Count), p As List(Of DwRow) = B.Primary
             r.IsNew = True
             For Each c As DwObj In Def.Cols
@@ -332,13 +342,13 @@ Namespace Sybase.DataWindow
         ' rows of text, fields separated by tabs (or commas when there is no tab), in column order
         Public Function ImportString(data As String, Optional format As FileSaveAsType = FileSaveAsType.Text) As Integer
             If Def Is Nothing Then Return -1
-            Dim n As Integer = 0, sep As Char = If(If(data, "").Contains(vbTab), ControlChars.Tab, ","c)
+            Dim n As Integer = 0
             For Each line As String In If(data, "").Split({vbCrLf, vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
-                Dim f As String() = line.Split(sep), row As Integer = InsertRow(0), r As DwRow = B.Primary(row - 1)
+                Dim f As String() = line.Split(If(line.Contains(vbTab), ControlChars.Tab, ","c)), row As Integer = InsertRow(0), r As DwRow = B.Primary(row - 1)
                 For i As Integer = 0 To Math.Min(f.Length, Def.Cols.Count) - 1
                     Dim s As String = f(i)
                     If s.Length >= 2 AndAlso s.StartsWith("""") AndAlso s.EndsWith("""") Then s = s.Substring(1, s.Length - 2)
-                    r.V(i) = Conv(Def.Cols(i), s)
+                    r.V(i) = If(s = "", Nothing, Conv(Def.Cols(i), s))
                 Next
                 r.Modified = True : n += 1
             Next
@@ -405,13 +415,18 @@ Namespace Sybase.DataWindow
             If Def Is Nothing Then Return
             Dim all As List(Of DwRow) = B.Primary.Concat(B.Filtered).OrderBy(Function(r) r.Seq).ToList()
             B.Primary.Clear() : B.Filtered.Clear()
-            Dim n As DwNode = If(FilterExpr.Trim() = "", Nothing, Parse(FilterExpr))
             B.Primary.AddRange(all)
-            If n IsNot Nothing Then
-                For i As Integer = all.Count To 1 Step -1
-                    If Not IsTrue(n, i) Then B.Filtered.Insert(0, all(i - 1)) : B.Primary.RemoveAt(i - 1)
+            Try
+                Dim n As DwNode = If(FilterExpr.Trim() = "", Nothing, Parse(FilterExpr)), pass(all.Count) As Boolean
+                For i As Integer = 1 To all.Count
+                    pass(i) = n Is Nothing OrElse IsTrue(n, i)
                 Next
-            End If
+                For i As Integer = all.Count To 1 Step -1
+                    If Not pass(i) Then B.Filtered.Insert(0, all(i - 1)) : B.Primary.RemoveAt(i - 1)
+                Next
+            Catch ex As ArgumentException
+                Console.Error.WriteLine("DataWindow " & _obj & " filter: " & ex.Message)
+            End Try
             Dim c As Integer = Cur : Cur = -1 : SetCurrent(c) : RaiseEvent Changed()
         End Sub
         Public Sub SetSort(expression As String)
@@ -426,12 +441,16 @@ Namespace Sybase.DataWindow
                 If item = "" Then Continue For
                 Dim sp As Integer = item.LastIndexOf(" "c), d As String = If(sp > 0, item.Substring(sp + 1).ToLower(), "")
                 If d = "a" OrElse d = "d" OrElse d = "asc" OrElse d = "desc" Then item = item.Substring(0, sp) Else d = "a"
-                ks.Add(Parse(item)) : desc.Add(d.StartsWith("d"))
+                Try
+                    ks.Add(Parse(item)) : desc.Add(d.StartsWith("d"))
+                Catch ex As ArgumentException
+                    Console.Error.WriteLine("DataWindow " & _obj & " sort: " & ex.Message) : Return
+                End Try
             Next
             Dim n As Integer = RowCount, vals(n - 1)() As Object, idx As List(Of Integer) = Enumerable.Range(0, n).ToList()
             For i As Integer = 0 To n - 1
                 Dim row As Integer = i + 1
-                vals(i) = ks.Select(Function(k) Ev(k, row)).ToArray()
+                vals(i) = ks.Select(Function(k) SafeEv(k, row)).ToArray()
             Next
             idx.Sort(Function(x, y)
                          For k As Integer = 0 To ks.Count - 1
@@ -560,7 +579,7 @@ Namespace Sybase.DataWindow
             If Not Target(e, o, a) Then Return "!"
             If a = "coltype" AndAlso o.Kind = "column" Then Return o.Attr("coltype", "char(255)")
             Dim r As String = o.Attr(a)
-            If r Is Nothing AndAlso o.Kind <> "text" Then Defaults.TryGetValue(a, r)
+            If r Is Nothing Then Defaults.TryGetValue(a, r)
             Return If(r, "?")
         End Function
         Public Function GetProperty(name As String) As String
@@ -602,11 +621,12 @@ Namespace Sybase.DataWindow
         ' the drop-down list of a dddw column, a DataWindowChild on its own object
         Public Function GetChild(column As String) As DataWindowChild
             Dim o As DwObj = ColDef(column), c As DataWindowChild = Nothing
-            If _children.TryGetValue(o.Name, c) Then Return c
-            If o.Attr("edit", "") <> "dddw" OrElse o.Attr("dddw", "") = "" Then Throw New ArgumentException(column & " has no child DataWindow")
-            c = New DataWindowChild With {.LibraryList = _lib, .DataWindowObject = o.Attr("dddw")}
-            If c.Def Is Nothing Then Throw New ArgumentException("child DataWindow " & o.Attr("dddw") & " not found")
-            _children(o.Name) = c
+            If Not _children.TryGetValue(o.Name, c) AndAlso o.Attr("edit", "") = "dddw" AndAlso o.Attr("dddw", "") <> "" Then
+                c = New DataWindowChild With {.LibraryList = _lib, .DataWindowObject = o.Attr("dddw")}
+                If c.Def Is Nothing Then c = Nothing
+                _children(o.Name) = c
+            End If
+            If c Is Nothing Then Throw New ArgumentException(column & " has no child DataWindow")
             Return c
         End Function
 

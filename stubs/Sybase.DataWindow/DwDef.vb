@@ -8,12 +8,17 @@
 '   <column name="cd_x" dbname="cd" coltype="char(10)|long|number|decimal(2)|datetime|date" key="yes" identity="yes"
 '           update="no" initial="0" tag="label" header="heading" width="80" visible="0" protect="1" format="#,##0"
 '           edit="edit|dddw|checkbox|ddlb" dddw="d_child" data="data_col" display="display_col" on="1" off="0"
-'           values="text1	v1/text2	v2" x="" y="" height="" band="detail"/>
+'           values="text1	v1/text2	v2" nilisnull="yes" x="" y="" height="" band="detail"/>
+'           (a blank entry in a number column raises ItemError unless nilisnull="yes"; then it is null)
 '   <compute name="total" expr="sum(amount for all)" band="summary" format=""/>   same expressions as SetFilter
 '   <text name="title_t" text="caption" band="header" visible="1"/>
 '   <group by="irai_id, todoke_id" newpage="no"/>                                 one per level, outer first
 '   <prop name="DataWindow.Print.Orientation" value="1"/>
 ' </dw>
+' Any other attribute (tabsequence, alignment, font, ...) is kept for the screen and answered by Describe.
+' Expressions: columns, 'text', numbers, = <> < > <= >= like (% _) in (..) between .. and .., and/or/not, + - * / ^,
+' isnull if datetime date string(x, fmt) number integer len left right mid trim upper lower year month day abs round
+' truncate today now page pagecount getrow rowcount, sum/count/avg/max/min(x [for all|for group n|for page]).
 Imports System.Xml
 Namespace Sybase.DataWindow
     ' one column, computed field or text object; A holds every attribute

@@ -146,8 +146,15 @@ Namespace Sybase.DataWindow
             Return Ev(Parse(expr), row)
         End Function
         Friend Function IsTrue(n As DwNode, row As Integer) As Boolean
-            Dim v As Object = Ev(n, row)
+            Dim v As Object = SafeEv(n, row)
             Return TypeOf v Is Boolean AndAlso CBool(v)
+        End Function
+        Friend Function SafeEv(n As DwNode, row As Integer) As Object
+            Try
+                Return Ev(n, row)
+            Catch ex As Exception When TypeOf ex Is FormatException OrElse TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                Return Nothing
+            End Try
         End Function
 
         Friend Function Ev(n As DwNode, row As Integer) As Object

@@ -123,9 +123,9 @@ Namespace Sybase.DataWindow
             Try
                 Dirty = True
                 Using c As OdbcCommand = Cmd(sql, ps)
-                    If Not count Then Return c.ExecuteScalar()
-                    Dim n As Integer = c.ExecuteNonQuery()
-                    If n <> 1 Then Throw New DbErrorException("Row changed between retrieve and update (" & n & " rows): " & sql)
+                    Dim n As Object = If(count, c.ExecuteNonQuery(), c.ExecuteScalar())
+                    If count AndAlso CInt(n) <> 1 Then Throw New DbErrorException("Row changed between retrieve and update (" & CInt(n) & " rows): " & sql)
+                    SetOk()
                     Return n
                 End Using
             Catch ex As Exception When Not TypeOf ex Is DbErrorException

@@ -136,9 +136,9 @@ Namespace Sybase.DataWindow
         Public ReadOnly Property ButtonName As String
     End Class
 
-    ' CurrentEdit: the in-place editor; the screen side sets Box
+    ' CurrentEdit: the in-place editor (a TextBox or ComboBox); the screen side sets Box
     Public Class EditControl
-        Friend Box As TextBoxBase
+        Friend Box As Control
         Public ReadOnly Property Empty As Boolean
             Get
                 Return Box Is Nothing OrElse Box.Text = ""
@@ -146,8 +146,9 @@ Namespace Sybase.DataWindow
         End Property
         Public Sub SelectText(start As Integer, length As Integer)
             If Box Is Nothing Then Return
-            If length < 0 Then length = Box.TextLength - start
-            Box.Select(start, length)
+            If length < 0 Then length = Box.Text.Length - start
+            If TypeOf Box Is TextBoxBase Then DirectCast(Box, TextBoxBase).Select(start, length)
+            If TypeOf Box Is ComboBox Then DirectCast(Box, ComboBox).Select(start, length)
         End Sub
     End Class
     ' ObjectUnderMouse
