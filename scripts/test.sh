@@ -5,9 +5,8 @@ set -e
 cd "$(dirname "$0")/.."
 . scripts/services.sh
 dotnet build tests/takuhaif.Tests.vbproj -nologo -v q
-runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 rm -f tests/bin/results.xml
-mono "$runner" tests/bin/Debug/net48/takuhaif.Tests.dll -noshadow -xml tests/bin/results.xml "$@" || true
+(cd tests/bin/Debug/net48 && mono xunit.console.exe takuhaif.Tests.dll -noshadow -xml ../../results.xml "$@") || true
 python3 - <<'PY'
 import sys, xml.etree.ElementTree as ET
 try:
