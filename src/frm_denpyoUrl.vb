@@ -66,7 +66,12 @@ Public Class frm_denpyoUrl
 
     Private Sub cb_open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_open.Click, lst_url.DoubleClick
         If lst_url.SelectedIndex < 0 Then Exit Sub
-        System.Diagnostics.Process.Start(is_url(lst_url.SelectedIndex))
+        Try
+            System.Diagnostics.Process.Start(is_url(lst_url.SelectedIndex))
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono on Linux opens no address by itself: xdg-open hands it to the desktop's browser.
+            System.Diagnostics.Process.Start("xdg-open", is_url(lst_url.SelectedIndex))
+        End Try
     End Sub
 
     Private Sub cb_close_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_close.Click

@@ -1,0 +1,48 @@
+Imports System.Net
+
+''' <summary>
+''' The MDI window's own jobs: 宅配伝票参照, the window menu and 終了.
+''' </summary>
+Public Class MiscTests
+
+    <Fact>
+    Public Sub Denpyo_url_opens_the_chosen_page_of_the_settings()
+        Dim listener As New HttpListener
+        listener.Prefixes.Add("http://127.0.0.1:8089/")
+        listener.Start()
+        Try
+            ' xdg-open hands the address to $BROWSER; curl fetches it like a browser would.
+            Environment.SetEnvironmentVariable("BROWSER", "curl -s -o /dev/null %s")
+            Dim mdi As New takuhai_f.frm_mdi
+            mdi.Show()
+            mdi.MenuItem37.PerformClick()
+            Dim f As takuhai_f.frm_denpyoUrl = mdi.MdiChildren.OfType(Of takuhai_f.frm_denpyoUrl)().Single()
+            Assert.Equal("伝票照会", f.lst_url.SelectedItem)
+            Dim ctx = listener.BeginGetContext(Nothing, Nothing)
+            f.cb_open.PerformClick()
+            Assert.True(ctx.AsyncWaitHandle.WaitOne(10000))
+            Dim req = listener.EndGetContext(ctx)
+            Assert.Equal("/track.html", req.Request.Url.AbsolutePath)
+            req.Response.Close()
+            mdi.Close()
+        Finally
+            listener.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Window_menu_tiles_the_children_side_by_side_and_exit_closes_all()
+        Dim mdi As New takuhai_f.frm_mdi
+        mdi.Show()
+        mdi.MenuItem38.PerformClick()   ' ファイル > メニュー: a second menu window
+        Application.DoEvents()
+        mdi.MenuItem7.PerformClick()    ' 左右に並べて表示
+        Dim c = mdi.MdiChildren
+        Assert.Equal(2, c.Length)
+        Assert.Equal(c(0).Top, c(1).Top)
+        Assert.NotEqual(c(0).Left, c(1).Left)
+        mdi.MenuItem29.PerformClick()   ' 終了
+        Assert.True(mdi.IsDisposed OrElse Not mdi.Visible)
+    End Sub
+
+End Class
