@@ -2,6 +2,7 @@
 ' SystemBit.DBEInit.v10.exe: setup of the phone directory). Neither can be had here: it says so and ends.
 Module Standin
     Sub Main()
-        MessageBox.Show(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe の代わりのプログラムです。何もせずに終了します。")
+        Dim name As String = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe"
+        MessageBox.Show(name & " の代わりのプログラムです。何もせずに終了します。", name)
     End Sub
 End Module
