@@ -1,6 +1,7 @@
 #!/bin/bash
 # Stand-in for the SQL Server the program attaches its database to: starts PostgreSQL 15 and creates, when missing,
-# role takuhai, database master (view dbo.sysdatabases) and takuhai_f (prelude.sql + takuhai_f.sql). Idempotent; run as root.
+# role takuhai, database master (view dbo.sysdatabases) and takuhai_f (prelude.sql + takuhai_f.sql; another name as $1).
+# Idempotent; run as root.
 set -e
 cd "$(dirname "$0")"
 command -v pg_ctlcluster >/dev/null || { echo "setup.sh: PostgreSQL 15 is not installed" >&2; exit 1; }
@@ -18,8 +19,8 @@ mkdb() {
     { pg -c "drop database $db"; echo "setup.sh: loading $db failed" >&2; return 1; }
 }
 mkdb master <(echo "create schema dbo; create view dbo.sysdatabases as select datname::varchar(128) as name from pg_database;")
-mkdb takuhai_f prelude.sql takuhai_f.sql
-pg -c "alter database takuhai_f set datestyle = 'ISO, MDY'"
+mkdb "${1:-takuhai_f}" prelude.sql takuhai_f.sql
+pg -c "alter database ${1:-takuhai_f} set datestyle = 'ISO, MDY'"
 # the ODBC driver the program's connection strings name
 if command -v odbcinst >/dev/null && ! odbcinst -q -d -n "PostgreSQL Unicode" >/dev/null 2>&1; then
   printf '[PostgreSQL Unicode]\nDescription=PostgreSQL ODBC driver (Unicode version)\nDriver=psqlodbcw.so\nSetup=libodbcpsqlS.so\n' |

@@ -140,7 +140,7 @@ $$;
 insert into m_company (company_cd, toroku_dt, koshin_dt) values ('00001', getdate(), getdate());
 insert into m_option (takuhai_print1, toroku_dt, koshin_dt) values ('1', getdate(), getdate());
 insert into m_dentype (dentype, denname, papersizeno, prtname, default_printer, toroku_dt, koshin_dt)
-  select d, n, 15, 'A4', 'PDF', getdate(), getdate() from (values ('1', '宅配便伝票'), ('51', '郵便振替払込取扱票'), ('52', 'はがき'),
+  select d, n, 0, null, null, getdate(), getdate() from (values ('1', '宅配便伝票'), ('51', '郵便振替払込取扱票'), ('52', 'はがき'),
     ('53', '往復はがき'), ('54', '封筒'), ('55', '宛名（その他）')) v(d, n);
 insert into m_hinmei (hinmei_name, toroku_dt, koshin_dt) values ('一般', getdate(), getdate());
 insert into m_hinsyu (hinmei_id, hinsyu_name, toroku_dt, koshin_dt) values (1, '一般商品', getdate(), getdate());
