@@ -28,7 +28,7 @@ Namespace Sybase.DataWindow
     Partial Public Class DataWindowControl
         Private WithEvents _box As DwEditBox, _combo As DwEditCombo, _vs As VScrollBar, _hs As HScrollBar
         Private _lay As DwLayout, _hits As New List(Of DwHit), _list As List(Of KeyValuePair(Of String, String))
-        Private _edRow, _edCol, _page As Integer, _dirty, _loading, _syncing, _moving, _inKey, _wasPreview, _hooked As Boolean, _hsp As String = "0"
+        Private _edRow, _edCol, _page As Integer, _dirty, _loading, _syncing, _moving, _inKey, _wasPreview, _hooked, _stale As Boolean, _downAt As Date, _edObj As DwRow, _hsp As String = "0"
 
         Friend Shared Function IsDwKey(k As Keys) As Boolean
             Select Case k And Keys.KeyCode
@@ -48,6 +48,11 @@ Namespace Sybase.DataWindow
             _vs = New VScrollBar With {.Visible = False} : _hs = New HScrollBar With {.Visible = False}
             Controls.AddRange(New Control() {_box, _combo, _vs, _hs})
             CurrentEdit.Box = _box
+        End Sub
+        ' MoveToRow/MoveToColumn and data changes invalidate: the editor follows at once
+        Protected Overrides Sub OnInvalidated(e As InvalidateEventArgs)
+            MyBase.OnInvalidated(e)
+            SyncCell()
         End Sub
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             EnsureUi()
@@ -86,23 +91,24 @@ Namespace Sybase.DataWindow
             If pv <> _wasPreview Then _wasPreview = pv : _page = 1 : If _vs IsNot Nothing Then _vs.Value = 0
             Dim hp As String = Dw.Describe("DataWindow.HorizontalScrollPosition")
             If hp <> _hsp AndAlso _hs IsNot Nothing Then _hsp = hp : _hs.Value = Math.Max(0, Math.Min(CInt(Val(hp)), _hs.Maximum))
-            If Not _dirty AndAlso Not _syncing Then LoadEditor()
-            Invalidate()
+            _stale = True : Invalidate()
         End Sub
 
-        ' follows the current cell: an edit left open on the old cell goes into the buffer first
+        ' follows the current cell (row object and column): an edit left open on the old cell goes into the buffer first
         Friend Sub SyncCell()
             If _syncing OrElse _box Is Nothing Then Return
             Dim row As Integer = Dw.CurrentRow, col As Integer = If(Dw.Def Is Nothing, 0, Dw.CurCol)
-            If row = _edRow AndAlso col = _edCol Then Return
+            Dim ro As DwRow = If(row >= 1, Dw.B.Primary(row - 1), Nothing), moved As Boolean = ro IsNot _edObj OrElse col <> _edCol
+            _edRow = row
+            If Not moved AndAlso Not _stale Then Return
             _syncing = True
             Try
-                Dim o As DwObj = EdObj()
-                If _dirty AndAlso o IsNot Nothing AndAlso _edRow >= 1 AndAlso _edRow <= RowCount Then ApplyEditText(_edRow, o.Name, EditorValue())
+                Dim o As DwObj = EdObj(), i As Integer = Dw.B.Primary.IndexOf(_edObj)
+                If moved AndAlso _dirty AndAlso o IsNot Nothing AndAlso i >= 0 Then ApplyEditText(i + 1, o.Name, EditorValue())
                 If _edCol = 0 AndAlso col > 0 AndAlso Not CanEdit(Dw.Def.Cols(col - 1)) AndAlso TabCols().Count > 0 Then col = TabCols()(0) : Dw.CurCol = col
-                _dirty = False : _edRow = row : _edCol = col
-                LoadEditor()
-                ScrollIntoView(row)
+                _stale = False : _edObj = ro : _edCol = col
+                If moved OrElse Not _dirty Then _dirty = False : LoadEditor()
+                If moved Then ScrollIntoView(row)
             Finally
                 _syncing = False
             End Try
@@ -274,8 +280,8 @@ Namespace Sybase.DataWindow
 
         ' focus: the control hands it to the editor; the editor's focus counts as the control's
         Protected Overrides Sub OnGotFocus(e As EventArgs)
-            MyBase.OnGotFocus(e)
             If _moving Then Return
+            MyBase.OnGotFocus(e)
             AfterMove()
         End Sub
         Private Sub Edit_GotFocus(sender As Object, e As EventArgs) Handles _box.GotFocus, _combo.GotFocus
@@ -284,7 +290,11 @@ Namespace Sybase.DataWindow
         Private Sub Edit_Mouse(sender As Object, e As MouseEventArgs) Handles _box.MouseDown, _combo.MouseDown
             MouseRow = _edRow
             MyBase.OnMouseDown(e)
-            If e.Clicks = 2 Then OnDoubleClick(e)
+            ' a double click whose first click opened this editor counts as the control's
+            If e.Clicks = 2 OrElse (Date.Now - _downAt).TotalMilliseconds <= SystemInformation.DoubleClickTime Then _downAt = Date.MinValue : OnDoubleClick(e)
+        End Sub
+        Private Sub Edit_Wheel(sender As Object, e As MouseEventArgs) Handles _box.MouseWheel
+            OnMouseWheel(e)
         End Sub
         Private Sub Edit_Click(sender As Object, e As EventArgs) Handles _box.Click
             OnClick(e)
@@ -302,7 +312,7 @@ Namespace Sybase.DataWindow
         End Sub
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim h As DwHit = HitAt(e.Location)
-            MouseRow = h.Row
+            MouseRow = h.Row : _downAt = Date.Now
             If Not ContainsFocus Then _moving = True : Focus() : _moving = False : MyBase.OnGotFocus(e)
             If h.Row > 0 AndAlso e.Button = MouseButtons.Left AndAlso Not Preview AndAlso Commit() AndAlso (h.Row = Dw.CurrentRow OrElse MoveToRow(h.Row)) Then
                 If CanEdit(h.O) Then MoveToColumn(h.O.Index + 1)
@@ -342,10 +352,12 @@ Namespace Sybase.DataWindow
             Dim a As Integer = CInt(action)
             If Preview Then
                 _page = Math.Max(1, Math.Min(Dw.PageCount(), If(a = 1324, 1, If(a = 1326, Dw.PageCount(), _page + If(a = 1318, 1, If(a = 1319, -1, 0))))))
-                _vs.Value = 0
+                _vs.Value = 0 : Dw.TopRow = (_page - 1) * Dw.PageRows() + 1
             Else
                 UpdateScrollBars()
                 SetScroll(_vs, If(a = 1324, 0, If(a = 1326, Integer.MaxValue, _vs.Value + If(a = 1318, 1, If(a = 1319, -1, 0)) * _vs.LargeChange)))
+                Dim i As Integer = _lay.LineY.FindIndex(Function(y) y >= _vs.Value)
+                If i >= 0 Then Dw.TopRow = Math.Max(1, _lay.Lines(i).Value)
             End If
             Invalidate()
         End Sub
@@ -404,7 +416,11 @@ Namespace Sybase.DataWindow
                 UpdateScrollBars()
                 Dim v As Rectangle = View()
                 g.SetClip(v)
-                If Preview Then PaintPreview(g, L, v) Else PaintRows(g, L, v)
+                Try
+                    If Preview Then PaintPreview(g, L, v) Else PaintRows(g, L, v)
+                Catch ex As Exception
+                    Console.Error.WriteLine("DataWindow " & DataWindowObject & ": " & ex.Message)
+                End Try
                 g.ResetClip()
                 If _vs.Visible AndAlso _hs.Visible Then g.FillRectangle(SystemBrushes.Control, v.Right, v.Bottom, _vs.Width, _hs.Height)
             End If
@@ -447,7 +463,7 @@ Namespace Sybase.DataWindow
             g.FillRectangle(Brushes.White, pr) : g.DrawRectangle(Pens.Black, pr)
             Dim st As Drawing2D.GraphicsState = g.Save(), hits As New List(Of DwHit)
             g.TranslateTransform(pr.X, pr.Y) : g.ScaleTransform(z, z)
-            DwPrint.DrawPage(g, Dw, L, _page, hits)
+            DwPrint.DrawPage(g, Dw, L, _page, hits, ps)
             g.Restore(st)
             _hits.AddRange(hits.Select(Function(h) New DwHit With {.R = New Rectangle(pr.X + CInt(h.R.X * z), pr.Y + CInt(h.R.Y * z), CInt(h.R.Width * z), CInt(h.R.Height * z)), .Row = h.Row, .O = h.O}))
             If ruler Then

@@ -510,6 +510,7 @@ Namespace Sybase.DataWindow
         Friend Function PageRows() As Integer
             If RowsPerPage > 0 Then Return RowsPerPage
             Dim n As Integer = CInt(Val(If(Def Is Nothing, "", Def.Prop("DataWindow.rowsperpage"))))
+            If n <= 0 AndAlso Def IsNot Nothing AndAlso Def.Prop("DataWindow.presentation") = "label" Then n = CInt(Val(Def.Prop("DataWindow.label.across", "1"))) * CInt(Val(Def.Prop("DataWindow.label.down", "1")))
             Return If(n > 0, n, 40)
         End Function
         Friend Function Page(row As Integer) As Integer

@@ -108,7 +108,7 @@ Namespace Sybase.DataWindow
                     Case "arg" : d.Args.Add({e.GetAttribute("name"), e.GetAttribute("type")})
                     Case "sql" : d.Sql = e.InnerText.Trim()
                     Case "prop" : d.Props(e.GetAttribute("name")) = e.GetAttribute("value")
-                    Case "column", "compute", "text", "group"
+                    Case "column", "compute", "text", "group", "button"
                         Dim o As New DwObj With {.Kind = e.Name}
                         For Each a As XmlAttribute In e.Attributes
                             o.A(a.Name) = a.Value

@@ -21,7 +21,7 @@ Namespace Sybase.DataWindow
         Friend ReadOnly Bands As New Dictionary(Of String, DwBand)
         Friend ReadOnly Lines As New List(Of KeyValuePair(Of String, Integer)) ' band, row
         Friend ReadOnly LineY As New List(Of Integer), RowLine As New Dictionary(Of Integer, Integer)
-        Friend Height As Integer
+        Friend Height As Integer, Font As Font = DwFont, Clip As StringFormatFlags ' printing: a point-size font, no clipping (libgdiplus)
         Private Shared _font As Font
 
         ' a font that shows Japanese
@@ -36,7 +36,8 @@ Namespace Sybase.DataWindow
             End Get
         End Property
         Friend Shared Function TextW(s As String) As Integer
-            Return TextRenderer.MeasureText(If(s, ""), DwFont).Width
+            Static g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+            Return CInt(g.MeasureString(If(s, ""), DwFont).Width * 1.1) + 2
         End Function
         Friend Shared Function Editable(o As DwObj, pres As String) As Boolean
             Return o IsNot Nothing AndAlso o.Kind = "column" AndAlso o.Flag("visible", True) AndAlso Not o.Flag("protect") AndAlso
@@ -61,6 +62,7 @@ Namespace Sybase.DataWindow
             Dim deflt = Function(o As DwObj, wide As Integer) As Integer
                             Dim t As String = o.Attr("coltype", "char(10)").ToLower()
                             If o.Kind = "button" Then Return TextW(o.Attr("text")) + 16
+                            If o.Attr("edit", "") = "dddw" OrElse o.Attr("edit", "") = "ddlb" Then Return Math.Max(wide * 3, 120)
                             If t.StartsWith("char") OrElse t.StartsWith("varchar") Then Return Math.Max(4, Math.Min(wide, CInt(Val(t.Substring(t.IndexOf("("c) + 1))))) * cw + 8
                             Return If(t.StartsWith("datetime"), 19, If(t.StartsWith("date"), 11, 12)) * cw + 8
                         End Function
@@ -72,7 +74,7 @@ Namespace Sybase.DataWindow
                         End Function
             Dim labelText = Function(o As DwObj, t As DwObj) As String
                                 If o.Kind = "button" Then Return ""
-                                Return If(t IsNot Nothing, t.Attr("text", ""), o.Attr("header", o.Attr("tag", o.Name)))
+                                Return If(t IsNot Nothing, t.Attr("text", ""), o.Attr("header", If(o.Kind = "column", o.Attr("tag", o.Name), "")))
                             End Function
             Dim fields As List(Of DwObj) = objs.Where(Function(o) BandOf(o) = "detail" AndAlso o.Kind <> "text").ToList()
             If L.Pres = "freeform" OrElse L.Pres = "label" Then
@@ -158,7 +160,10 @@ Namespace Sybase.DataWindow
             Dim sb As New Text.StringBuilder
             For l As Integer = 0 To lv - 1
                 For Each c As String In d.Def.Groups(l).Attr("by", "").Split(","c)
-                    If c.Trim() <> "" Then sb.Append(DwData.ToStr(d.Value(row, c.Trim()))).Append(ChrW(1))
+                    Try
+                        If c.Trim() <> "" Then sb.Append(DwData.ToStr(d.Value(row, c.Trim()))).Append(ChrW(1))
+                    Catch ex As ArgumentException
+                    End Try
                 Next
             Next
             Return sb.ToString()
@@ -200,7 +205,7 @@ Namespace Sybase.DataWindow
                     Case "compute" : Return DwData.FormatValue(d.Value(row, o.Name), o.Attr("format"))
                 End Select
                 If row < 1 OrElse row > d.RowCount OrElse o.Attr("edit", "") = "checkbox" Then Return ""
-                If o.Attr("edit", "") = "ddlb" Then
+                If o.Attr("values", "") <> "" Then
                     Dim v As Object = d.Value(row, o.Name)
                     For Each p As KeyValuePair(Of String, String) In ListOf(d, o)
                         If DwData.Cmp(DwData.Conv(o, p.Value), v) = 0 Then Return p.Key
@@ -236,9 +241,9 @@ Namespace Sybase.DataWindow
         Friend Sub DrawBand(g As Graphics, d As DwData, bn As String, row As Integer, x As Integer, y As Integer, sel As Boolean, hits As List(Of DwHit))
             Dim b As DwBand = Nothing
             If Not Bands.TryGetValue(bn, b) Then Return
-            Dim f As Font = DwFont
+            Dim f As Font = Font
             If sel Then g.FillRectangle(SystemBrushes.Highlight, x, y, W, b.H)
-            Using sf As New StringFormat(StringFormatFlags.NoWrap) With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter}
+            Using sf As New StringFormat(StringFormatFlags.NoWrap Or Clip) With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.EllipsisCharacter}
                 For Each c As DwCell In b.Cells
                     Dim r As Rectangle = c.R : r.Offset(x, y)
                     Dim o As DwObj = c.O, head As Boolean = (bn = "header")
@@ -257,7 +262,7 @@ Namespace Sybase.DataWindow
                         Dim tr As New RectangleF(r.X + 2, r.Y, r.Width - 4, r.Height)
                         g.DrawString(If(c.Text, CellText(d, o, row)), f, If(sel, SystemBrushes.HighlightText, Brushes.Black), tr, sf)
                     End If
-                    If Grid AndAlso (head OrElse bn = "detail") Then g.DrawRectangle(Pens.Silver, r.X, r.Y, r.Width - 1, r.Height - 1)
+                    If (Grid AndAlso (head OrElse bn = "detail")) OrElse (Pres = "freeform" AndAlso o IsNot Nothing AndAlso o.Kind = "column") Then g.DrawRectangle(Pens.Silver, r.X, r.Y, r.Width - 1, r.Height - 1)
                 Next
             End Using
         End Sub
@@ -277,8 +282,8 @@ Namespace Sybase.DataWindow
         End Function
 
         ' draws page p (1-based) at 96 dpi pixels with 0.4 inch margins, shrunk to fit
-        Friend Sub DrawPage(g As Graphics, d As DwData, L As DwLayout, p As Integer, hits As List(Of DwHit))
-            Dim ps As Size = PageSize(d), m As Integer = 38, pr As Integer = d.PageRows()
+        Friend Sub DrawPage(g As Graphics, d As DwData, L As DwLayout, p As Integer, hits As List(Of DwHit), ps As Size)
+            Dim m As Integer = 38, pr As Integer = d.PageRows()
             Dim r1 As Integer = (p - 1) * pr + 1, r2 As Integer = Math.Min(d.RowCount, p * pr)
             Dim st As Drawing2D.GraphicsState = g.Save()
             g.TranslateTransform(m, m)
@@ -337,6 +342,7 @@ Namespace Sybase.DataWindow
             If d.Def Is Nothing Then Return
             Dim L As DwLayout = DwLayout.Build(d), pages As List(Of Integer) = PageList(d), i As Integer = 0
             If pages.Count = 0 Then Return
+            L.Font = New Font(DwLayout.DwFont.FontFamily, 9.0F, GraphicsUnit.Point) : L.Clip = StringFormatFlags.NoClip
             Using doc As New Drawing.Printing.PrintDocument
                 Dim pn As String = d.Describe("DataWindow.Print.PrinterName").Trim()
                 If pn <> "" AndAlso pn <> "!" Then
@@ -346,15 +352,15 @@ Namespace Sybase.DataWindow
                 Dim ps As Size = PageSize(d), land As Boolean = ps.Width > ps.Height
                 Dim want As String = If(Math.Max(ps.Width, ps.Height) = 1587, "A3", If(Math.Max(ps.Width, ps.Height) = 1376, "B4", "A4"))
                 For Each z As Drawing.Printing.PaperSize In doc.PrinterSettings.PaperSizes
-                    If z.PaperName = want OrElse z.PaperName = "JIS" & want OrElse z.Kind.ToString() = want Then doc.DefaultPageSettings.PaperSize = z : Exit For
+                    If z.PaperName = want OrElse z.PaperName = want & " (JIS)" OrElse z.Kind.ToString() = want Then doc.DefaultPageSettings.PaperSize = z : Exit For
                 Next
                 doc.DefaultPageSettings.Landscape = land
                 doc.DocumentName = d.DataWindowObject
                 doc.PrintController = New Drawing.Printing.StandardPrintController
                 AddHandler doc.PrintPage, Sub(s As Object, e As Drawing.Printing.PrintPageEventArgs)
-                                              e.Graphics.PageUnit = GraphicsUnit.Display
-                                              e.Graphics.ScaleTransform(100.0F / 96, 100.0F / 96)
-                                              DrawPage(e.Graphics, d, L, pages(i), Nothing)
+                                              e.Graphics.PageUnit = GraphicsUnit.Point
+                                              e.Graphics.ScaleTransform(0.75F, 0.75F)
+                                              DrawPage(e.Graphics, d, L, pages(i), Nothing, New Size(CInt(e.PageBounds.Width * 0.96), CInt(e.PageBounds.Height * 0.96)))
                                               i += 1
                                               e.HasMorePages = i < pages.Count
                                           End Sub
