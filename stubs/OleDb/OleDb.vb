@@ -48,7 +48,7 @@ Namespace Global.System.Data.OleDb
         Private Shared Function V(ByVal b As DbConnectionStringBuilder, ByVal key As String) As String
             Dim o As Object = ""
             b.TryGetValue(key, o)
-            Dim s As String = CStr(o)
+            Dim s As String = If(CStr(o), "")
             If s.IndexOfAny(";{}".ToCharArray()) >= 0 Then s = "{" & s.Replace("}", "}}") & "}"
             Return s
         End Function
