@@ -49,6 +49,7 @@ Public Class w_add_siborikomi
         Dim ls_joken_4 As String
         Dim ll_row As Integer
 
+        dw_1.AcceptText() ' a value still being typed when 検索 is clicked counts too
         ll_row = dw_1.CurrentRow
 
         '********************************
@@ -138,6 +139,7 @@ Public Class w_add_siborikomi
         ' 商品区分
         '********************************
         Try
+            If dw_1.IsItemNull(ll_row, "syohin") Then Exit Try ' no product chosen: no condition
             ls_syohin = dw_1.GetItemString(ll_row, "syohin")
             ls_sql = " SELECT v_syohin_detail.irai_id FROM m_syohin, v_syohin_detail " & _
                      " WHERE ( v_syohin_detail.syohin_id = m_syohin.id ) and " & _

@@ -133,7 +133,7 @@ Partial Public Class w_main
 
     End Sub
 
-    Private Sub cb_irai_modify_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cb_irai_modify_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_1.ButtonClicked
         Dim lw_irai As w_master_irainusi
 
         ' 行がない場合はエラー
@@ -983,6 +983,23 @@ Partial Public Class w_main
     ''' </summary>
     Public Sub dw3retrieve()
         dw_3.Retrieve(irai_id)
+    End Sub
+
+    ''' <summary>
+    ''' クリック・右クリックした行を現在行にする（見出しや行のない所では何もしない）
+    ''' </summary>
+    Private Sub dw_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_1.Click, dw_1.MouseDown, dw_2.Click, dw_2.DoubleClick, dw_2.MouseDown
+        Dim ldw As Sybase.DataWindow.DataWindowControl = CType(sender, Sybase.DataWindow.DataWindowControl)
+        If ldw.ObjectUnderMouse.RowNumber > 0 Then ldw.SetRow(ldw.ObjectUnderMouse.RowNumber)
+    End Sub
+
+    ''' <summary>
+    ''' 届け先の行のボタンで、その届け先の商品１（b_syohin1）・商品２（b_syohin2）を選ぶ
+    ''' </summary>
+    Private Sub dw_2_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs) Handles dw_2.ButtonClicked
+        If e.RowNumber < 1 Then Exit Sub
+        dw_2.SetRow(e.RowNumber)
+        Call syohin_select(If(e.ButtonName = "b_syohin2", 3, 1))
     End Sub
 
 End Class

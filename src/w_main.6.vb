@@ -447,6 +447,16 @@ Partial Public Class w_main
 
     Private Sub cb_kiroku_syohin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_kiroku_syohin.Click
     End Sub
+    ' The row's buttons b_syohin1 / b_syohin2 choose that row's product 1 or 2.
+    Private Sub dw_3_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs) Handles dw_3.ButtonClicked
+        If e.RowNumber < 1 OrElse Not dw_3.AcceptText() Then Exit Sub
+        dw_3.SetRow(e.RowNumber)
+        syohin_select_kiroku(Strings.Right(e.ButtonName, 1))
+    End Sub
+    ' A click, double-click or press of either button makes the row under the pointer the current row.
+    Private Sub dw_3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_3.Click, dw_3.DoubleClick, dw_3.MouseDown
+        If dw_3.ObjectUnderMouse.RowNumber >= 1 Then dw_3.SetRow(dw_3.ObjectUnderMouse.RowNumber)
+    End Sub
     ''' <summary>
     ''' kbn picks the column set, "1" or "2". For example, quantity 3 at a unit price of 1200 stores
     ''' an amount of 3600. If AcceptText fails, the amount is left unchanged.

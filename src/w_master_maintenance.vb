@@ -269,7 +269,7 @@ Public Class w_master_maintenance
         End Select
     End Sub
 
-    Private Sub dw_1_ItemChanged(ByVal sender As Object, ByVal e As Sybase.DataWindow.ItemChangedEventArgs)
+    Private Sub dw_1_ItemChanged(ByVal sender As Object, ByVal e As Sybase.DataWindow.ItemChangedEventArgs) Handles dw_1.ItemChanged
         Dim ll_row As Long
         Dim li_mbb As System.Windows.Forms.DialogResult
         Dim ls_jpn_colname As String
@@ -310,7 +310,7 @@ Public Class w_master_maintenance
 
     End Sub
 
-    Private Sub dw_1_ItemError(ByVal sender As Object, ByVal e As Sybase.DataWindow.ItemErrorEventArgs)
+    Private Sub dw_1_ItemError(ByVal sender As Object, ByVal e As Sybase.DataWindow.ItemErrorEventArgs) Handles dw_1.ItemError
         Dim ls_col_name As String
         Dim ls_col_data_type As String
 

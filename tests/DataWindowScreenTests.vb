@@ -14,6 +14,7 @@ Public Class DataWindowScreenTests
         IO.File.WriteAllText(IO.Path.Combine(d, "d_s_edit.xml"), "<dw presentation=""grid""><column name=""name"" coltype=""char(10)"" header=""名前""/>" &
             "<column name=""qty"" coltype=""long""/><column name=""kbn"" coltype=""char(1)"" edit=""dddw"" dddw=""d_s_kbn"" data=""k"" display=""n""/></dw>")
         IO.File.WriteAllText(IO.Path.Combine(d, "d_s_kbn.xml"), "<dw><column name=""k"" coltype=""char(1)""/><column name=""n"" coltype=""char(10)""/></dw>")
+        IO.File.WriteAllText(IO.Path.Combine(d, "d_s_grp.xml"), "<dw presentation=""report"" rowsperpage=""3""><column name=""g"" coltype=""long""/><group by=""g"" newpage=""yes""/></dw>")
     End Sub
 
     <Fact>
@@ -26,6 +27,7 @@ Public Class DataWindowScreenTests
         AddHandler dw.ItemChanged, Sub(s, e)
                                        seen.Add(e.ColumnName & "=" & e.Data)
                                        If e.Data = "bad" Then e.Action = ItemChangedAction.Reject
+                                       If e.ColumnName = "qty" AndAlso dw.AcceptText() Then seen.Add("stored " & dw.GetItemString(1, "qty"))
                                    End Sub
         AddHandler dw.ItemError, Sub(s, e)
                                      seen.Add("error " & e.Data)
@@ -52,8 +54,15 @@ Public Class DataWindowScreenTests
         cb.Text = "特別"
         Assert.True(dw.AcceptText())
         Assert.Equal("2", dw.GetItemString(1, "kbn"))
-        Assert.Equal({"name=bad", "name=new", "error 1x", "qty=7", "kbn=2"}, seen)
+        Assert.Equal({"name=bad", "name=new", "error 1x", "qty=7", "stored 7", "kbn=2"}, seen)
         f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub A_group_with_newpage_starts_a_page()
+        Dim ds As New DataStore("screen.pbl", "d_s_grp")
+        ds.ImportString("1" & vbLf & "1" & vbLf & "1" & vbLf & "1" & vbLf & "2")
+        Assert.Equal({"1", "2", "3", "3"}, {ds.Describe("Evaluate('page()', 3)"), ds.Describe("Evaluate('page()', 4)"), ds.Describe("Evaluate('page()', 5)"), ds.Describe("Evaluate('pagecount()', 1)")})
     End Sub
 
     <Fact>

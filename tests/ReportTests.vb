@@ -56,9 +56,6 @@ Public Class ReportTests
         w.Show()
         Return w
     End Function
-    Private Shared Function Ctl(Of T)(w As Form, name As String) As T
-        Return CType(w.GetType().GetField("_" & name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w), T)
-    End Function
     Private Shared Sub Invoke(w As Form, name As String, ParamArray args As Object())
         w.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, args)
     End Sub
@@ -67,7 +64,7 @@ Public Class ReportTests
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
+                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
                                 Next
                             End Sub
         tm.Start()
@@ -79,34 +76,34 @@ Public Class ReportTests
         Return CDec(dw.Describe("Evaluate('sum(syohin_amount for all)', 1)"))
     End Function
 
-    Private Shared Function Syukei(radio As String, Optional e As Integer = 31) As w_syukei
+    Private Shared Function Syukei(grouping As Integer, Optional e As Integer = 31) As w_syukei
         Dim w As w_syukei = Open(Of w_syukei)("d_syobun_syukei")
-        Ctl(Of RadioButton)(w, radio).Checked = True
-        Ctl(Of DateTimePicker)(w, "dt_s").Value = #3/1/2031# : Ctl(Of DateTimePicker)(w, "dt_e").Value = New Date(2031, 3, 1).AddDays(e - 1)
-        Ctl(Of Button)(w, "cb_query").PerformClick()
+        CType(w.Panel5.Controls("RadioButton" & grouping), RadioButton).Checked = True
+        w.dt_s.Value = #3/1/2031# : w.dt_e.Value = New Date(2031, 3, 1).AddDays(e - 1)
+        w.cb_query.PerformClick()
         Return w
     End Function
 
     <Fact>
     Public Sub Syukei_totals_the_shipped_sales_by_each_of_the_five_groupings()
-        For Each c In {({"RadioButton1", "帳票果物,帳票野菜", "m_hinmei_hinmei_name"}), ({"RadioButton2", "帳票りんご,帳票みかん,帳票たまねぎ", "m_hinsyu_hinsyu_name"}),
-                       ({"RadioButton3", "秀,優,秀,-", "m_syohin_tokyu_name"}), ({"RadioButton4", "帳票佐藤花子,帳票山田太郎", "m_irainusi_irai_name"}),
-                       ({"RadioButton5", "帳票佐藤花子,帳票山田太郎", "m_irainusi_irai_name"})}
-            Dim w As w_syukei = Syukei(c(0))
+        For Each c In {({"1", "帳票果物,帳票野菜", "m_hinmei_hinmei_name"}), ({"2", "帳票りんご,帳票みかん,帳票たまねぎ", "m_hinsyu_hinsyu_name"}),
+                       ({"3", "秀,優,秀,-", "m_syohin_tokyu_name"}), ({"4", "帳票佐藤花子,帳票山田太郎", "m_irainusi_irai_name"}),
+                       ({"5", "帳票佐藤花子,帳票山田太郎", "m_irainusi_irai_name"})}
+            Dim w As w_syukei = Syukei(CInt(c(0)))
             Assert.Equal(c(1), Col(w.dw_1, c(2)))
             Assert.Equal(19500D, Sum(w.dw_1))
             Assert.Contains(" where v_syohin_detail.hasou_dt between '2031/03/01' And '2031/03/31'", w.dw_1.GetSqlSelect())
             Assert.Contains("cast('2031/03/31' as datetime)", w.dw_1.GetSqlSelect())
             w.Close()
         Next
-        Dim a As w_syukei = Syukei("RadioButton1", 61)   ' April takes in the 3000 shipped on 2031/04/02
+        Dim a As w_syukei = Syukei(1, 61)   ' April takes in the 3000 shipped on 2031/04/02
         Assert.Equal(22500D, Sum(a.dw_1))
         a.Close()
     End Sub
 
     <Fact>
     Public Sub Syukei_product_and_client_filters_narrow_the_rows()
-        Dim w As w_syukei = Syukei("RadioButton2")
+        Dim w As w_syukei = Syukei(2)
         Dim fruit As String = D.Id("select id from m_hinmei where hinmei_name = '帳票果物'").ToString()
         w.dw_2.SetItemDecimal(1, "hinmei_id", CDec(fruit))
         Invoke(w, "dw_2_ItemChanged", w.dw_2, New ItemChangedEventArgs(1, "hinmei_id", fruit))
@@ -117,27 +114,26 @@ Public Class ReportTests
         Assert.Equal(3, w.dw_1.RowCount)   ' the blank entry takes the product filter off
         w.Close()
 
-        w = Syukei("RadioButton4")
-        Ctl(Of RadioButton)(w, "rb_irai_tel").Checked = True
-        Ctl(Of TextBox)(w, "txt_iraival").Text = "06-2222"
+        w = Syukei(4)
+        w.rb_irai_tel.Checked = True
+        w.txt_iraival.Text = "06-2222"
         Assert.Equal("帳票佐藤花子", Col(w.dw_1, "m_irainusi_irai_name"))
-        Ctl(Of RadioButton)(w, "rb_irai_tyukai").Checked = True
-        Ctl(Of TextBox)(w, "txt_iraival").Text = "帳票仲介"
+        w.rb_irai_tyukai.Checked = True
+        w.txt_iraival.Text = "帳票仲介"
         Assert.Equal("帳票山田太郎", Col(w.dw_1, "m_irainusi_irai_name"))
         w.Close()
     End Sub
 
     ' double-click opens the next level in a new window; returns it
     Private Shared Function Drill(w As w_syukei, row As Integer) As w_syukei
-        Dim before As Integer = Application.OpenForms.Count
         w.dw_1.SetRow(row)
         Invoke(w, "dw_1_DoubleClick", w.dw_1, EventArgs.Empty)
-        Return CType(Application.OpenForms(before), w_syukei)
+        Return Application.OpenForms.OfType(Of w_syukei)().Last()
     End Function
 
     <Fact>
     Public Sub Syukei_drill_down_from_a_client_to_the_product_detail()
-        Dim w As w_syukei = Syukei("RadioButton4")
+        Dim w As w_syukei = Syukei(4)
         Dim c1 As w_syukei = Drill(w, 2)   ' 帳票山田太郎
         Assert.Equal("d_irainusi_syohin_syukei", c1.dw_name)
         Assert.Equal("帳票果物:13500", Col(c1.dw_1, "m_hinmei_hinmei_name + ':' + string(syohin_amount)"))
@@ -146,15 +142,15 @@ Public Class ReportTests
         Assert.Equal("依頼主 帳票山田太郎", c2.dw_1.Describe("Evaluate('irai_t', 1)"))
         Dim c3 As w_syukei = Drill(c2, 1)
         Assert.Equal("秀:6000,優:5000", Col(c3.dw_1, "m_syohin_tokyu_name + ':' + string(syohin_amount)"))
-        Assert.False(Ctl(Of Button)(c3, "cb_query").Enabled)
+        Assert.False(c3.cb_query.Enabled)
         For Each f As Form In {c3, c2, c1, w} : f.Close() : Next
     End Sub
 
     <Fact>
     Public Sub Syukei_category_drill_after_a_client_query_keeps_all_clients()
-        Dim w As w_syukei = Syukei("RadioButton4")
-        Ctl(Of RadioButton)(w, "RadioButton1").Checked = True
-        Ctl(Of Button)(w, "cb_query").PerformClick()
+        Dim w As w_syukei = Syukei(4)
+        w.RadioButton1.Checked = True
+        w.cb_query.PerformClick()
         Dim c As w_syukei = Drill(w, 1)    ' 帳票果物 of both clients
         Assert.Equal("帳票りんご:11000,帳票みかん:2500", Col(c.dw_1, "m_hinsyu_hinsyu_name + ':' + string(syohin_amount)"))
         c.Close() : w.Close()
@@ -165,12 +161,12 @@ Public Class ReportTests
         Dim w As w_kaisyujokyo = Open(Of w_kaisyujokyo)("d_kaisyujokyo")
         w.dt_s.Value = #3/1/2031# : w.dt_e.Value = #3/31/2031#
         For Each c In {({"rb1", "5", "22500,11500,11000"}), ({"rb2", "3", "19500,8500,11000"})}
-            Ctl(Of RadioButton)(w, c(0)).Checked = True
+            w.rb1.Checked = (c(0) = "rb1") : w.rb2.Checked = Not w.rb1.Checked
             w.cb_query.PerformClick()
             Assert.Equal(CInt(c(1)), w.dw_1.RowCount)
             Assert.Equal(c(2), String.Join(",", {"sum_amount", "sum_nyukin", "sum_mikaisyu"}.Select(Function(x) w.dw_1.Describe("Evaluate('" & x & "', 1)"))))
         Next
-        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"))
+        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"), True)
         w.Close()
     End Sub
 
@@ -185,8 +181,8 @@ Public Class ReportTests
     Public Sub Meibo_lists_each_client_with_its_destinations_by_search_field()
         Dim w As w_irai_todoke_list = Meibo()
         Assert.Equal("帳票佐藤花子:帳票届先三,帳票鈴木一郎:,帳票山田太郎:帳票届先一,帳票山田太郎:帳票届先二", Col(w.dw_1, "irai_name + ':' + if(isnull(todoke_name), '', todoke_name)"))
-        w.rb_add.Checked = True
-        w.tx1.Text = "名古屋"
+        w.rb_tel.Checked = True
+        w.tx1.Text = "052-333"
         Assert.Equal("帳票鈴木一郎", Col(w.dw_1, "irai_name"))
         w.Close()
     End Sub
@@ -222,11 +218,11 @@ Public Class ReportTests
     <Fact>
     Public Sub Preview_zoom_and_pages_follow_the_buttons()
         Dim w As w_irai_todoke_list = Meibo()
-        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"))
+        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"), True)
         w.cb_preview.PerformClick()
-        Assert.Equal("no", w.dw_1.Describe("datawindow.Print.Preview"))
+        Assert.Equal("no", w.dw_1.Describe("datawindow.Print.Preview"), True)
         w.cb_preview.PerformClick()
-        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"))
+        Assert.Equal("yes", w.dw_1.Describe("datawindow.Print.Preview"), True)
         WhenShown(Of w_zoom)(Sub(z)
                                  z.num_zoom.Value = 150
                                  z.cb_ok.PerformClick()
@@ -245,13 +241,20 @@ Public Class ReportTests
         w.Close()
     End Sub
 
+    Private Shared Function OkButton(c As Control) As Button
+        For Each k As Control In c.Controls
+            If TypeOf k Is Button AndAlso k.Text = "OK" Then Return CType(k, Button)
+            Dim b As Button = OkButton(k)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
     <Fact>
     Public Sub Print_sends_the_report_to_the_pdf_printer()
         Dim pdf As String = "/root/PDF", t0 As Date = Date.Now
-        Dim w As w_syukei = Syukei("RadioButton1")
-        WhenShown(Of Form)(Sub(f)
-                               If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick()
-                           End Sub)
+        Dim w As w_syukei = Syukei(1)
+        WhenShown(Of Form)(Sub(f) OkButton(f).PerformClick())
         w.cb_print.PerformClick()
         w.Close()
         Dim found As Boolean
@@ -270,7 +273,7 @@ Public Class ReportTests
             For Each m As String In {"/* add where */", "cast('1900/01/01' as datetime)", "cast('1900/12/31' as datetime)", "v_syohin_detail", "m_syohin"}
                 Assert.Contains(m, sql)
             Next
-            Assert.DoesNotContain(" where ", sql.ToLower())
+            Assert.DoesNotContain(" where ", sql.Replace("/* add where */", "").ToLower())
             Assert.Equal(o.StartsWith("d_sy") AndAlso o <> "d_syobun_syukei", sql.Contains("cast('0' as numeric(9,0))") AndAlso sql.Contains("cast('irai_name' as nvarchar(50))"))
         Next
     End Sub

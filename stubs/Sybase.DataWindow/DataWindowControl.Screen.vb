@@ -127,7 +127,7 @@ Namespace Sybase.DataWindow
                     _combo.Items.Clear()
                     _combo.Items.AddRange(_list.Select(Function(p) CObj(p.Key)).ToArray())
                     _combo.DropDownStyle = If(st = "ddlb", ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
-                    Dim i As Integer = _list.FindIndex(Function(p) DwData.Cmp(DwData.Conv(o, p.Value), v) = 0)
+                    Dim i As Integer = _list.FindIndex(Function(p) If(DwData.Cmp(DwData.Conv(o, p.Value), v), 1) = 0)
                     _combo.SelectedIndex = i
                     If i < 0 AndAlso st = "dddw" Then _combo.Text = DwData.FormatValue(v, Nothing)
                 ElseIf st <> "checkbox" Then
@@ -222,7 +222,7 @@ Namespace Sybase.DataWindow
         Private Sub ToggleCheck()
             Dim o As DwObj = EdObj()
             If Not CanEdit(o) OrElse o.Attr("edit", "") <> "checkbox" OrElse _edRow < 1 Then Return
-            Dim onv As String = o.Attr("on", "1"), isOn As Boolean = DwData.Cmp(Dw.ColValue(_edRow, o.Index), DwData.Conv(o, onv)) = 0
+            Dim onv As String = o.Attr("on", "1"), isOn As Boolean = If(DwData.Cmp(Dw.ColValue(_edRow, o.Index), DwData.Conv(o, onv)), 1) = 0
             ApplyEditText(_edRow, o.Name, If(isOn, o.Attr("off", "0"), onv))
             Invalidate()
         End Sub
@@ -352,7 +352,7 @@ Namespace Sybase.DataWindow
             Dim a As Integer = CInt(action)
             If Preview Then
                 _page = Math.Max(1, Math.Min(Dw.PageCount(), If(a = 1324, 1, If(a = 1326, Dw.PageCount(), _page + If(a = 1318, 1, If(a = 1319, -1, 0))))))
-                _vs.Value = 0 : Dw.TopRow = (_page - 1) * Dw.PageRows() + 1
+                _vs.Value = 0 : Dw.TopRow = Dw.PageFirst(_page)
             Else
                 UpdateScrollBars()
                 SetScroll(_vs, If(a = 1324, 0, If(a = 1326, Integer.MaxValue, _vs.Value + If(a = 1318, 1, If(a = 1319, -1, 0)) * _vs.LargeChange)))
@@ -474,7 +474,7 @@ Namespace Sybase.DataWindow
                     g.DrawLine(Pens.Black, v.X + If(cm Mod 5 = 0, 4, 10), pr.Y + p, v.X + 16, pr.Y + p)
                 Next
             End If
-            Dw.TopRow = (_page - 1) * Dw.PageRows() + 1
+            Dw.TopRow = Dw.PageFirst(_page)
         End Sub
 
         Private Sub PrintHook(showCancelDialog As Boolean)

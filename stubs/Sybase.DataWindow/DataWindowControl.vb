@@ -19,6 +19,7 @@ Namespace Sybase.DataWindow
         Friend MouseRow As Integer
         Friend EnsureVisible As Boolean   ' ScrollToRow asked to bring the current row into view
         Private ReadOnly _edit As New EditControl
+        Private _pend As Object()   ' {row, column, value} while ItemChanged is raised
 
         Public Sub New()
             AddHandler Dw.Changed, AddressOf Invalidate
@@ -146,6 +147,8 @@ Namespace Sybase.DataWindow
             Return Dw.ImportString(data)
         End Function
         Public Function AcceptText() As Boolean
+            ' inside ItemChanged: store the value being changed, raise nothing again
+            If _pend IsNot Nothing Then Dw.SetValue(CInt(_pend(0)), CType(_pend(1), DwObj), _pend(2)) : _pend = Nothing : Return True
             Dim ok As Boolean = True
             AcceptTextHook(ok)
             Return ok
@@ -268,9 +271,14 @@ Namespace Sybase.DataWindow
             End Try
             Dim old As Object = Dw.ColValue(row, o.Index)
             If If(old Is Nothing OrElse v Is Nothing, old Is v, DwData.Cmp(old, v) = 0) Then Return 0
-            Dim ce As New ItemChangedEventArgs(row, o.Name, text)
-            RaiseEvent ItemChanged(Me, ce)
-            If CInt(ce.Action) <> 0 Then Return CInt(ce.Action)
+            Dim ce As New ItemChangedEventArgs(row, o.Name, text), prev As Object() = _pend, stored As Boolean
+            _pend = {row, o, v}
+            Try
+                RaiseEvent ItemChanged(Me, ce)
+            Finally
+                stored = _pend Is Nothing : _pend = prev
+            End Try
+            If CInt(ce.Action) <> 0 OrElse stored Then Return CInt(ce.Action)
             Dw.SetValue(row, o, v)
             Return 0
         End Function

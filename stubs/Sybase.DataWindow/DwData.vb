@@ -29,6 +29,10 @@ Namespace Sybase.DataWindow
         Private ReadOnly _sharers As New List(Of DwData)
         Friend Event Changed()           ' data or definition changed (repaint)
         Friend Event RowChanged()        ' current row changed
+        Private _ver As Integer          ' counts Changed (page cache)
+        Public Sub New()
+            AddHandler Changed, Sub() _ver += 1
+        End Sub
 
         Public Property DataWindowObject As String
             Get
@@ -291,15 +295,20 @@ Namespace Sybase.DataWindow
             Dim v As Object = Value(row, column)
             Return If(TypeOf v Is Date, FormatValue(v, Nothing), ToStr(v))
         End Function
+        ' a null item has no number or date: the callers guard with IsItemNull or catch this
+        Private Function NotNull(row As Integer, column As String) As Object
+            Dim v As Object = Value(row, column)
+            If v Is Nothing Then Throw New InvalidCastException(column & " is null in row " & row & " of " & _obj)
+            Return v
+        End Function
         Public Function GetItemDecimal(row As Integer, column As String) As Decimal
-            Return ToDec(Value(row, column))
+            Return ToDec(NotNull(row, column))
         End Function
         Public Function GetItemDouble(row As Integer, column As String) As Double
-            Return CDbl(ToDec(Value(row, column)))
+            Return CDbl(ToDec(NotNull(row, column)))
         End Function
         Public Function GetItemDateTime(row As Integer, column As String) As Date
-            Dim v As Object = Value(row, column)
-            Return If(v Is Nothing, Nothing, ToDate(v))
+            Return ToDate(NotNull(row, column))
         End Function
         Public Function IsItemNull(row As Integer, column As String) As Boolean
             Return Value(row, column) Is Nothing
@@ -513,11 +522,30 @@ Namespace Sybase.DataWindow
             If n <= 0 AndAlso Def IsNot Nothing AndAlso Def.Prop("DataWindow.presentation") = "label" Then n = CInt(Val(Def.Prop("DataWindow.label.across", "1"))) * CInt(Val(Def.Prop("DataWindow.label.down", "1")))
             Return If(n > 0, n, 40)
         End Function
+        ' first row of each page: PageRows() rows a page, and a new page where a group with newpage="yes" (or one outside it) breaks
+        Private _pages As List(Of Integer), _pagesFor As Object()
+        Friend Function PageStarts() As List(Of Integer)
+            Dim key As Object() = {B, RowCount, PageRows(), _ver}
+            If _pages IsNot Nothing AndAlso key.SequenceEqual(_pagesFor) Then Return _pages
+            Dim l As New List(Of Integer) From {1}, np As Integer = If(Def Is Nothing, 0, Def.Groups.FindLastIndex(Function(g) g.Flag("newpage")) + 1)
+            For r As Integer = 2 To RowCount
+                If r - l(l.Count - 1) >= PageRows() OrElse (np > 0 AndAlso Not SameGroup(np, r - 1, r)) Then l.Add(r)
+            Next
+            _pages = l : _pagesFor = key
+            Return l
+        End Function
         Friend Function Page(row As Integer) As Integer
-            Return Math.Max(0, row - 1) \ PageRows() + 1
+            Dim i As Integer = PageStarts().BinarySearch(Math.Max(1, row))
+            Return If(i >= 0, i + 1, Not i)
         End Function
         Friend Function PageCount() As Integer
-            Return Math.Max(1, Page(RowCount))
+            Return PageStarts().Count
+        End Function
+        Friend Function PageFirst(p As Integer) As Integer
+            Return PageStarts()(Math.Max(1, Math.Min(p, PageCount())) - 1)
+        End Function
+        Friend Function PageLast(p As Integer) As Integer
+            Return If(p >= PageCount(), RowCount, PageFirst(p + 1) - 1)
         End Function
 
         ' ---- properties
@@ -568,8 +596,8 @@ Namespace Sybase.DataWindow
             If e.ToLower().StartsWith("datawindow.") Then
                 Select Case e.ToLower()
                     Case "datawindow.column.count" : Return Def.Cols.Count.ToString()
-                    Case "datawindow.lastrowonpage" : Return Math.Min(RowCount, Page(TopRow) * PageRows()).ToString()
-                    Case "datawindow.firstrowonpage" : Return Math.Min(RowCount, (Page(TopRow) - 1) * PageRows() + 1).ToString()
+                    Case "datawindow.lastrowonpage" : Return PageLast(Page(TopRow)).ToString()
+                    Case "datawindow.firstrowonpage" : Return Math.Min(RowCount, PageFirst(Page(TopRow))).ToString()
                     Case "datawindow.table.select" : Return GetSqlSelect()
                 End Select
                 Dim v As String = Nothing
@@ -613,7 +641,7 @@ Namespace Sybase.DataWindow
         End Function
 
         Public Function GetSqlSelect() As String
-            Return If(SqlText, If(Def Is Nothing, "", Def.Sql))
+            Return If(Def Is Nothing, "", If(SqlText, Def.Sql))
         End Function
         Public Sub SetSqlSelect(sql As String)
             If Def IsNot Nothing Then SqlText = sql

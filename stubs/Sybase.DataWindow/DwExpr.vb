@@ -226,7 +226,7 @@ Namespace Sybase.DataWindow
                         Dim lv As Integer = CInt(Val(n.Scope.Substring(5)))
                         r1 = GroupFirst(lv, row) : r2 = GroupLast(lv, row)
                     ElseIf n.Scope = "page" Then
-                        r1 = (Page(row) - 1) * PageRows() + 1 : r2 = Math.Min(RowCount, r1 + PageRows() - 1)
+                        r1 = PageFirst(Page(row)) : r2 = PageLast(Page(row))
                     End If
                     For r As Integer = r1 To r2
                         Dim v As Object = Ev(n.K(0), r)

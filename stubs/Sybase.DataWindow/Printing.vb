@@ -254,7 +254,7 @@ Namespace Sybase.DataWindow
                         Continue For
                     End If
                     If o IsNot Nothing AndAlso Not head AndAlso o.Attr("edit", "") = "checkbox" AndAlso row >= 1 AndAlso row <= d.RowCount Then
-                        Dim isOn As Boolean = DwData.Cmp(d.Value(row, o.Name), DwData.Conv(o, o.Attr("on", "1"))) = 0
+                        Dim isOn As Boolean = If(DwData.Cmp(d.Value(row, o.Name), DwData.Conv(o, o.Attr("on", "1"))), 1) = 0
                         ControlPaint.DrawCheckBox(g, r.X + 2, r.Y + (r.Height - 13) \ 2, 13, 13, If(isOn, ButtonState.Checked, ButtonState.Normal))
                     Else
                         If head AndAlso Grid Then g.FillRectangle(SystemBrushes.Control, r)
@@ -284,7 +284,7 @@ Namespace Sybase.DataWindow
         ' draws page p (1-based) at 96 dpi pixels with 0.4 inch margins, shrunk to fit
         Friend Sub DrawPage(g As Graphics, d As DwData, L As DwLayout, p As Integer, hits As List(Of DwHit), ps As Size)
             Dim m As Integer = 38, pr As Integer = d.PageRows()
-            Dim r1 As Integer = (p - 1) * pr + 1, r2 As Integer = Math.Min(d.RowCount, p * pr)
+            Dim r1 As Integer = d.PageFirst(p), r2 As Integer = d.PageLast(p)
             Dim st As Drawing2D.GraphicsState = g.Save()
             g.TranslateTransform(m, m)
             Dim aw As Single = ps.Width - 2 * m, ah As Single = ps.Height - 2 * m
