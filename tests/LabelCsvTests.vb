@@ -97,7 +97,7 @@ Public Class LabelCsvTests
         w.dw_1.SetItemString(2, "print_flg", "0")
         Dim v As w_label_preview = Preview(w, "997")
         Assert.Equal("d_list_customer_label", v.dw_1.DataWindowObject)
-        Assert.Equal("ラベル一郎,ラベル二郎", Q("select string_agg(customer_name || customer_name2 || keisyo, ',' order by seq) from w_customer").Replace("ラベル商店様", "").Replace("様", ""))
+        Assert.Equal("ラベル一郎/ラベル商店様,ラベル二郎/様", Q("select string_agg(customer_name || '/' || customer_name2 || keisyo, ',' order by seq) from w_customer"))
         Assert.Equal("〒100-0001,〒530-0001", Col(v.dw_1, "zip_t"))
         WhenShown(Of w_print_start)(Sub(f)
                                         f.rb4.Checked = True
@@ -106,7 +106,7 @@ Public Class LabelCsvTests
                                     End Sub)
         v.cb_print.PerformClick()
         Assert.Equal(",,,ラベル一郎  様,ラベル二郎  様", Col(v.dw_1, "name_t"))   ' three empty labels first
-        Dim words = Pdf("ラベル一郎")
+        Dim words = Pdf("〒100-0001")
         Dim a = words.First(Function(t) t.Item1.StartsWith("ラベル一郎")), b = words.First(Function(t) t.Item1.StartsWith("ラベル二郎"))
         Assert.InRange(a.Item2, 0.5, 1) : Assert.InRange(a.Item3, 1 / 6, 2 / 6)   ' 4th label: right, second row
         Assert.InRange(b.Item2, 0, 0.5) : Assert.InRange(b.Item3, 2 / 6, 3 / 6)   ' 5th: left, third row
@@ -123,7 +123,7 @@ Public Class LabelCsvTests
         Ok()
         v.cb_print.PerformClick()
         Assert.Equal(2, v.dw_1.RowCount)
-        Dim words = Pdf("ラベル届先B")
+        Dim words = Pdf("〒900-0001")
         Assert.InRange(words.First(Function(t) t.Item1.StartsWith("ラベル届先B")).Item2, 1 / 3, 2 / 3)   ' second of three across
     End Sub
 
@@ -135,7 +135,7 @@ Public Class LabelCsvTests
         w.dw_1.SetItemString(3, "print_flg", "1")   ' ラベル二郎
         WhenShown(Of w_dm_option)(Sub(f) f.cb_ok.PerformClick())
         Assert.Null(Preview(w, "52"))
-        Assert.Contains(Pdf("ラベル二郎"), Function(t) t.Item1.Contains("大阪府大阪市北区梅田"))
+        Assert.Contains(Pdf("06-7000-0002"), Function(t) t.Item1.Contains("大阪府大阪市北区梅田"))
     End Sub
 
     <Fact>
