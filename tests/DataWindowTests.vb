@@ -116,6 +116,7 @@ Public Class DataWindowTests
         ds.Retrieve("00001")
         Assert.Equal(16D, ds.GetItemDecimal(1, "total"))
         Assert.Equal("a:Ann", ds.GetItemString(1, "label"))
+        Assert.Equal("100-0001", ds.Describe("Evaluate(""'100-' + '0001'"", 1)"))
         Dim f = Function(expr As String)
                     ds.SetFilter(expr) : ds.Filter()
                     Return String.Join("", Enumerable.Range(1, ds.RowCount).Select(Function(i) ds.GetItemString(i, "cd_x").Trim()))

@@ -123,9 +123,7 @@ Namespace Sybase.DataWindow
             If o IsNot Nothing AndAlso _edRow >= 1 AndAlso _edRow <= RowCount Then
                 Dim v As Object = Dw.ColValue(_edRow, o.Index)
                 If st = "dddw" OrElse st = "ddlb" Then
-                    _list = DwLayout.ListOf(Dw, o)
-                    _combo.Items.Clear()
-                    _combo.Items.AddRange(_list.Select(Function(p) CObj(p.Key)).ToArray())
+                    FillList(o)
                     _combo.DropDownStyle = If(st = "ddlb", ComboBoxStyle.DropDownList, ComboBoxStyle.DropDown)
                     Dim i As Integer = _list.FindIndex(Function(p) If(DwData.Cmp(DwData.Conv(o, p.Value), v), 1) = 0)
                     _combo.SelectedIndex = i
@@ -137,6 +135,20 @@ Namespace Sybase.DataWindow
             End If
             _loading = False
             PlaceEditor()
+        End Sub
+        Private Sub FillList(o As DwObj)
+            _list = DwLayout.ListOf(Dw, o)
+            _combo.Items.Clear()
+            _combo.Items.AddRange(_list.Select(Function(p) CObj(p.Key)).ToArray())
+        End Sub
+        ' the form may have added rows to the child since the editor was loaded
+        Private Sub Combo_DropDown(sender As Object, e As EventArgs) Handles _combo.DropDown
+            If _list Is Nothing OrElse EdObj() Is Nothing OrElse _loading Then Return
+            Dim t As String = _combo.Text
+            _loading = True : FillList(EdObj())
+            _combo.SelectedIndex = _list.FindIndex(Function(p) p.Key = t)
+            If _combo.SelectedIndex < 0 AndAlso _combo.DropDownStyle = ComboBoxStyle.DropDown Then _combo.Text = t
+            _loading = False
         End Sub
         ' the data value of the open edit
         Private Function EditorValue() As String

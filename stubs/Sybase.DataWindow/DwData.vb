@@ -171,6 +171,7 @@ Namespace Sybase.DataWindow
         ' runs the SELECT with the retrieval arguments as ODBC parameters; returns the row count or -1
         Public Function Retrieve(ParamArray args As Object()) As Integer
             If Def Is Nothing OrElse Trans Is Nothing Then Return -1
+            If If(SqlText, Def.Sql).Trim() = "" Then Return 0 ' rows come from ImportString/InsertRow
             If args.Length = 1 AndAlso TypeOf args(0) Is Object() Then args = DirectCast(args(0), Object())
             Dim ps As New List(Of Object), data As List(Of Object())
             Try

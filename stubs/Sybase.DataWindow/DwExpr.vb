@@ -205,7 +205,7 @@ Namespace Sybase.DataWindow
                     End Select
             End Select
             If x Is Nothing OrElse y Is Nothing Then Return Nothing
-            If n.Op = "+" AndAlso (TypeOf x Is String OrElse TypeOf y Is String) AndAlso Not (IsNum(x) AndAlso IsNum(y)) Then Return ToStr(x) & ToStr(y)
+            If n.Op = "+" AndAlso (TypeOf x Is String OrElse TypeOf y Is String) AndAlso (TypeOf x Is String AndAlso TypeOf y Is String OrElse Not (IsNum(x) AndAlso IsNum(y))) Then Return ToStr(x) & ToStr(y)
             If n.Op = "+" AndAlso TypeOf x Is Date Then Return CDate(x).AddDays(CDbl(ToDec(y)))
             Dim p As Decimal = ToDec(x), q As Decimal = ToDec(y)
             Select Case n.Op

@@ -360,7 +360,9 @@ Namespace Sybase.DataWindow
                 AddHandler doc.PrintPage, Sub(s As Object, e As Drawing.Printing.PrintPageEventArgs)
                                               e.Graphics.PageUnit = GraphicsUnit.Point
                                               e.Graphics.ScaleTransform(0.75F, 0.75F)
-                                              DrawPage(e.Graphics, d, L, pages(i), Nothing, New Size(CInt(e.PageBounds.Width * 0.96), CInt(e.PageBounds.Height * 0.96)))
+                                              Dim pb As Size = e.PageBounds.Size ' Mono reports a landscape page unrotated
+                                              If e.PageSettings.Landscape AndAlso pb.Width < pb.Height Then pb = New Size(pb.Height, pb.Width)
+                                              DrawPage(e.Graphics, d, L, pages(i), Nothing, New Size(CInt(pb.Width * 0.96), CInt(pb.Height * 0.96)))
                                               i += 1
                                               e.HasMorePages = i < pages.Count
                                           End Sub
