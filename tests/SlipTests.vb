@@ -86,13 +86,13 @@ Public Class SlipTests
                             End Sub
         tm.Start() : Timers.Add(tm)
     End Sub
-    ' the text of the first PDF printed since the test began that holds want, pages split by form feeds ("" after ~15 s)
-    Private Function Pdf(want As String) As String
+    ' the text of the first PDF printed since the test began that holds all of want, pages split by form feeds ("" after ~15 s)
+    Private Function Pdf(ParamArray want() As String) As String
         For i As Integer = 1 To 30
             For Each f As String In IO.Directory.GetFiles("/root/PDF", "*.pdf").Where(Function(p) IO.File.GetLastWriteTime(p) >= t0.AddSeconds(-1))
                 Dim p As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                 Dim o As String = p.StandardOutput.ReadToEnd()
-                If o.Contains(want) Then Return o
+                If want.All(Function(x) o.Contains(x)) Then Return o
             Next
             Threading.Thread.Sleep(500)
         Next
@@ -145,7 +145,7 @@ Public Class SlipTests
                                          f.cb_ok.PerformClick()
                                      End Sub)
         w.cb_uke_print.PerformClick()
-        Assert.Contains("伝票テスト商店", Pdf("伝票一郎"))
+        Assert.NotEqual("", Pdf("伝票一郎", "依頼主屋号", "伝票テスト商店"))   ' the company's name as the sender's
         Assert.Equal("0", D.Q("select count(*) from buy where irai_id = " & D.IraiId & " and todoke_name = '伝票一郎'"))
     End Sub
 
@@ -211,8 +211,8 @@ Public Class SlipTests
                                       f.cb_ok.PerformClick()
                                   End Sub)
         l.cb_print.PerformClick()
-        Dim o As String = Pdf("伝票一郎")
-        For Each t As String In {"150-0001", "東京都渋谷区神宮前", "伝票テスト商店", Format(CLng(D.IraiId), "0000000")}
+        Dim o As String = Pdf("宛先ID", "伝票テスト商店")
+        For Each t As String In {"伝票一郎", "150-0001", "東京都渋谷区神宮前", Format(CLng(D.IraiId), "0000000")}
             Assert.Contains(t, o)
         Next
     End Sub

@@ -423,7 +423,8 @@ Namespace Sybase.DataWindow
         ' rows failing the filter go to the filter buffer; the rest keep their order
         Public Sub Filter()
             If Def Is Nothing Then Return
-            Dim all As List(Of DwRow) = B.Primary.Concat(B.Filtered).OrderBy(Function(r) r.Seq).ToList()
+            ' the current row stays current when it passes, else row 1 (w_main.set_irai_filter reads CurrentRow as row 1)
+            Dim all As List(Of DwRow) = B.Primary.Concat(B.Filtered).OrderBy(Function(r) r.Seq).ToList(), cr As DwRow = If(Cur >= 1 AndAlso Cur <= B.Primary.Count, B.Primary(Cur - 1), Nothing)
             B.Primary.Clear() : B.Filtered.Clear()
             B.Primary.AddRange(all)
             Try
@@ -437,7 +438,7 @@ Namespace Sybase.DataWindow
             Catch ex As ArgumentException
                 Console.Error.WriteLine("DataWindow " & _obj & " filter: " & ex.Message)
             End Try
-            Dim c As Integer = Cur : Cur = -1 : SetCurrent(c) : RaiseEvent Changed()
+            Cur = -1 : SetCurrent(Math.Max(1, B.Primary.IndexOf(cr) + 1)) : RaiseEvent Changed()
         End Sub
         Public Sub SetSort(expression As String)
             SortExpr = If(expression, "")
