@@ -24,8 +24,7 @@ Public Class AddressTests
         End If
         opened = theConnection.State <> ConnectionState.Open
         If opened Then theConnection.ConnectionString = getConnStr() : theConnection.Open()
-        db = New OdbcConnection("Driver={PostgreSQL Unicode};Server=" & getoleserver() & ";Port=5432;Database=" & getoledbname() &
-                                ";Uid=" & getoleuser() & ";Pwd=" & getolepass() & ";")
+        db = TestDb.Odbc()
         db.Open()
         Q("CREATE TEMP TABLE zip_keep AS SELECT * FROM m_zip")
         Q("TRUNCATE m_zip")

@@ -12,14 +12,8 @@ Public Class ClientData
     Friend ReadOnly Db As OdbcConnection
     Friend Hinmei, Hinsyu, Syohin As Long
     Public Sub New()
-        Dim s = Configuration.ConfigurationManager.AppSettings
-        If Not SQLCA.IsConnected Then
-            SQLCA.ServerName = s("tsn.ServerName") : SQLCA.Database = s("tsn.Database") : SQLCA.UserId = s("tsn.UserId")
-            SQLCA.Password = s("tsn.Password") : SQLCA.AutoCommit = False : SQLCA.Connect()
-        End If
-        If theConnection.State <> ConnectionState.Open Then theConnection.ConnectionString = getConnStr() : theConnection.Open()
-        Db = New OdbcConnection("Driver={" & s("odbc.Driver") & "};Server=" & s("tsn.ServerName") & ";Port=5432;Database=" &
-                                s("tsn.Database") & ";Uid=" & s("tsn.UserId") & ";Pwd=" & s("tsn.Password") & ";")
+        TestDb.Connect()
+        Db = TestDb.Odbc()
         Db.Open()
         Clear()
         Q("insert into m_irainusi (irai_name, irai_kana, irai_tel, irai_add1, tyukaisya, memo) values ('名簿一郎', 'メイボイチロウ', '099-9001', '名簿県一郎市', '名簿仲介一', '名簿メモ一')," &

@@ -13,9 +13,7 @@ Public Class ConversionTests
         Dim sql As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "v3.sql")
         Process.Start(New ProcessStartInfo("sqlite3", """" & file & """ "".read " & sql & """") With {.UseShellExecute = False}).WaitForExit()
 
-        Dim a = ConfigurationManager.AppSettings
-        Using cn As New OdbcConnection("Driver={PostgreSQL Unicode};Server=" & a("tsn.ServerName") & ";Port=5432;Database=" & a("tsn.Database") & _
-                                       ";Uid=" & a("tsn.UserId") & ";Pwd=" & a("tsn.Password") & ";")
+        Using cn As OdbcConnection = TestDb.Odbc()
             cn.Open()
             Dim lastIrai As Object = Query(cn, "SELECT COALESCE(MAX(id), 0) FROM m_irainusi")(0)
             Dim lastHinmei As Object = Query(cn, "SELECT COALESCE(MAX(id), 0) FROM m_hinmei")(0)

@@ -13,14 +13,8 @@ Public Class MasterData
     Implements IDisposable
     Friend ReadOnly Db As OdbcConnection
     Public Sub New()
-        Dim s = Configuration.ConfigurationManager.AppSettings
-        If Not SQLCA.IsConnected Then
-            SQLCA.ServerName = s("tsn.ServerName") : SQLCA.Database = s("tsn.Database") : SQLCA.UserId = s("tsn.UserId")
-            SQLCA.Password = s("tsn.Password") : SQLCA.AutoCommit = False : SQLCA.Connect()
-        End If
-        If theConnection.State <> ConnectionState.Open Then theConnection.ConnectionString = getConnStr() : theConnection.Open()
-        Db = New OdbcConnection("Driver={" & s("odbc.Driver") & "};Server=" & s("tsn.ServerName") & ";Port=5432;Database=" &
-                                s("tsn.Database") & ";Uid=" & s("tsn.UserId") & ";Pwd=" & s("tsn.Password") & ";")
+        TestDb.Connect()
+        Db = TestDb.Odbc()
         Db.Open()
         Q("create temp table k_company as select * from m_company; create temp table k_option as select * from m_option;" &
           "create temp table k_dentype as select * from m_dentype")

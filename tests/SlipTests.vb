@@ -10,14 +10,8 @@ Public Class SlipData
     Implements IDisposable
     Friend ReadOnly Db As OdbcConnection, IraiId As String, Restore As String
     Public Sub New()
-        Dim s = Configuration.ConfigurationManager.AppSettings
-        If Not SQLCA.IsConnected Then
-            SQLCA.ServerName = s("tsn.ServerName") : SQLCA.Database = s("tsn.Database") : SQLCA.UserId = s("tsn.UserId")
-            SQLCA.Password = s("tsn.Password") : SQLCA.AutoCommit = False : SQLCA.Connect()
-        End If
-        If theConnection.State <> ConnectionState.Open Then theConnection.ConnectionString = getConnStr() : theConnection.Open()
-        Db = New OdbcConnection("Driver={" & s("odbc.Driver") & "};Server=" & s("tsn.ServerName") & ";Port=5432;Database=" &
-                                s("tsn.Database") & ";Uid=" & s("tsn.UserId") & ";Pwd=" & s("tsn.Password") & ";")
+        TestDb.Connect()
+        Db = TestDb.Odbc()
         Db.Open()
         Clear()
         Restore = Q("select string_agg(format('update m_dentype set papersizeno = %s, prtname = %L, default_printer = %L, left_margin = %s, top_margin = %s where dentype = %L;', " &

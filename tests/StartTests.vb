@@ -11,6 +11,9 @@ Public Class StartTests
 
     <Fact>
     Public Sub Main_opens_the_mdi_window_with_the_menu_inside()
+        ' As at a fresh start: other tests may have left the shared connections open.
+        If takuhai_f.Global.theConnection.State = ConnectionState.Open Then takuhai_f.Global.theConnection.Close()
+        If takuhai_f.Global.SQLCA.IsConnected Then takuhai_f.Global.SQLCA.Disconnect()
         Dim seen As New List(Of String)
         Dim connected As Boolean
         Dim t As New Timer With {.Interval = 3000}
@@ -20,7 +23,7 @@ Public Class StartTests
                                For Each f As Form In Application.OpenForms
                                    seen.Add(f.GetType().Name & If(f.MdiParent Is Nothing, "", "<" & f.MdiParent.GetType().Name))
                                Next
-                               Application.OpenForms(0).Close()
+                               Application.OpenForms.OfType(Of takuhai_f.frm_mdi)().First().Close()
                            End Sub
         t.Start()
         takuhai_f.Global.Main()

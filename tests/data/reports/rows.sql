@@ -1,6 +1,6 @@
 -- ReportTests: products, clients, destinations and history rows of March 2031 (names start with 帳票; removed by the last lines' twin in the test)
 insert into m_hinmei (hinmei_name) values ('帳票果物'), ('帳票野菜');
-insert into m_hinsyu (hinmei_id, hinsyu_name) select id, n from m_hinmei, (values ('帳票果物', '帳票りんご'), ('帳票果物', '帳票みかん'), ('帳票野菜', '帳票たまねぎ')) v(m, n) where hinmei_name = m;
+insert into m_hinsyu (hinmei_id, hinsyu_name) select id, n from m_hinmei, (values ('帳票果物', '帳票りんご', 1), ('帳票果物', '帳票みかん', 2), ('帳票野菜', '帳票たまねぎ', 3)) v(m, n, o) where hinmei_name = m order by o;
 insert into m_syohin (hinmei_id, hinsyu_id, tokyu_name, keitai_name, tanka) select hinmei_id, id, t, k, p from m_hinsyu,
   (values ('帳票りんご', '秀', '5kg', 3000), ('帳票りんご', '優', '10kg', 5000), ('帳票みかん', '秀', '5kg', 2500), ('帳票たまねぎ', '-', '10kg', 2000)) v(s, t, k, p) where hinsyu_name = s;
 insert into m_irainusi (irai_name, irai_kana, irai_tel, irai_zip, irai_add1, irai_add2, tyukaisya, memo) values
