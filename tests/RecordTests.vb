@@ -70,16 +70,6 @@ Public Class RecordTests
         mdi.Close()
     End Sub
 
-    ' answers the next modal dialog of type T while the code waits in ShowDialog
-    Private Shared Sub WhenShown(Of T As Form)(answer As Action(Of T))
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
     ' closes the next message box (or dialog) with the answer r
     Private Shared Sub Answer(r As DialogResult)
         WhenShown(Of Form)(Sub(f) f.DialogResult = r)

@@ -53,16 +53,6 @@ Public Class ReportTests
     Private Shared Sub Invoke(w As Form, name As String, ParamArray args As Object())
         w.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, args)
     End Sub
-    ' answers the next modal dialog of type T while the code waits in ShowDialog
-    Private Shared Sub WhenShown(Of T As Form)(answer As Action(Of T))
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
     Private Shared Function Col(dw As DataWindowControl, c As String) As String
         Return String.Join(",", Enumerable.Range(1, dw.RowCount).Select(Function(r) dw.Describe("Evaluate('" & c & "', " & r & ")")))
     End Function

@@ -2,7 +2,7 @@ Imports System.Data.Odbc
 
 ''' <summary>
 ''' Opens the program's two shared connections as Main does, and makes a direct ODBC connection to
-''' the same database for setting up and checking rows.
+''' the same database for setting up and checking rows; answers the dialogs the code waits on.
 ''' </summary>
 Friend Module TestDb
 
@@ -18,5 +18,16 @@ Friend Module TestDb
         Return New OdbcConnection("Driver={" & Configuration.ConfigurationManager.AppSettings("odbc.Driver") & "};Server=" & getoleserver() &
                                   ";Port=5432;Database=" & getoledbname() & ";Uid=" & getoleuser() & ";Pwd=" & getolepass() & ";")
     End Function
+
+    ' answers the next modal dialog of type T while the code waits in ShowDialog
+    Friend Sub WhenShown(Of T As Form)(answer As Action(Of T))
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms
+                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
 
 End Module
