@@ -8,6 +8,16 @@ Namespace SystemBit
     Friend Class DirFile
         Private recs As New Dictionary(Of String, List(Of String()))
 
+        ' Loads the file into db; answers the value of TDB_OPEN_OK (0), _NOTFOUND (1) or _ERROR (2).
+        Public Shared Function Open(ByRef db As DirFile) As Integer
+            Try
+                db = Load()
+            Catch
+                Return 2
+            End Try
+            Return If(db Is Nothing, 1, 0)
+        End Function
+
         ' Nothing when the file is missing; an exception when it cannot be read.
         Public Shared Function Load() As DirFile
             Dim f As String = Path.Combine(Path.GetDirectoryName(GetType(DirFile).Assembly.Location), "addrdir.txt")
@@ -98,13 +108,7 @@ Namespace SystemBit.DBETel
         Private hits As New List(Of String())
 
         Public Function Open() As TdbOpenStatus
-            Try
-                db = DirFile.Load()
-            Catch
-                Return TdbOpenStatus.TDB_OPEN_ERROR
-            End Try
-            If db Is Nothing Then Return TdbOpenStatus.TDB_OPEN_NOTFOUND
-            Return TdbOpenStatus.TDB_OPEN_OK
+            Return CType(DirFile.Open(db), TdbOpenStatus)
         End Function
 
         Public Function FindTelNo2(ByVal telNo As String) As Integer
@@ -153,13 +157,7 @@ Namespace SystemBit.DBEZip
         Private hits As New List(Of String())
 
         Public Function Open() As TdbOpenStatus
-            Try
-                db = DirFile.Load()
-            Catch
-                Return TdbOpenStatus.TDB_OPEN_ERROR
-            End Try
-            If db Is Nothing Then Return TdbOpenStatus.TDB_OPEN_NOTFOUND
-            Return TdbOpenStatus.TDB_OPEN_OK
+            Return CType(DirFile.Open(db), TdbOpenStatus)
         End Function
 
         Public Function FindKen(ByVal tel As String, ByVal part As Boolean, ByVal kbn As Integer) As Integer
