@@ -12,14 +12,8 @@ Public Class DataWindowTests
     Private ReadOnly db As OdbcConnection
 
     Public Sub New()
-        Dim s = Configuration.ConfigurationManager.AppSettings
-        If Not SQLCA.IsConnected Then
-            SQLCA.ServerName = s("tsn.ServerName") : SQLCA.Database = s("tsn.Database")
-            SQLCA.UserId = s("tsn.UserId") : SQLCA.Password = s("tsn.Password") : SQLCA.AutoCommit = False
-            SQLCA.Connect()
-        End If
-        db = New OdbcConnection("Driver={" & s("odbc.Driver") & "};Server=" & s("tsn.ServerName") & ";Port=5432;Database=" &
-                                s("tsn.Database") & ";Uid=" & s("tsn.UserId") & ";Pwd=" & s("tsn.Password") & ";")
+        TestDb.Connect()
+        db = TestDb.Odbc()
         db.Open()
         Q("CREATE TABLE IF NOT EXISTS dwt_item (id serial PRIMARY KEY, cd char(10) NOT NULL, name varchar(40), amount numeric(9,0)," &
           " kbn char(1), grp char(2), dt timestamp, company_cd char(5), toroku_dt timestamp, koshin_dt timestamp)")
