@@ -2,9 +2,10 @@
 # PostgreSQL with the databases (src/DB/setup.sh), CUPS with the cups-pdf printer "PDF", and Xvfb
 # and the window manager openbox (Mono needs one to maximize windows) when there is no DISPLAY.
 bash "$(dirname "${BASH_SOURCE[0]}")/../src/DB/setup.sh"
-if ! lpstat -r >/dev/null 2>&1; then
+# lpstat -r answers 0 whether the scheduler runs or not: its words tell.
+if ! LC_ALL=C lpstat -r 2>/dev/null | grep -q "is running"; then
   (cupsd || /usr/sbin/cupsd) >/dev/null 2>&1
-  for i in $(seq 1 20); do lpstat -r >/dev/null 2>&1 && break; sleep 0.5; done
+  for i in $(seq 1 20); do LC_ALL=C lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.5; done
 fi
 if ! lpstat -p PDF >/dev/null 2>&1; then
   lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd
