@@ -13,7 +13,7 @@ if ! lpstat -p PDF >/dev/null 2>&1; then
 fi
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  pgrep -f "Xvfb :99" >/dev/null || { Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; openbox >/dev/null 2>&1 & }
+  pgrep -f "Xvfb :99" >/dev/null || { rm -f /tmp/.X99-lock /tmp/.X11-unix/X99; Xvfb :99 -screen 0 1280x1024x24 >/dev/null 2>&1 & sleep 1; openbox >/dev/null 2>&1 & }
 fi
 # Help.ShowHelp under Mono runs $MONO_HELP_VIEWER with the file: xdg-open hands it to the desktop.
 export LANG=ja_JP.UTF-8 MONO_IOMAP=all MONO_HELP_VIEWER=xdg-open
