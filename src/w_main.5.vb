@@ -988,7 +988,7 @@ Partial Public Class w_main
     ''' <summary>
     ''' クリック・右クリックした行を現在行にする（見出しや行のない所では何もしない）
     ''' </summary>
-    Private Sub dw_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_1.Click, dw_1.MouseDown, dw_2.Click, dw_2.DoubleClick, dw_2.MouseDown
+    Private Sub dw_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_1.Click, dw_1.MouseDown, dw_2.Click, dw_2.DoubleClick, dw_2.MouseDown, dw_3.Click, dw_3.DoubleClick, dw_3.MouseDown
         Dim ldw As Sybase.DataWindow.DataWindowControl = CType(sender, Sybase.DataWindow.DataWindowControl)
         If ldw.ObjectUnderMouse.RowNumber > 0 Then ldw.SetRow(ldw.ObjectUnderMouse.RowNumber)
     End Sub

@@ -453,10 +453,6 @@ Partial Public Class w_main
         dw_3.SetRow(e.RowNumber)
         syohin_select_kiroku(Strings.Right(e.ButtonName, 1))
     End Sub
-    ' A click, double-click or press of either button makes the row under the pointer the current row.
-    Private Sub dw_3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_3.Click, dw_3.DoubleClick, dw_3.MouseDown
-        If dw_3.ObjectUnderMouse.RowNumber >= 1 Then dw_3.SetRow(dw_3.ObjectUnderMouse.RowNumber)
-    End Sub
     ''' <summary>
     ''' kbn picks the column set, "1" or "2". For example, quantity 3 at a unit price of 1200 stores
     ''' an amount of 3600. If AcceptText fails, the amount is left unchanged.
