@@ -100,19 +100,11 @@ Namespace Sybase.DataWindow
         Friend Function ItemText(row As Integer, name As String) As String
             Dim v As Object = Value(row, name), o As DwObj = Nothing
             Def.Objs.TryGetValue(name, o)
-            If v IsNot Nothing AndAlso o.Attr("edit", "") = "dddw" Then
-                Try
-                    Dim c As DataWindowChild = GetChild(name)
-                    For r As Integer = 1 To c.RowCount
-                        If Cmp(c.Value(r, o.Attr("data")), v) = 0 Then Return FormatValue(c.Value(r, o.Attr("display")), Nothing)
-                    Next
-                Catch ex As Exception
-                End Try
+            If v IsNot Nothing Then
+                For Each p As KeyValuePair(Of String, String) In DwLayout.ListOf(Me, o)
+                    If Cmp(Conv(o, p.Value), v) = 0 Then Return p.Key
+                Next
             End If
-            For Each pair As String In o.Attr("values", "").Split("/"c)
-                Dim tv As String() = pair.Split(ControlChars.Tab)
-                If v IsNot Nothing AndAlso tv.Length = 2 AndAlso Cmp(Conv(o, tv(1)), v) = 0 Then Return tv(0)
-            Next
             Return FormatValue(v, o.Attr("format"))
         End Function
         ' converts a value to a column's type (0 string, 1 number, 2 datetime); "" is null but in a string column
@@ -527,11 +519,11 @@ Namespace Sybase.DataWindow
         ' first row of each page: PageRows() rows a page, and a new page where a group with newpage="yes" (or one outside it) breaks
         Private _pages As List(Of Integer), _pagesFor As Object()
         Friend Function PageStarts() As List(Of Integer)
-            Dim key As Object() = {B, RowCount, PageRows(), _ver}
+            Dim pr As Integer = PageRows(), key As Object() = {B, RowCount, pr, _ver}
             If _pages IsNot Nothing AndAlso key.SequenceEqual(_pagesFor) Then Return _pages
             Dim l As New List(Of Integer) From {1}, np As Integer = If(Def Is Nothing, 0, Def.Groups.FindLastIndex(Function(g) g.Flag("newpage")) + 1)
             For r As Integer = 2 To RowCount
-                If r - l(l.Count - 1) >= PageRows() OrElse (np > 0 AndAlso Not SameGroup(np, r - 1, r)) Then l.Add(r)
+                If r - l(l.Count - 1) >= pr OrElse (np > 0 AndAlso Not SameGroup(np, r - 1, r)) Then l.Add(r)
             Next
             _pages = l : _pagesFor = key
             Return l
@@ -663,7 +655,7 @@ Namespace Sybase.DataWindow
 
         ' the target shows and edits this one's rows (columns by position)
         Public Sub ShareData(target As DwData)
-            Dim d As DwDef = target.Def
+            Dim d As DwDef = target.Def ' loaded first: its first load would replace the shared buffers
             target.B = B : target.Cur = CurrentRow
             _sharers.Add(target) : target.Touch()
         End Sub

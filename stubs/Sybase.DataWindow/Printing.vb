@@ -205,12 +205,6 @@ Namespace Sybase.DataWindow
                     Case "compute" : Return DwData.FormatValue(d.Value(row, o.Name), o.Attr("format"))
                 End Select
                 If row < 1 OrElse row > d.RowCount OrElse o.Attr("edit", "") = "checkbox" Then Return ""
-                If o.Attr("values", "") <> "" Then
-                    Dim v As Object = d.Value(row, o.Name)
-                    For Each p As KeyValuePair(Of String, String) In ListOf(d, o)
-                        If DwData.Cmp(DwData.Conv(o, p.Value), v) = 0 Then Return p.Key
-                    Next
-                End If
                 Return d.ItemText(row, o.Name)
             Catch ex As Exception
                 Return ""
