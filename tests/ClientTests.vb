@@ -27,9 +27,7 @@ Public Class ClientData
         Syohin = CLng(Q("insert into m_syohin (hinmei_id, hinsyu_id, tokyu_name, keitai_name, tanka) values (" & Hinmei & ", " & Hinsyu & ", '秀', '5kg', 3000) returning id"))
     End Sub
     Friend Function Q(sql As String) As Object
-        Using c As New OdbcCommand(sql, Db)
-            Return c.ExecuteScalar()
-        End Using
+        Return OdbcScalar(Db, sql)
     End Function
     Private Sub Clear()
         Q("delete from m_todokesaki where irai_id in (select id from m_irainusi where irai_name like '名簿%'); delete from m_irainusi where irai_name like '名簿%';" &

@@ -28,9 +28,7 @@ Public Class DataWindowTests
     End Sub
 
     Private Function Q(sql As String) As Object
-        Using c As New OdbcCommand(sql, db)
-            Return c.ExecuteScalar()
-        End Using
+        Return OdbcScalar(db, sql)
     End Function
 
     Private Function Item() As DataStore

@@ -26,23 +26,9 @@ Public Class LabelCsvTests
         Db.Close()
     End Sub
     Private Function Q(s As String) As String
-        Using c As New OdbcCommand(s, Db)
-            Return Convert.ToString(c.ExecuteScalar())
-        End Using
+        Return Convert.ToString(OdbcScalar(Db, s))
     End Function
 
-    ' answers the next modal dialog of type T (not one of the program's own when T is Form) while the code waits in ShowDialog
-    Private Shared Sub WhenShown(Of T As Form)(answer As Action(Of T))
-        Dim tm As New Timer With {.Interval = 200}
-        AddHandler tm.Tick, Sub()
-                                For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible AndAlso (GetType(T) IsNot GetType(Form) OrElse f.GetType().Assembly IsNot GetType(frm_mdi).Assembly) Then
-                                        tm.Stop() : answer(CType(f, T)) : Return
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
     ' OK on the print dialog (or a message box)
     Private Shared Sub Ok()
         WhenShown(Of Form)(Sub(f) If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close())

@@ -21,9 +21,7 @@ Public Class MasterData
         Clear()
     End Sub
     Friend Function Q(sql As String) As String
-        Using c As New OdbcCommand(sql, Db)
-            Return Convert.ToString(c.ExecuteScalar())
-        End Using
+        Return Convert.ToString(OdbcScalar(Db, sql))
     End Function
     Private Sub Clear()
         Q("delete from m_soryo where soryo_cd like 'T%'; delete from m_syohin where hinmei_id in (select id from m_hinmei where hinmei_name like '管理%');" &

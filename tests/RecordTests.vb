@@ -33,9 +33,7 @@ Public Class RecordData
           "('記録届先B', '2030-05-30', '2030-06-01', 1, 800, '0')) v(d, u, h, q, p, n) on t.todoke_name = v.d")
     End Sub
     Friend Function Q(sql As String) As Object
-        Using c As New OdbcCommand(sql, Db)
-            Return c.ExecuteScalar()
-        End Using
+        Return OdbcScalar(Db, sql)
     End Function
     Private Sub Clear()
         Q("delete from buy where irai_id in (select id from m_irainusi where irai_name = '記録一郎');" &

@@ -22,9 +22,7 @@ Public Class ReportData
         End Using
     End Sub
     Friend Function Id(sql As String) As Decimal
-        Using c As New OdbcCommand(sql, Db)
-            Return Convert.ToDecimal(c.ExecuteScalar())
-        End Using
+        Return Convert.ToDecimal(OdbcScalar(Db, sql))
     End Function
     Public Sub Dispose() Implements IDisposable.Dispose
         Run("clear.sql") : Db.Close()

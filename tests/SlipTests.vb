@@ -34,9 +34,7 @@ Public Class SlipData
                    "select id from m_irainusi where irai_name = '伝票一郎'")
     End Sub
     Friend Function Q(sql As String) As String
-        Using c As New OdbcCommand(sql, Db)
-            Return Convert.ToString(c.ExecuteScalar())
-        End Using
+        Return Convert.ToString(OdbcScalar(Db, sql))
     End Function
     Private Sub Clear()
         Q("delete from buy where irai_id in (select id from m_irainusi where irai_name = '伝票一郎'); delete from m_todokesaki where irai_id in (select id from m_irainusi where irai_name = '伝票一郎');" &

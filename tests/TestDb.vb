@@ -19,12 +19,21 @@ Friend Module TestDb
                                   ";Port=5432;Database=" & getoledbname() & ";Uid=" & getoleuser() & ";Pwd=" & getolepass() & ";")
     End Function
 
-    ' answers the next modal dialog of type T while the code waits in ShowDialog
+    ' the first value sql answers on db
+    Friend Function OdbcScalar(db As OdbcConnection, sql As String) As Object
+        Using c As New OdbcCommand(sql, db)
+            Return c.ExecuteScalar()
+        End Using
+    End Function
+
+    ' answers the next modal dialog of type T (not one of the program's own when T is Form) while the code waits in ShowDialog
     Friend Sub WhenShown(Of T As Form)(answer As Action(Of T))
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 For Each f As Form In Application.OpenForms
-                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible Then tm.Stop() : answer(CType(f, T)) : Return
+                                    If TypeOf f Is T AndAlso f.Modal AndAlso f.Visible AndAlso (GetType(T) IsNot GetType(Form) OrElse f.GetType().Assembly IsNot GetType(frm_mdi).Assembly) Then
+                                        tm.Stop() : answer(CType(f, T)) : Return
+                                    End If
                                 Next
                             End Sub
         tm.Start()
