@@ -339,10 +339,8 @@ Namespace Sybase.DataWindow
             L.Font = New Font(DwLayout.DwFont.FontFamily, 9.0F, GraphicsUnit.Point) : L.Clip = StringFormatFlags.NoClip
             Using doc As New Drawing.Printing.PrintDocument
                 Dim pn As String = d.Describe("DataWindow.Print.PrinterName").Trim()
-                If pn <> "" AndAlso pn <> "!" Then
-                    doc.PrinterSettings.PrinterName = pn
-                    If Not doc.PrinterSettings.IsValid Then doc.PrinterSettings = New Drawing.Printing.PrinterSettings
-                End If
+                ' an unknown name keeps the default printer (Mono throws on setting one, so it is looked up first)
+                If Drawing.Printing.PrinterSettings.InstalledPrinters.Cast(Of String)().Contains(pn) Then doc.PrinterSettings.PrinterName = pn
                 Dim ps As Size = PageSize(d), land As Boolean = ps.Width > ps.Height
                 Dim want As String = If(Math.Max(ps.Width, ps.Height) = 1587, "A3", If(Math.Max(ps.Width, ps.Height) = 1376, "B4", "A4"))
                 For Each z As Drawing.Printing.PaperSize In doc.PrinterSettings.PaperSizes
