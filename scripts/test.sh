@@ -7,18 +7,20 @@ cd "$(dirname "$0")/.."
 dotnet build tests/takuhaif.Tests.vbproj -nologo -v q
 rm -f tests/bin/results-*.xml
 # One runner process per test class: the program keeps its connections and windows in shared state.
-for c in $(cd tests && ls *Tests.vb | sed 's/\.vb$//'); do
+classes=$(cd tests && ls *Tests.vb | sed 's/\.vb$//')
+for c in $classes; do
   (cd tests/bin/Debug/net48 && timeout 600 mono xunit.console.exe takuhaif.Tests.dll -noshadow -class "$c" -xml ../../results-$c.xml "$@") || true
 done
-python3 - <<'PY'
+# A class whose runner crashed or timed out has no readable results file: it counts as one failure, named.
+python3 - $classes <<'PY'
 import sys, xml.etree.ElementTree as ET
-import glob
 p = f = 0
-for x in glob.glob('tests/bin/results-*.xml'):
+for c in sys.argv[1:]:
     try:
-        r = ET.parse(x).getroot().find('assembly')
+        r = ET.parse(f'tests/bin/results-{c}.xml').getroot().find('assembly')
         p, f = p + int(r.get('passed')), f + int(r.get('failed')) + int(r.get('errors', 0))
     except Exception:
+        print(f"{c}: no results (the runner crashed or timed out)")
         f += 1
 print(f"{p} passed, {f} failed")
 sys.exit(1 if f or not p else 0)

@@ -9,7 +9,7 @@ Imports takuhai_f
 ''' </summary>
 Public Class LabelCsvTests
     Implements IDisposable
-    Private ReadOnly Db As OdbcConnection, mdi As frm_mdi, t0 As Date = Date.Now
+    Private ReadOnly Db As OdbcConnection, mdi As frm_mdi, t0 As Date = Date.Now, dog As Timer = Watchdog(), Restore As String
     Private ReadOnly sql As String = IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", "labels", "rows.sql"))
 
     Public Sub New()
@@ -17,13 +17,18 @@ Public Class LabelCsvTests
         Db = TestDb.Odbc()
         Db.Open()
         Q(sql)
+        ' はがき (52) prints on the PDF printer's A4; its printer and paper are put back at the end
+        Restore = Q("select format('update m_dentype set papersizeno = %L, prtname = %L, default_printer = %L where dentype = ''52'';', papersizeno, prtname, default_printer) from m_dentype where dentype = '52'")
+        Dim a4 As String = Split(DenPrint.getpapersize("PDF", ""), vbCrLf).First(Function(r) r.EndsWith(vbTab & "A4")).Split(vbTab(0))(0)
+        Q("update m_dentype set default_printer = 'PDF', papersizeno = " & a4 & ", prtname = 'A4' where dentype = '52'")
         mdi = New frm_mdi
         mdi.Show()
     End Sub
     Public Sub Dispose() Implements IDisposable.Dispose
         mdi.Close()
-        Q(sql.Substring(0, sql.IndexOf("insert")))
+        Q(sql.Substring(0, sql.IndexOf("insert")) & Restore)
         Db.Close()
+        NoneUnanswered(dog)
     End Sub
     Private Function Q(s As String) As String
         Return Convert.ToString(OdbcScalar(Db, s))

@@ -39,4 +39,23 @@ Friend Module TestDb
         tm.Start()
     End Sub
 
+    ' closes a modal window that stays unanswered between two ticks (one the test didn't expect) and keeps its caption,
+    ' so that NoneUnanswered fails the test instead of the test hanging
+    Private Unanswered As String = ""
+    Friend Function Watchdog() As Timer
+        Dim tm As New Timer With {.Interval = 30000}, seen As Form = Nothing
+        AddHandler tm.Tick, Sub()
+                                Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                If f IsNot Nothing AndAlso f Is seen Then Unanswered &= "「" & f.Text & "」" : f.Close()
+                                seen = f
+                            End Sub
+        tm.Start()
+        Return tm
+    End Function
+    Friend Sub NoneUnanswered(dog As Timer)
+        Dim u As String = Unanswered
+        dog.Stop() : Unanswered = ""
+        Assert.True(u = "", "a dialog nobody answered: " & u)
+    End Sub
+
 End Module
