@@ -211,6 +211,7 @@ Public Class w_select_2syohin_kiroku
         lw_window.ShowDialog()
 
         If lw_window.ib_rc = False Then
+            lw_window.Dispose()
             Return
         End If
 

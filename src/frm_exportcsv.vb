@@ -471,9 +471,13 @@ Public Class frm_exportcsv
 
         xx.ShowDialog()
 
-        If xx.ib_rc = False Then Exit Sub
+        If xx.ib_rc = False Then
+            xx.Dispose()
+            Exit Sub
+        End If
 
         is_add_filter = xx.is_filter
+        xx.Dispose()
 
         If Me.rb_irai.Checked = True Then
             Call Me.set_irai_filter()

@@ -107,12 +107,14 @@ Partial Public Class frm_mdi
         ' Shown modally rather than as an MDI child, so the main window is blocked until it
         ' closes.
         w.ShowDialog()
+        w.Dispose()
 
     End Sub
 
     Private Sub MenuItem15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
         Dim cv As New frm_conversion
         cv.ShowDialog()
+        cv.Dispose()
     End Sub
 
     Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
@@ -224,6 +226,7 @@ Partial Public Class frm_mdi
     Private Sub MenuItem33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         Dim w As New w_sinai_sigai_search
         w.ShowDialog()
+        w.Dispose()
     End Sub
 
     Private Sub MenuItem35_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem35.Click

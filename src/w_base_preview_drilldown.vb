@@ -782,6 +782,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -816,6 +817,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = w_drillselect.ls_selecttitle
                 w_base_preview.a(10) = "コース"
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_syukei_course_tokui"
@@ -897,6 +899,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -923,6 +926,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = w_drillselect.ls_selecttitle
                 w_base_preview.a(10) = "コース"
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_syukei_tokui"
@@ -971,6 +975,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -999,6 +1004,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(11) = w_drillselect.ls_selecttitle
                 w_base_preview.a(12) = "コース"
                 w_base_preview.a(13) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
             Case "d_syukei_kojo_syobun"
                 Dim ls_bun1 As String
@@ -1082,6 +1088,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -1110,6 +1117,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(11) = w_drillselect.ls_selecttitle
                 w_base_preview.a(12) = "コース"
                 w_base_preview.a(13) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
             Case "d_syukei_tokui_syobun_syohin"
             Case "d_syukei_tokui_syohin"
@@ -1139,6 +1147,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -1167,6 +1176,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = w_drillselect.ls_selecttitle
                 w_base_preview.a(10) = "コース"
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_juni_course_tokui"
@@ -1247,6 +1257,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
                 Dim w_base_preview As New w_base_preview_drilldown()
@@ -1273,6 +1284,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = w_drillselect.ls_selecttitle
                 w_base_preview.a(10) = "コース"
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_juni_tokui"
@@ -1318,6 +1330,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
                 Dim w_base_preview As New w_base_preview_drilldown()
@@ -1346,6 +1359,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(11) = w_drillselect.ls_selecttitle
                 w_base_preview.a(12) = "コース"
                 w_base_preview.a(13) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
             Case "d_juni_kojo_syobun"
                 Dim ls_bun1 As String
@@ -1429,6 +1443,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -1458,6 +1473,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(11) = w_drillselect.ls_selecttitle
                 w_base_preview.a(12) = "コース"
                 w_base_preview.a(13) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
             Case "d_juni_tokui_syobun_syohin"
             Case "d_juni_tokui_syohin"
@@ -1488,6 +1504,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -1517,6 +1534,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(7) = "zzzzzz"
                 w_base_preview.a(8) = w_drillselect.ls_selecttitle
                 w_base_preview.a(9) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_suii_course_tokui"
@@ -1594,6 +1612,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
                 Dim w_base_preview As New w_base_preview_drilldown()
@@ -1618,6 +1637,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(7) = "zzzzzz"
                 w_base_preview.a(8) = w_drillselect.ls_selecttitle
                 w_base_preview.a(9) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_suii_tokui"
@@ -1665,6 +1685,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
                 Dim w_base_preview As New w_base_preview_drilldown()
@@ -1691,6 +1712,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = "zzzzzz"
                 w_base_preview.a(10) = w_drillselect.ls_selecttitle
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
 
             Case "d_suii_kojo_syobun"
@@ -1770,6 +1792,7 @@ Public Class w_base_preview_drilldown
                 w_drillselect.ShowDialog()
 
                 If w_drillselect.ib_rt = False Then
+                    w_drillselect.Dispose()
                     Exit Sub
                 End If
 
@@ -1797,6 +1820,7 @@ Public Class w_base_preview_drilldown
                 w_base_preview.a(9) = "zzzzzz"
                 w_base_preview.a(10) = w_drillselect.ls_selecttitle
                 w_base_preview.a(11) = w_drillselect.ls_selectdw
+                w_drillselect.Dispose()
                 w_base_preview.ue_retrieve()
             Case "d_suii_tokui_syobun_syohin"
             Case "d_suii_tokui_syohin"

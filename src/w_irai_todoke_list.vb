@@ -446,10 +446,12 @@ Public Class w_irai_todoke_list
 
         arg_win.ShowDialog()
         If arg_win.ib_rc = False Then
+            arg_win.Dispose()
             Exit Sub
         Else
             ' This is appended to the base condition with "and" in wf_set_filter.
             is_add_filter = arg_win.is_filter
+            arg_win.Dispose()
         End If
 
         ue_query()

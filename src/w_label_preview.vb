@@ -121,9 +121,13 @@ Public Class w_label_preview
 			dlg_printstart.ShowDialog()
 
 			' Cancelling here leaves the rows untouched and prints nothing.
-			If dlg_printstart.ib_rc = False Then Exit Sub
+			If dlg_printstart.ib_rc = False Then
+				dlg_printstart.Dispose()
+				Exit Sub
+			End If
 
 			cnt2 = dlg_printstart.ii_flg
+			dlg_printstart.Dispose()
 
 			' Removes ii_insrow rows from the top; row 1 is deleted each time because the
 			' remaining rows move up.

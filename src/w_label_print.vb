@@ -485,7 +485,10 @@ Public Class w_label_print
                 lw_dm_KubunOutput.ShowDialog()
 
                 ' ib_rc False means the dialog was cancelled, and nothing is printed.
-                If lw_dm_KubunOutput.ib_rc = False Then Exit Sub
+                If lw_dm_KubunOutput.ib_rc = False Then
+                    lw_dm_KubunOutput.Dispose()
+                    Exit Sub
+                End If
 
                 ' add 20100603
                 Dim ib_ck1 As Boolean
@@ -498,6 +501,7 @@ Public Class w_label_print
                 End If
 
                 is_ck2 = lw_dm_KubunOutput.is_ck2
+                lw_dm_KubunOutput.Dispose()
 
                 For i As Integer = ll_first_row To ll_last_row
                     If dw_1.GetItemString(i, "print_flg") = "1" Then
@@ -596,9 +600,13 @@ Public Class w_label_print
 
         Dim lw_w_add_siborikomi As New w_add_siborikomi
         lw_w_add_siborikomi.ShowDialog()
-        If lw_w_add_siborikomi.ib_rc = False Then Exit Sub
+        If lw_w_add_siborikomi.ib_rc = False Then
+            lw_w_add_siborikomi.Dispose()
+            Exit Sub
+        End If
 
         Me.is_add_filter = lw_w_add_siborikomi.is_filter
+        lw_w_add_siborikomi.Dispose()
         Call set_filter()
     End Sub
 End Class

@@ -79,6 +79,7 @@ Partial Public Class w_main
         ' On cancel the filter stays as it was. is_value is used as the whole like pattern on
         ' irai_kana.
         If lw_screen.ib_rc = False Then
+            lw_screen.Dispose()
             Exit Sub
         End If
 
@@ -190,6 +191,7 @@ Partial Public Class w_main
         lw_irai.is_kbn = "1"
         lw_irai.if_main = Me
         lw_irai.ShowDialog()
+        lw_irai.Dispose()
 
         ' 画面入力の終了　←検索を戻します
         If ls_radio = "0" Then
@@ -253,6 +255,7 @@ Partial Public Class w_main
 
         lw_screen.ShowDialog()
         If lw_screen.ib_rc = False Then
+            lw_screen.Dispose()
             Exit Sub
         End If
 
@@ -564,6 +567,7 @@ Partial Public Class w_main
         lw_todoke.if_main = Me
 
         lw_todoke.ShowDialog()
+        lw_todoke.Dispose()
 
         ' 画面入力の終了　←検索を戻します
         If ls_radio = "0" Then
@@ -641,6 +645,7 @@ Partial Public Class w_main
 
         lw_screen.ShowDialog()
         If lw_screen.ib_rc = False Then
+            lw_screen.Dispose()
             Exit Sub
         End If
 
@@ -731,6 +736,7 @@ Partial Public Class w_main
         lw_syohin.ShowDialog()
 
         If lw_syohin.ib_rc = False Then
+            lw_syohin.Dispose()
             Exit Sub
         End If
 

@@ -245,6 +245,8 @@ Partial Public Class w_main
             wf_calc_amount(arow, kbn)
             dw_3.SetColumn("syohin_su" & kbn)
             dw_3.Select()
+        Else
+            w.Dispose()
         End If
     End Sub
     Private Sub cb_kiroku_seikyu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_kiroku_seikyu.Click
@@ -331,6 +333,7 @@ Partial Public Class w_main
             dw_3.SetFilter(tmp_filter)
             dw_3.Filter()
         End If
+        w.Dispose()
     End Sub
 
     Private Sub cb_kiroku_view_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_kiroku_view.Click

@@ -61,6 +61,7 @@ Partial Public Class w_main
 		' When ib_rc is False, nothing is saved, printed or recorded.
 		If lw_denpyo.ib_rc = False Then
 
+			lw_denpyo.Dispose()
 			Return
 		End If
 		ls_op1 = lw_denpyo.is_op1

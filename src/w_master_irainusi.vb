@@ -500,6 +500,7 @@ Public Class w_master_irainusi
                 w_local.is_tel = data
                 w_local.ShowDialog()
                 If w_local.ibl_rtn = False Then
+                    w_local.Dispose()
                     Exit Sub
                 End If
                 'OK押した場合
@@ -509,6 +510,7 @@ Public Class w_master_irainusi
                     dw_1.SetItemString(1, "irai_add2", w_local.is_add2)
                     dw_1.SetColumn("irai_add2")
                 End If
+                w_local.Dispose()
 
             End If
         End If

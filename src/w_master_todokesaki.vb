@@ -460,6 +460,7 @@ Public Class w_master_todokesaki
                 ' Values from the area-code search are used only when that dialog reports ibl_rtn
                 ' True.
                 If my_sinai_sigai_search.ibl_rtn = False Then
+                    my_sinai_sigai_search.Dispose()
                     Exit Sub
                 End If
                 If my_sinai_sigai_search.ibl_rtn = True Then
@@ -468,6 +469,7 @@ Public Class w_master_todokesaki
                     dw_1.SetItemString(1, "todoke_add2", my_sinai_sigai_search.is_add2)
                     dw_1.SetColumn("todoke_add2")
                 End If
+                my_sinai_sigai_search.Dispose()
             End If
         End If
         For i = 1 To mycnt

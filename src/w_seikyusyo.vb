@@ -334,12 +334,14 @@ Public Class w_seikyusyo
         lc_w.ShowDialog()
 
         If lc_w.ib_rc = False Then
+            lc_w.Dispose()
             Exit Sub
         End If
 
         biko1 = lc_w.is_biko1
         biko2 = lc_w.is_biko2
         biko3 = lc_w.is_biko3
+        lc_w.Dispose()
 
         ' Remarks are retrieval arguments, so the preview is re-queried to show them. They live
         ' only in this form and start from the c_option values.
@@ -359,11 +361,13 @@ Public Class w_seikyusyo
         lc_w.ShowDialog()
 
         If lc_w.ib_rc = False Then
+            lc_w.Dispose()
             Exit Sub
         End If
 
         ls_ck1 = lc_w.is_ck1
         ls_ck2 = lc_w.is_ck2
+        lc_w.Dispose()
 
         lc_irai = New c_irai()
 

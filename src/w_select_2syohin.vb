@@ -150,6 +150,7 @@ Public Class w_select_2syohin
         lw_syohin.ShowDialog()
         ' A cancelled lookup leaves the row unchanged.
         If lw_syohin.ib_rc = False Then
+            lw_syohin.Dispose()
             Return
         End If
         Dim ls_syohin As String

@@ -666,6 +666,7 @@ Public Class w_syukei
         lw_50on.ShowDialog()
 
         If lw_50on.ib_rc = False Then
+            lw_50on.Dispose()
             Exit Sub
         End If
         ' is_value is used as the whole like pattern, with no % added here. It replaces any text

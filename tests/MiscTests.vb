@@ -1,7 +1,7 @@
 Imports System.Net
 
 ''' <summary>
-''' The MDI window's own jobs: 宅配伝票参照, the window menu and 終了.
+''' The MDI window's own jobs: 宅配伝票参照, the window menu and 終了; its modal windows disposed after use.
 ''' </summary>
 Public Class MiscTests
 
@@ -43,6 +43,26 @@ Public Class MiscTests
         Assert.NotEqual(c(0).Left, c(1).Left)
         mdi.MenuItem29.PerformClick()   ' 終了
         Assert.True(mdi.IsDisposed OrElse Not mdi.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Modal_windows_are_disposed_once_closed_so_a_collection_leaves_the_main_window_working()
+        Dim mdi As New takuhai_f.frm_mdi, shown As New List(Of Form)
+        Dim close As Action(Of Form) = Sub(f)
+                                           shown.Add(f)
+                                           f.Close()
+                                       End Sub
+        mdi.Show()
+        WhenShown(Of takuhai_f.frm_import_zip)(close)
+        mdi.MenuItem16.PerformClick()   ' 郵便番号更新
+        WhenShown(Of takuhai_f.frm_conversion)(close)
+        mdi.MenuItem15.PerformClick()   ' Ｖ３データ移行
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Assert.Equal(2, shown.Count)
+        Assert.All(shown, Sub(f) Assert.True(f.IsDisposed))
+        mdi.MenuItem38.PerformClick()   ' the main window still opens a menu window
+        Assert.Equal(2, mdi.MdiChildren.Length)
+        mdi.Close()
     End Sub
 
 End Class
