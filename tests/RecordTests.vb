@@ -179,6 +179,11 @@ Public Class RecordTests
     Public Sub Invoice_print_with_its_copy_goes_to_the_pdf_printer_and_marks_the_rows()
         Dim t0 As Date = Date.Now
         Dim s As w_seikyusyo = Invoice()
+        WhenShown(Of w_seikyusyo_biko)(Sub(f)
+                                           f.dw_1.SetItemString(1, "biko1", "12月末までにお振込ください")
+                                           f.cb_ok.PerformClick()
+                                       End Sub)
+        s.cb_biko.PerformClick()
         WhenShown(Of Form)(Sub(f)
                                f.AcceptButton.PerformClick()   ' the print dialog
                                Answer(DialogResult.Yes)        ' 請求印刷済みのチェックを入れますか？
@@ -188,13 +193,16 @@ Public Class RecordTests
         Assert.Equal("1,0,0,0", Db("select string_agg(seikyu_flg, ',' order by uketuke_dt) from buy where irai_id = @id"))
         s.Close()                                 ' the history shows the mark
         Assert.Equal("1", W.dw_3.GetItemString(W.dw_3.FindRow("uketuke_dt = datetime('2030/05/01')", 1, 4), "seikyu_flg"))
-        Dim found As Boolean
+        Dim biko As String() = {}                 ' where the remarks stand on the pages of the new PDF
         For i As Integer = 1 To 60
-            found = IO.Directory.GetFiles("/root/PDF", "*.pdf").Any(Function(p) IO.File.GetLastWriteTime(p) >= t0.AddSeconds(-1))
-            If found Then Exit For
+            biko = IO.Directory.GetFiles("/root/PDF", "*.pdf").Where(Function(p) IO.File.GetLastWriteTime(p) >= t0.AddSeconds(-1)).
+                Select(Function(p) Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & p & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()).
+                SelectMany(Function(o) Text.RegularExpressions.Regex.Matches(o, "<word ([^>]*)>12月末までにお振込ください<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value)).ToArray()
+            If biko.Length >= 2 Then Exit For
             Threading.Thread.Sleep(500)
         Next
-        Assert.True(found)
+        Assert.Equal(2, biko.Length)              ' on the invoice and on its copy (控), at the same place and scale
+        Assert.Equal(biko(0), biko(1))
     End Sub
 
     <Fact>

@@ -351,7 +351,7 @@ Namespace Sybase.DataWindow
                 doc.PrintController = New Drawing.Printing.StandardPrintController
                 AddHandler doc.PrintPage, Sub(s As Object, e As Drawing.Printing.PrintPageEventArgs)
                                               e.Graphics.PageUnit = GraphicsUnit.Point
-                                              e.Graphics.ScaleTransform(0.75F, 0.75F)
+                                              e.Graphics.ResetTransform() : e.Graphics.ScaleTransform(0.75F, 0.75F) ' Mono hands each page the same Graphics
                                               Dim pb As Size = e.PageBounds.Size ' Mono reports a landscape page unrotated
                                               If e.PageSettings.Landscape AndAlso pb.Width < pb.Height Then pb = New Size(pb.Height, pb.Width)
                                               DrawPage(e.Graphics, d, L, pages(i), Nothing, New Size(CInt(pb.Width * 0.96), CInt(pb.Height * 0.96)))
