@@ -148,6 +148,7 @@ Public Class w_label_preview
 
 				cnt = cnt + 1
 			Loop
+			ii_insrow = cnt2
 		End If
 
 		Dim dlg As New PrintDialog

@@ -99,6 +99,23 @@ Public Class LabelCsvTests
     End Sub
 
     <Fact>
+    Public Sub Labels_printed_again_start_at_the_new_start_position()
+        Dim w As w_label_print = Labels(False)
+        w.cb_print_chk.PerformClick()
+        w.dw_1.SetItemString(2, "print_flg", "0")
+        Dim v As w_label_preview = Preview(w, "997")
+        For Each rb As String In {"rb3", "rb1"}   ' the third label, then the first
+            WhenShown(Of w_print_start)(Sub(f)
+                                            CType(f.Controls.Find(rb, True)(0), RadioButton).Checked = True
+                                            Ok()
+                                            f.cb_ok.PerformClick()
+                                        End Sub)
+            v.cb_print.PerformClick()
+        Next
+        Assert.Equal("ラベル一郎  様,ラベル二郎  様", Col(v.dw_1, "name_t"))   ' the blank labels of the first print are gone
+    End Sub
+
+    <Fact>
     Public Sub Labels_18_up_print_destinations_three_across_without_asking_a_start()
         Dim w As w_label_print = Labels(True)
         Assert.Equal("ラベル届先A,ラベル届先B", Col(w.dw_1, "name"))
