@@ -104,10 +104,10 @@ Public Class LabelCsvTests
         w.cb_print_chk.PerformClick()
         w.dw_1.SetItemString(2, "print_flg", "0")
         Dim v As w_label_preview = Preview(w, "997")
-        For Each rb As String In {"rb3", "rb1"}   ' the third label, then the first
+        For Each rb As String In {"rb3", "rb1"}   ' the third label, then the first; the print dialog cancelled (no PDF to mix up with another test's)
             WhenShown(Of w_print_start)(Sub(f)
                                             CType(f.Controls.Find(rb, True)(0), RadioButton).Checked = True
-                                            Ok()
+                                            WhenShown(Of Form)(Sub(d) d.Close())
                                             f.cb_ok.PerformClick()
                                         End Sub)
             v.cb_print.PerformClick()
