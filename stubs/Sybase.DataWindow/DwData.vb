@@ -580,7 +580,7 @@ Namespace Sybase.DataWindow
 
         Public Function Describe(expression As String) As String
             Dim e As String = If(expression, "").Trim()
-            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(e, "^evaluate\s*\(\s*['""](.*)['""]\s*,\s*(\d+)\s*\)$", Text.RegularExpressions.RegexOptions.IgnoreCase)
+            Dim m As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Match(e, "^evaluate\s*\(\s*'(.*)'\s*,\s*(\d+)\s*\)$", Text.RegularExpressions.RegexOptions.IgnoreCase)
             Try
                 If m.Success Then Return FormatValue(Eval(m.Groups(1).Value, CInt(m.Groups(2).Value)), Nothing)
             Catch ex As Exception
@@ -591,7 +591,6 @@ Namespace Sybase.DataWindow
                 Select Case e.ToLower()
                     Case "datawindow.column.count" : Return Def.Cols.Count.ToString()
                     Case "datawindow.lastrowonpage" : Return PageLast(Page(TopRow)).ToString()
-                    Case "datawindow.firstrowonpage" : Return Math.Min(RowCount, PageFirst(Page(TopRow))).ToString()
                     Case "datawindow.table.select" : Return GetSqlSelect()
                 End Select
                 Dim v As String = Nothing

@@ -1,7 +1,7 @@
 ' Stand-in for the DataWindow library's expression language (filters, sorts, FindRow, computed fields, Evaluate).
 Namespace Sybase.DataWindow
     Friend Class DwNode
-        Friend Op As String      ' lit col cmp fn and or not neg like in between = <> < > <= >= + - * / ^
+        Friend Op As String      ' lit col cmp fn and or neg like in between = <> < > <= >= + - * / ^
         Friend Val As Object     ' literal, column index, computed DwObj or function name
         Friend Scope As String = "all"
         Friend ReadOnly K As New List(Of DwNode)
@@ -29,7 +29,7 @@ Namespace Sybase.DataWindow
             While i < s.Length
                 Dim c As Char = s(i), j As Integer = i + 1
                 If Char.IsWhiteSpace(c) Then i += 1 : Continue While
-                If c = "'"c OrElse c = """"c Then
+                If c = "'"c Then
                     While j < s.Length AndAlso s(j) <> c : j += 1 : End While
                     j += 1
                 ElseIf Char.IsDigit(c) OrElse (c = "."c AndAlso j < s.Length AndAlso Char.IsDigit(s(j))) Then
@@ -60,17 +60,12 @@ Namespace Sybase.DataWindow
             Return n
         End Function
         Private Function PAnd() As DwNode
-            Dim n As DwNode = PNot()
-            While Peek() = "and" : Take() : n = New DwNode("and", Nothing, n, PNot()) : End While
+            Dim n As DwNode = PCmp()
+            While Peek() = "and" : Take() : n = New DwNode("and", Nothing, n, PCmp()) : End While
             Return n
         End Function
-        Private Function PNot() As DwNode
-            If Peek() = "not" Then Take() : Return New DwNode("not", Nothing, PNot())
-            Return PCmp()
-        End Function
         Private Function PCmp() As DwNode
-            Dim a As DwNode = PAdd(), neg As Boolean = False
-            If Peek() = "not" AndAlso "like in between".Contains(Peek(1)) Then Take() : neg = True
+            Dim a As DwNode = PAdd()
             Dim op As String = Peek(), n As DwNode
             Select Case op
                 Case "=", "<>", "!=", "<", ">", "<=", ">=", "like"
@@ -84,7 +79,7 @@ Namespace Sybase.DataWindow
                 Case Else
                     Return a
             End Select
-            Return If(neg, New DwNode("not", Nothing, n), n)
+            Return n
         End Function
         Private Function PAdd() As DwNode
             Dim n As DwNode = PMul()
@@ -109,7 +104,7 @@ Namespace Sybase.DataWindow
             If t = "(" Then
                 Dim n As DwNode = POr() : Take(")") : Return n
             End If
-            If c = "'"c OrElse c = """"c Then Return New DwNode("lit", t.Substring(1, Math.Max(0, t.Length - 2)))
+            If c = "'"c Then Return New DwNode("lit", t.Substring(1, Math.Max(0, t.Length - 2)))
             If Char.IsDigit(c) OrElse c = "."c Then Return New DwNode("lit", Decimal.Parse(t, Globalization.CultureInfo.InvariantCulture))
             If Not (Char.IsLetter(c) OrElse c = "_"c OrElse c = "#"c) Then Throw New ArgumentException("unexpected " & t)
             If Peek() = "(" Then
@@ -166,10 +161,6 @@ Namespace Sybase.DataWindow
                     Dim a As Boolean = IsTrue(n.K(0), row)
                     If n.Op = "and" Then Return a AndAlso IsTrue(n.K(1), row)
                     Return a OrElse IsTrue(n.K(1), row)
-                Case "not"
-                    Dim v As Object = Ev(n.K(0), row)
-                    If v Is Nothing Then Return Nothing
-                    Return Not CBool(v)
                 Case "neg"
                     Dim v As Object = Ev(n.K(0), row)
                     Return If(v Is Nothing, Nothing, CObj(-ToDec(v)))
@@ -261,7 +252,6 @@ Namespace Sybase.DataWindow
                 Case "number", "dec", "real", "double" : Return ToDec(a(0))
                 Case "integer", "long", "int" : Return Decimal.Truncate(ToDec(a(0)))
                 Case "len" : Return CDec(ToStr(a(0)).Length)
-                Case "trim" : Return ToStr(a(0)).Trim()
                 Case "upper" : Return ToStr(a(0)).ToUpper()
                 Case "lower" : Return ToStr(a(0)).ToLower()
                 Case "left" : Return Strings.Left(ToStr(a(0)), CInt(ToDec(a(1))))
