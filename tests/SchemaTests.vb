@@ -27,7 +27,8 @@ Public Class SchemaTests
         Dim p = Process.Start(New ProcessStartInfo("bash", "DB/setup.sh takuhai_schematest") With {.UseShellExecute = False})
         p.WaitForExit()
         Assert.Equal(0, p.ExitCode)
-        Dim cn As Object = NewOle("OleDbConnection", takuhai_f.getConnStr().Replace("takuhai_f", "takuhai_schematest"))
+        Dim cn As Object = NewOle("OleDbConnection")
+        cn.ConnectionString = takuhai_f.getConnStr().Replace("takuhai_f", "takuhai_schematest")
         cn.Open()
         Try
             Assert.Equal("00001", Scalar(cn, "select company_cd from m_company"))
@@ -41,7 +42,8 @@ Public Class SchemaTests
 
     <Fact>
     Public Sub Procedures_add_the_client_as_destination_save_the_order_write_history_and_delete()
-        Dim cn As Object = NewOle("OleDbConnection", takuhai_f.getConnStr())
+        Dim cn As Object = NewOle("OleDbConnection")
+        cn.ConnectionString = takuhai_f.getConnStr()
         cn.Open()
         Dim id As Long = Scalar(cn, "insert into m_irainusi (irai_name, irai_tel) values ('試験依頼主', '03-0000-0000') returning id")
         Try

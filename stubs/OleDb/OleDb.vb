@@ -1,6 +1,5 @@
 ' Stand-in for System.Data.OleDb (Mono's throws NotImplementedException): the types and members the program uses,
 ' each handing its calls on to System.Data.Odbc with the OLE DB connection string and procedure calls in ODBC form.
-Imports System.Collections.Generic
 Imports System.ComponentModel
 Imports System.Configuration
 Imports System.Data.Common
@@ -13,13 +12,6 @@ Namespace Global.System.Data.OleDb
         Inherits Component
         Friend ReadOnly Odbc As New OdbcConnection
         Private cs As String = ""
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(ByVal connectionString As String)
-            Me.ConnectionString = connectionString
-        End Sub
 
         ' Provider=SQLOLEDB;Data Source;Initial Catalog;User ID;Password become Server, Database, Uid and Pwd for the
         ' ODBC driver that appSettings "odbc.Driver" names. A string without Provider is taken as ODBC already.
@@ -133,15 +125,6 @@ Namespace Global.System.Data.OleDb
             End Set
         End Property
 
-        Public Property CommandTimeout() As Integer
-            Get
-                Return Odbc.CommandTimeout
-            End Get
-            Set(ByVal value As Integer)
-                Odbc.CommandTimeout = value
-            End Set
-        End Property
-
         ' A stored procedure's bare name becomes the ODBC call escape, one marker per parameter.
         Friend Function Prep() As OdbcCommand
             Odbc.CommandText = CommandText
@@ -206,8 +189,6 @@ Namespace Global.System.Data.OleDb
         Private ReadOnly a As New OdbcDataAdapter
         Public Property SelectCommand As OleDbCommand
         Public Property InsertCommand As OleDbCommand
-        Public Property UpdateCommand As OleDbCommand
-        Public Property DeleteCommand As OleDbCommand
 
         Public Sub New()
         End Sub
@@ -225,8 +206,6 @@ Namespace Global.System.Data.OleDb
         Private Function Odbc() As OdbcDataAdapter
             a.SelectCommand = SelectCommand?.Prep()
             a.InsertCommand = InsertCommand?.Prep()
-            a.UpdateCommand = UpdateCommand?.Prep()
-            a.DeleteCommand = DeleteCommand?.Prep()
             Return a
         End Function
 
@@ -234,16 +213,8 @@ Namespace Global.System.Data.OleDb
             Return Odbc().Fill(dataSet, srcTable)
         End Function
 
-        Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Return Odbc().Fill(dataTable)
-        End Function
-
         Public Function Update(ByVal dataSet As DataSet, Optional ByVal srcTable As String = "Table") As Integer
             Return Odbc().Update(dataSet, srcTable)
-        End Function
-
-        Public Function Update(ByVal dataTable As DataTable) As Integer
-            Return Odbc().Update(dataTable)
         End Function
     End Class
 
@@ -251,42 +222,17 @@ Namespace Global.System.Data.OleDb
         Friend ReadOnly Odbc As New OdbcParameter
         Private type As OleDbType
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal name As String, ByVal value As Object)
             Odbc.ParameterName = name
             Odbc.Value = value
         End Sub
 
-        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0, Optional ByVal srcColumn As String = Nothing)
+        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, ByVal size As Integer, ByVal srcColumn As String)
             Odbc.ParameterName = name
             OleDbType = dataType
             Odbc.Size = size
             Odbc.SourceColumn = srcColumn
         End Sub
-
-        ' The two long forms a designer writes for adapter commands.
-        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, ByVal size As Integer, ByVal direction As ParameterDirection, ByVal isNullable As Boolean, ByVal precision As Byte, ByVal scale As Byte, ByVal srcColumn As String, ByVal srcVersion As DataRowVersion, ByVal value As Object)
-            Me.New(name, dataType, size, direction, precision, scale, srcColumn, srcVersion, False, value)
-            Odbc.IsNullable = isNullable
-        End Sub
-
-        Public Sub New(ByVal name As String, ByVal dataType As OleDbType, ByVal size As Integer, ByVal direction As ParameterDirection, ByVal precision As Byte, ByVal scale As Byte, ByVal srcColumn As String, ByVal srcVersion As DataRowVersion, ByVal sourceColumnNullMapping As Boolean, ByVal value As Object)
-            Me.New(name, dataType, size, srcColumn)
-            Odbc.Direction = direction
-            Odbc.Precision = precision
-            Odbc.Scale = scale
-            Odbc.SourceVersion = srcVersion
-            Odbc.SourceColumnNullMapping = sourceColumnNullMapping
-            Odbc.Value = value
-        End Sub
-
-        Public ReadOnly Property ParameterName() As String
-            Get
-                Return Odbc.ParameterName
-            End Get
-        End Property
 
         Public Property Value() As Object
             Get
@@ -306,26 +252,8 @@ Namespace Global.System.Data.OleDb
                 type = t
                 Select Case t
                     Case OleDbType.BigInt : Odbc.OdbcType = OdbcType.BigInt
-                    Case OleDbType.Integer : Odbc.OdbcType = OdbcType.Int
-                    Case OleDbType.SmallInt : Odbc.OdbcType = OdbcType.SmallInt
-                    Case OleDbType.TinyInt, OleDbType.UnsignedTinyInt : Odbc.OdbcType = OdbcType.TinyInt
-                    Case OleDbType.Boolean : Odbc.OdbcType = OdbcType.Bit
-                    Case OleDbType.Double : Odbc.OdbcType = OdbcType.Double
-                    Case OleDbType.Single : Odbc.OdbcType = OdbcType.Real
-                    Case OleDbType.Currency, OleDbType.Decimal : Odbc.OdbcType = OdbcType.Decimal
-                    Case OleDbType.Numeric, OleDbType.VarNumeric : Odbc.OdbcType = OdbcType.Numeric
-                    Case OleDbType.Date, OleDbType.DBTimeStamp, OleDbType.Filetime : Odbc.OdbcType = OdbcType.DateTime
-                    Case OleDbType.DBDate : Odbc.OdbcType = OdbcType.Date
-                    Case OleDbType.DBTime : Odbc.OdbcType = OdbcType.Time
-                    Case OleDbType.Char : Odbc.OdbcType = OdbcType.Char
-                    Case OleDbType.VarChar : Odbc.OdbcType = OdbcType.VarChar
-                    Case OleDbType.LongVarChar : Odbc.OdbcType = OdbcType.Text
-                    Case OleDbType.WChar : Odbc.OdbcType = OdbcType.NChar
-                    Case OleDbType.LongVarWChar : Odbc.OdbcType = OdbcType.NText
-                    Case OleDbType.Binary : Odbc.OdbcType = OdbcType.Binary
-                    Case OleDbType.VarBinary : Odbc.OdbcType = OdbcType.VarBinary
-                    Case OleDbType.LongVarBinary : Odbc.OdbcType = OdbcType.Image
-                    Case OleDbType.Guid : Odbc.OdbcType = OdbcType.UniqueIdentifier
+                    Case OleDbType.Numeric : Odbc.OdbcType = OdbcType.Numeric
+                    Case OleDbType.Date : Odbc.OdbcType = OdbcType.DateTime
                     Case Else : Odbc.OdbcType = OdbcType.NVarChar
                 End Select
             End Set
@@ -334,7 +262,6 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbParameterCollection
         Private ReadOnly c As OdbcParameterCollection
-        Private ReadOnly list As New List(Of OleDbParameter)
 
         Friend Sub New(ByVal odbcParameters As OdbcParameterCollection)
             c = odbcParameters
@@ -342,7 +269,6 @@ Namespace Global.System.Data.OleDb
 
         Public Function Add(ByVal p As OleDbParameter) As OleDbParameter
             c.Add(p.Odbc)
-            list.Add(p)
             Return p
         End Function
 
@@ -350,8 +276,8 @@ Namespace Global.System.Data.OleDb
             Return Add(New OleDbParameter(name, value))
         End Function
 
-        Public Function Add(ByVal name As String, ByVal dataType As OleDbType, Optional ByVal size As Integer = 0, Optional ByVal srcColumn As String = Nothing) As OleDbParameter
-            Return Add(New OleDbParameter(name, dataType, size, srcColumn))
+        Public Function Add(ByVal name As String, ByVal dataType As OleDbType) As OleDbParameter
+            Return Add(New OleDbParameter(name, dataType, 0, Nothing))
         End Function
 
         Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
@@ -366,35 +292,17 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Clear()
             c.Clear()
-            list.Clear()
         End Sub
 
         Public ReadOnly Property Count() As Integer
             Get
-                Return list.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal index As Integer) As OleDbParameter
-            Get
-                Return list(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(ByVal name As String) As OleDbParameter
-            Get
-                Return list.Find(Function(p) p.ParameterName = name)
+                Return c.Count
             End Get
         End Property
     End Class
 
     Public Enum OleDbType
-        Empty = 0 : SmallInt = 2 : [Integer] = 3 : [Single] = 4 : [Double] = 5 : Currency = 6 : [Date] = 7 : BSTR = 8
-        IDispatch = 9 : [Error] = 10 : [Boolean] = 11 : [Variant] = 12 : IUnknown = 13 : [Decimal] = 14 : TinyInt = 16
-        UnsignedTinyInt = 17 : UnsignedSmallInt = 18 : UnsignedInt = 19 : BigInt = 20 : UnsignedBigInt = 21
-        Filetime = 64 : Guid = 72 : Binary = 128 : [Char] = 129 : WChar = 130 : Numeric = 131 : DBDate = 133
-        DBTime = 134 : DBTimeStamp = 135 : PropVariant = 138 : VarNumeric = 139 : VarChar = 200 : LongVarChar = 201
-        VarWChar = 202 : LongVarWChar = 203 : VarBinary = 204 : LongVarBinary = 205
+        [Date] = 7 : BigInt = 20 : Numeric = 131 : VarWChar = 202
     End Enum
 
 End Namespace

@@ -380,7 +380,7 @@ Namespace Sybase.DataWindow
         End Function
         ' the area inside border, title bar and scroll bars
         Private Function View() As Rectangle
-            Dim b As Integer = If(BorderStyle = DataWindowBorderStyle.None, 0, If(BorderStyle = DataWindowBorderStyle.FixedSingle, 1, 2))
+            Dim b As Integer = If(BorderStyle = DataWindowBorderStyle.None, 0, 2)
             Dim r As New Rectangle(b, b, ClientSize.Width - 2 * b, ClientSize.Height - 2 * b)
             If TitleBar Then r.Y += DwLayout.DwFont.Height + 6 : r.Height -= DwLayout.DwFont.Height + 6
             If _vs IsNot Nothing AndAlso _vs.Visible Then r.Width -= _vs.Width
@@ -438,7 +438,6 @@ Namespace Sybase.DataWindow
             End If
             Select Case BorderStyle
                 Case DataWindowBorderStyle.Fixed3D : ControlPaint.DrawBorder3D(g, ClientRectangle, Border3DStyle.Sunken)
-                Case DataWindowBorderStyle.FixedSingle : ControlPaint.DrawBorder(g, ClientRectangle, Color.Black, ButtonBorderStyle.Solid)
             End Select
             MyBase.OnPaint(e)
             SyncCell() : PlaceEditor()

@@ -240,9 +240,7 @@ Namespace Sybase.DataWindow
         Friend Function MoveToRow(row As Integer) As Boolean
             row = Math.Max(0, Math.Min(row, RowCount))
             If row = Dw.Cur Then Return True
-            Dim e As New RowFocusChangingEventArgs(Dw.CurrentRow, row)
-            RaiseEvent RowFocusChanging(Me, e)
-            If e.Cancel Then Return False
+            RaiseEvent RowFocusChanging(Me, New RowFocusChangingEventArgs(Dw.CurrentRow))
             Dw.SetCurrent(row)
             RaiseEvent ItemFocusChanged(Me, New ItemFocusChangedEventArgs(Dw.CurrentRow, GetColumnName()))
             Invalidate()
@@ -264,7 +262,6 @@ Namespace Sybase.DataWindow
                 RaiseEvent ItemError(Me, ee)
                 Select Case CInt(ee.Action)
                     Case 1 : Return 1
-                    Case 2 : Dw.SetValue(row, o, Nothing) : Return 0
                     Case 3 : Return 2
                     Case Else : Return 3
                 End Select

@@ -78,13 +78,9 @@ Namespace Sybase.DataWindow
             If o Is Nothing Then Throw New ArgumentException("unknown column " & name & " in " & _obj)
             Return o
         End Function
-        Friend Function RowAt(row As Integer, Optional buffer As DataBuffer = DataBuffer.Primary) As DwRow
-            Dim l As List(Of DwRow) = Buf(buffer)
-            If Def Is Nothing OrElse row < 1 OrElse row > l.Count Then Throw New ArgumentOutOfRangeException("row", "row " & row & " out of range in " & _obj)
-            Return l(row - 1)
-        End Function
-        Private Function Buf(b As DataBuffer) As List(Of DwRow)
-            Return If(b = DataBuffer.Filter, Me.B.Filtered, If(b = DataBuffer.Delete, Me.B.Deleted, Me.B.Primary))
+        Friend Function RowAt(row As Integer) As DwRow
+            If Def Is Nothing OrElse row < 1 OrElse row > B.Primary.Count Then Throw New ArgumentOutOfRangeException("row", "row " & row & " out of range in " & _obj)
+            Return B.Primary(row - 1)
         End Function
         Friend Function ColValue(row As Integer, i As Integer) As Object
             Dim r As DwRow = RowAt(row)
@@ -227,12 +223,12 @@ Namespace Sybase.DataWindow
                     Dim k As Integer = Def.Args.FindIndex(Function(a) String.Equals(a(0), nm, StringComparison.OrdinalIgnoreCase))
                     If k >= 0 Then
                         Dim v As Object = If(k < args.Length, args(k), Nothing)
-                        If TypeOf v Is DBNull OrElse (TypeOf v Is String AndAlso Trim(CStr(v)) = "" AndAlso Not "string char".Contains(Def.Args(k)(1).ToLower())) Then v = Nothing
+                        If TypeOf v Is DBNull OrElse (TypeOf v Is String AndAlso Trim(CStr(v)) = "" AndAlso Def.Args(k)(1).ToLower() <> "string") Then v = Nothing
                         If v IsNot Nothing Then
                             Select Case Def.Args(k)(1).ToLower()
-                                Case "string", "char" : v = ToStr(v)
-                                Case "long", "int", "integer", "ulong" : v = CLng(ToDec(v))
-                                Case "date", "datetime", "time" : v = ToDate(v)
+                                Case "string" : v = ToStr(v)
+                                Case "long" : v = CLng(ToDec(v))
+                                Case "datetime" : v = ToDate(v)
                                 Case Else : v = ToDec(v)
                             End Select
                         End If
@@ -251,13 +247,7 @@ Namespace Sybase.DataWindow
             r.IsNew = True
             For Each c As DwObj In Def.Cols
                 Dim init As String = c.Attr("initial")
-                If init IsNot Nothing Then
-                    Select Case init.ToLower()
-                        Case "today" : r.V(c.Index) = Date.Today
-                        Case "now" : r.V(c.Index) = Date.Now
-                        Case Else : r.V(c.Index) = Conv(c, init)
-                    End Select
-                End If
+                If init IsNot Nothing Then r.V(c.Index) = Conv(c, init)
             Next
             If row <= 0 OrElse row > p.Count Then
                 r.Seq = B.NextSeq : B.NextSeq += 1 : p.Add(r) : row = p.Count
@@ -323,7 +313,7 @@ Namespace Sybase.DataWindow
         End Sub
 
         Public Function GetRowStatus(row As Integer, buffer As DataBuffer) As RowStatus
-            Dim r As DwRow = RowAt(row, buffer)
+            Dim r As DwRow = RowAt(row)
             If r.IsNew Then Return If(r.Modified, RowStatus.NewModified, RowStatus.New)
             Return If(r.Modified, RowStatus.DataModified, RowStatus.NotModified)
         End Function
@@ -553,13 +543,6 @@ Namespace Sybase.DataWindow
             p = p.Trim().ToLower()
             Select Case p
                 Case "edit.style" : Return "edit"
-                Case "dddw.name" : Return "dddw"
-                Case "dddw.datacolumn" : Return "data"
-                Case "dddw.displaycolumn" : Return "display"
-                Case "expression" : Return "expr"
-                Case "checkbox.on" : Return "on"
-                Case "checkbox.off" : Return "off"
-                Case "header.text" : Return "header"
             End Select
             Return p
         End Function
@@ -591,7 +574,6 @@ Namespace Sybase.DataWindow
                 Select Case e.ToLower()
                     Case "datawindow.column.count" : Return Def.Cols.Count.ToString()
                     Case "datawindow.lastrowonpage" : Return PageLast(Page(TopRow)).ToString()
-                    Case "datawindow.table.select" : Return GetSqlSelect()
                 End Select
                 Dim v As String = Nothing
                 If Def.Props.TryGetValue(e, v) OrElse Defaults.TryGetValue(e, v) Then Return v
@@ -611,7 +593,7 @@ Namespace Sybase.DataWindow
             Dim i As Integer = If(expression, "").IndexOf("="c)
             If i < 0 Then Return "missing ="
             Dim v As String = expression.Substring(i + 1).Trim()
-            If v.Length >= 2 AndAlso (v(0) = "'"c OrElse v(0) = """"c) AndAlso v(v.Length - 1) = v(0) Then v = v.Substring(1, v.Length - 2)
+            If v.Length >= 2 AndAlso v(0) = "'"c AndAlso v(v.Length - 1) = v(0) Then v = v.Substring(1, v.Length - 2)
             Return SetProp(expression.Substring(0, i), v)
         End Function
         Public Sub SetProperty(name As String, value As String)
@@ -620,7 +602,6 @@ Namespace Sybase.DataWindow
         Private Function SetProp(name As String, value As String) As String
             name = name.Trim()
             If Def Is Nothing Then Return "no object"
-            If name.ToLower() = "datawindow.table.select" Then SetSqlSelect(value) : Return ""
             If name.ToLower().StartsWith("datawindow.") Then
                 Def.Props(name) = value
             Else
@@ -672,8 +653,6 @@ Namespace Sybase.DataWindow
 
     Partial Public Class DataStore
         Inherits DwData
-        Public Sub New()
-        End Sub
         Public Sub New(library As String, dataObject As String)
             LibraryList = library : DataWindowObject = dataObject
         End Sub

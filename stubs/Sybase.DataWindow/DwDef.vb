@@ -3,7 +3,7 @@
 ' dw/a then dw/b; an empty LibraryList searches every folder), one file per object: dw/<library>/<object>.xml.
 ' Format (attribute names are the property names Describe/Modify use; all optional but name):
 ' <dw presentation="grid|freeform|report" table="update_table" sort="col A, col2 D" filter="expr" rowsperpage="40">
-'   <arg name="company_cd" type="string|number|long|decimal|datetime|date"/>   retrieval arguments, in order
+'   <arg name="company_cd" type="string|number|long|datetime"/>   retrieval arguments, in order
 '   <sql>SELECT a, b FROM t WHERE company_cd = :company_cd</sql>  select list in column order; :arg -> ODBC ? parameter
 '   <column name="cd_x" dbname="cd" coltype="char(10)|long|number|decimal(2)|datetime|date" key="yes" identity="yes"
 '           update="no" initial="0" tag="label" header="heading" width="80" visible="0" protect="1" format="#,##0"
@@ -16,9 +16,8 @@
 '   <prop name="DataWindow.Print.Orientation" value="1"/>
 ' </dw>
 ' Any other attribute (tabsequence, alignment, font, ...) is kept for the screen and answered by Describe.
-' Expressions: columns, 'text', numbers, = <> < > <= >= like (% _) in (..) between .. and .., and/or/not, + - * / ^,
-' isnull if datetime date string(x, fmt) number integer len left right mid trim upper lower year month day abs round
-' truncate today now page pagecount getrow rowcount, sum/count/avg/max/min(x [for all|for group n|for page]).
+' Expressions: columns, 'text', numbers, = <> < > <= >= like (% _) in (..) between .. and .., and/or, + -,
+' isnull if datetime string(x, fmt) len left mid(x, n) page pagecount, sum/count(x [for all|for group n]).
 Imports System.Xml
 Namespace Sybase.DataWindow
     ' one column, computed field or text object; A holds every attribute

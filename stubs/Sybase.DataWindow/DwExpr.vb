@@ -1,7 +1,7 @@
 ' Stand-in for the DataWindow library's expression language (filters, sorts, FindRow, computed fields, Evaluate).
 Namespace Sybase.DataWindow
     Friend Class DwNode
-        Friend Op As String      ' lit col cmp fn and or neg like in between = <> < > <= >= + - * / ^
+        Friend Op As String      ' lit col cmp fn and or like in between = <> < > <= >= + -
         Friend Val As Object     ' literal, column index, computed DwObj or function name
         Friend Scope As String = "all"
         Friend ReadOnly K As New List(Of DwNode)
@@ -32,11 +32,11 @@ Namespace Sybase.DataWindow
                 If c = "'"c Then
                     While j < s.Length AndAlso s(j) <> c : j += 1 : End While
                     j += 1
-                ElseIf Char.IsDigit(c) OrElse (c = "."c AndAlso j < s.Length AndAlso Char.IsDigit(s(j))) Then
+                ElseIf Char.IsDigit(c) Then
                     While j < s.Length AndAlso (Char.IsDigit(s(j)) OrElse s(j) = "."c) : j += 1 : End While
-                ElseIf Char.IsLetter(c) OrElse c = "_"c OrElse c = "#"c Then
-                    While j < s.Length AndAlso (Char.IsLetterOrDigit(s(j)) OrElse s(j) = "_"c OrElse s(j) = "#"c OrElse s(j) = "$"c) : j += 1 : End While
-                ElseIf j < s.Length AndAlso "<>=!".IndexOf(c) >= 0 AndAlso "<>=".IndexOf(s(j)) >= 0 Then
+                ElseIf Char.IsLetter(c) OrElse c = "_"c Then
+                    While j < s.Length AndAlso (Char.IsLetterOrDigit(s(j)) OrElse s(j) = "_"c) : j += 1 : End While
+                ElseIf j < s.Length AndAlso "<>".IndexOf(c) >= 0 AndAlso "<>=".IndexOf(s(j)) >= 0 Then
                     j += 1
                 End If
                 t.Add(s.Substring(i, Math.Min(j, s.Length) - i))
@@ -68,8 +68,8 @@ Namespace Sybase.DataWindow
             Dim a As DwNode = PAdd()
             Dim op As String = Peek(), n As DwNode
             Select Case op
-                Case "=", "<>", "!=", "<", ">", "<=", ">=", "like"
-                    Take() : n = New DwNode(If(op = "!=", "<>", op), Nothing, a, PAdd())
+                Case "=", "<>", "<", ">", "<=", ">=", "like"
+                    Take() : n = New DwNode(op, Nothing, a, PAdd())
                 Case "in"
                     Take() : Take("(") : n = New DwNode("in", Nothing, a)
                     Do : n.K.Add(PAdd()) : Loop While Take() = ","
@@ -82,20 +82,8 @@ Namespace Sybase.DataWindow
             Return n
         End Function
         Private Function PAdd() As DwNode
-            Dim n As DwNode = PMul()
-            While Peek() = "+" OrElse Peek() = "-" : n = New DwNode(Take(), Nothing, n, PMul()) : End While
-            Return n
-        End Function
-        Private Function PMul() As DwNode
-            Dim n As DwNode = PUn()
-            While Peek() = "*" OrElse Peek() = "/" : n = New DwNode(Take(), Nothing, n, PUn()) : End While
-            Return n
-        End Function
-        Private Function PUn() As DwNode
-            If Peek() = "-" Then Take() : Return New DwNode("neg", Nothing, PUn())
-            If Peek() = "+" Then Take() : Return PUn()
             Dim n As DwNode = PPrim()
-            If Peek() = "^" Then Take() : n = New DwNode("^", Nothing, n, PUn())
+            While Peek() = "+" OrElse Peek() = "-" : n = New DwNode(Take(), Nothing, n, PPrim()) : End While
             Return n
         End Function
         Private Function PPrim() As DwNode
@@ -105,8 +93,8 @@ Namespace Sybase.DataWindow
                 Dim n As DwNode = POr() : Take(")") : Return n
             End If
             If c = "'"c Then Return New DwNode("lit", t.Substring(1, Math.Max(0, t.Length - 2)))
-            If Char.IsDigit(c) OrElse c = "."c Then Return New DwNode("lit", Decimal.Parse(t, Globalization.CultureInfo.InvariantCulture))
-            If Not (Char.IsLetter(c) OrElse c = "_"c OrElse c = "#"c) Then Throw New ArgumentException("unexpected " & t)
+            If Char.IsDigit(c) Then Return New DwNode("lit", Decimal.Parse(t, Globalization.CultureInfo.InvariantCulture))
+            If Not (Char.IsLetter(c) OrElse c = "_"c) Then Throw New ArgumentException("unexpected " & t)
             If Peek() = "(" Then
                 Take()
                 Dim f As New DwNode("fn", t.ToLower())
@@ -123,11 +111,6 @@ Namespace Sybase.DataWindow
                 End If
                 Return f
             End If
-            Select Case t.ToLower()
-                Case "true" : Return New DwNode("lit", True)
-                Case "false" : Return New DwNode("lit", False)
-            End Select
-            If c = "#"c Then Return New DwNode("col", CInt(t.Substring(1)) - 1)
             Dim o As DwObj = Nothing
             If Def IsNot Nothing AndAlso Def.Objs.TryGetValue(t, o) Then
                 If o.Kind = "column" Then Return New DwNode("col", o.Index)
@@ -161,9 +144,6 @@ Namespace Sybase.DataWindow
                     Dim a As Boolean = IsTrue(n.K(0), row)
                     If n.Op = "and" Then Return a AndAlso IsTrue(n.K(1), row)
                     Return a OrElse IsTrue(n.K(1), row)
-                Case "neg"
-                    Dim v As Object = Ev(n.K(0), row)
-                    Return If(v Is Nothing, Nothing, CObj(-ToDec(v)))
                 Case "fn" : Return Fn(n, row)
                 Case "in"
                     Dim a As Object = Ev(n.K(0), row)
@@ -197,47 +177,28 @@ Namespace Sybase.DataWindow
             End Select
             If x Is Nothing OrElse y Is Nothing Then Return Nothing
             If n.Op = "+" AndAlso (TypeOf x Is String OrElse TypeOf y Is String) AndAlso (TypeOf x Is String AndAlso TypeOf y Is String OrElse Not (IsNum(x) AndAlso IsNum(y))) Then Return ToStr(x) & ToStr(y)
-            If n.Op = "+" AndAlso TypeOf x Is Date Then Return CDate(x).AddDays(CDbl(ToDec(y)))
-            Dim p As Decimal = ToDec(x), q As Decimal = ToDec(y)
-            Select Case n.Op
-                Case "+" : Return p + q
-                Case "-" : Return p - q
-                Case "*" : Return p * q
-                Case "/" : Return If(q = 0, Nothing, CObj(p / q))
-                Case Else : Return CDec(Math.Pow(CDbl(p), CDbl(q)))
-            End Select
+            If n.Op = "+" Then Return ToDec(x) + ToDec(y)
+            Return ToDec(x) - ToDec(y)
         End Function
 
         Private Function Fn(n As DwNode, row As Integer) As Object
             Dim f As String = CStr(n.Val)
             Select Case f
-                Case "sum", "count", "avg", "max", "min"
-                    Dim r1 As Integer = 1, r2 As Integer = RowCount, acc As Object = Nothing, cnt As Integer = 0, sum As Decimal = 0
+                Case "sum", "count"
+                    Dim r1 As Integer = 1, r2 As Integer = RowCount, cnt As Integer = 0, sum As Decimal = 0
                     If n.Scope.StartsWith("group") Then
                         Dim lv As Integer = CInt(Val(n.Scope.Substring(5)))
                         r1 = GroupFirst(lv, row) : r2 = GroupLast(lv, row)
-                    ElseIf n.Scope = "page" Then
-                        r1 = PageFirst(Page(row)) : r2 = PageLast(Page(row))
                     End If
                     For r As Integer = r1 To r2
                         Dim v As Object = Ev(n.K(0), r)
                         If v Is Nothing Then Continue For
                         cnt += 1
-                        If f = "sum" OrElse f = "avg" Then sum += ToDec(v)
-                        If (f = "max" AndAlso (acc Is Nothing OrElse Cmp(v, acc) > 0)) OrElse (f = "min" AndAlso (acc Is Nothing OrElse Cmp(v, acc) < 0)) Then acc = v
+                        sum += If(f = "sum", ToDec(v), 0D)
                     Next
-                    Select Case f
-                        Case "sum" : Return sum
-                        Case "count" : Return CDec(cnt)
-                        Case "avg" : Return If(cnt = 0, Nothing, CObj(sum / cnt))
-                        Case Else : Return acc
-                    End Select
+                    Return If(f = "sum", sum, CDec(cnt))
                 Case "page" : Return CDec(Page(row))
                 Case "pagecount" : Return CDec(PageCount())
-                Case "getrow" : Return CDec(row)
-                Case "rowcount" : Return CDec(RowCount)
-                Case "today" : Return Date.Today
-                Case "now" : Return Date.Now
                 Case "if" : Return If(IsTrue(n.K(0), row), Ev(n.K(1), row), Ev(n.K(2), row))
                 Case "isnull" : Return Ev(n.K(0), row) Is Nothing
             End Select
@@ -247,22 +208,11 @@ Namespace Sybase.DataWindow
             Next
             If a.Count = 0 OrElse a(0) Is Nothing Then Return Nothing
             Select Case f
-                Case "datetime", "date" : Dim d As Date = ToDate(a(0)) : Return If(f = "date", d.Date, d)
+                Case "datetime" : Return ToDate(a(0))
                 Case "string" : Return FormatValue(a(0), If(a.Count > 1, ToStr(a(1)), Nothing))
-                Case "number", "dec", "real", "double" : Return ToDec(a(0))
-                Case "integer", "long", "int" : Return Decimal.Truncate(ToDec(a(0)))
                 Case "len" : Return CDec(ToStr(a(0)).Length)
-                Case "upper" : Return ToStr(a(0)).ToUpper()
-                Case "lower" : Return ToStr(a(0)).ToLower()
                 Case "left" : Return Strings.Left(ToStr(a(0)), CInt(ToDec(a(1))))
-                Case "right" : Return Strings.Right(ToStr(a(0)), CInt(ToDec(a(1))))
-                Case "mid" : Return If(a.Count > 2, Mid(ToStr(a(0)), CInt(ToDec(a(1))), CInt(ToDec(a(2)))), Mid(ToStr(a(0)), CInt(ToDec(a(1)))))
-                Case "year" : Return CDec(ToDate(a(0)).Year)
-                Case "month" : Return CDec(ToDate(a(0)).Month)
-                Case "day" : Return CDec(ToDate(a(0)).Day)
-                Case "abs" : Return Math.Abs(ToDec(a(0)))
-                Case "round" : Return Math.Round(ToDec(a(0)), CInt(ToDec(a(1))), MidpointRounding.AwayFromZero)
-                Case "truncate" : Return Math.Truncate(ToDec(a(0)) * CDec(10 ^ ToDec(a(1)))) / CDec(10 ^ ToDec(a(1)))
+                Case "mid" : Return Mid(ToStr(a(0)), CInt(ToDec(a(1))))
             End Select
             Throw New ArgumentException("unknown function " & f)
         End Function

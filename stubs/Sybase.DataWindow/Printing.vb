@@ -263,14 +263,9 @@ Namespace Sybase.DataWindow
     End Class
 
     Friend Module DwPrint
-        ' paper size (96 dpi pixels) from DataWindow.Print.Paper.Size (9 A4, 12 B4, 8 A3) and Orientation (1 landscape)
+        ' paper size (96 dpi pixels): A4, the size of the program's objects, and Orientation (1 landscape)
         Friend Function PageSize(d As DwData) As Size
-            Dim s As Size
-            Select Case CInt(Val(d.Describe("DataWindow.Print.Paper.Size")))
-                Case 8 : s = New Size(1123, 1587)
-                Case 12 : s = New Size(971, 1376)
-                Case Else : s = New Size(794, 1123)
-            End Select
+            Dim s As New Size(794, 1123)
             If d.Describe("DataWindow.Print.Orientation") = "1" Then s = New Size(s.Height, s.Width)
             Return s
         End Function
@@ -342,7 +337,7 @@ Namespace Sybase.DataWindow
                 ' an unknown name keeps the default printer (Mono throws on setting one, so it is looked up first)
                 If Drawing.Printing.PrinterSettings.InstalledPrinters.Cast(Of String)().Contains(pn) Then doc.PrinterSettings.PrinterName = pn
                 Dim ps As Size = PageSize(d), land As Boolean = ps.Width > ps.Height
-                Dim want As String = If(Math.Max(ps.Width, ps.Height) = 1587, "A3", If(Math.Max(ps.Width, ps.Height) = 1376, "B4", "A4"))
+                Dim want As String = "A4"
                 For Each z As Drawing.Printing.PaperSize In doc.PrinterSettings.PaperSizes
                     If z.PaperName = want OrElse z.PaperName = want & " (JIS)" OrElse z.Kind.ToString() = want Then doc.DefaultPageSettings.PaperSize = z : Exit For
                 Next

@@ -10,8 +10,6 @@ Namespace Sybase.DataWindow
         Public Property DbParameter As String
         Public Property Lock As String
         Public Property AutoCommit As Boolean = True
-        Public Property SqlCode As Integer
-        Public Property SqlErrText As String = ""
         Friend Conn As OdbcConnection
         Friend Tx As OdbcTransaction
 
@@ -32,10 +30,8 @@ Namespace Sybase.DataWindow
                                           ";Uid=" & UserId & ";Pwd=" & Password & ";")
                 Conn.Open()
                 If Not AutoCommit Then Tx = Conn.BeginTransaction()
-                SetOk()
             Catch ex As Exception
                 Conn = Nothing
-                SetErr(ex)
                 Throw New DbErrorException(ex.Message)
             End Try
         End Sub
@@ -47,7 +43,6 @@ Namespace Sybase.DataWindow
             End Try
             Tx = Nothing : Dirty = False
             If Conn IsNot Nothing Then Conn.Close() : Conn = Nothing
-            SetOk()
         End Sub
 
         Public Sub Commit()
@@ -59,14 +54,12 @@ Namespace Sybase.DataWindow
         End Sub
 
         Private Sub EndTx(ok As Boolean)
-            If Not IsConnected Then SqlCode = -1 : SqlErrText = "not connected" : Return
+            If Not IsConnected Then Return
             Try
                 If Tx IsNot Nothing Then
                     If ok Then Tx.Commit() Else Tx.Rollback()
                 End If
-                SetOk()
             Catch ex As Exception
-                SetErr(ex)
             End Try
             Try
                 Tx = If(AutoCommit, Nothing, Conn.BeginTransaction())
@@ -101,10 +94,8 @@ Namespace Sybase.DataWindow
                     End While
                 End Using
                 If sp Then Cmd("RELEASE SAVEPOINT dw_read", New List(Of Object)).ExecuteNonQuery() Else EndRead(True)
-                SetOk()
                 Return res
             Catch ex As Exception When Not TypeOf ex Is DbErrorException
-                SetErr(ex)
                 Try
                     If sp Then Cmd("ROLLBACK TO SAVEPOINT dw_read", New List(Of Object)).ExecuteNonQuery() Else EndRead(False)
                 Catch
@@ -125,20 +116,11 @@ Namespace Sybase.DataWindow
                 Using c As OdbcCommand = Cmd(sql, ps)
                     Dim n As Object = If(count, c.ExecuteNonQuery(), c.ExecuteScalar())
                     If count AndAlso CInt(n) <> 1 Then Throw New DbErrorException("Row changed between retrieve and update (" & CInt(n) & " rows): " & sql)
-                    SetOk()
                     Return n
                 End Using
             Catch ex As Exception When Not TypeOf ex Is DbErrorException
-                SetErr(ex)
                 Throw New DbErrorException(ex.Message)
             End Try
         End Function
-
-        Friend Sub SetOk()
-            SqlCode = 0 : SqlErrText = ""
-        End Sub
-        Friend Sub SetErr(ex As Exception)
-            SqlCode = -1 : SqlErrText = ex.Message
-        End Sub
     End Class
 End Namespace

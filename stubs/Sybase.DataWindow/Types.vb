@@ -8,18 +8,15 @@ Namespace Sybase.DataWindow
     End Enum
     Public Enum DataBuffer
         Primary = 0
-        Filter = 1
-        Delete = 2
     End Enum
     ' 0 accept, 1 reject and keep focus, 2 reject but let focus move
     Public Enum ItemChangedAction
-        Accept = 0
         AcceptAnyway = 0
         Reject = 1
         RejectAndAllowFocusChange = 2
         ReplaceText = 2
     End Enum
-    ' 0 reject with message, 1 reject silently, 2 accept the text, 3 reject but let focus move (keeps a value the handler set)
+    ' 0 reject with message, 1 reject silently, 3 reject but let focus move (keeps a value the handler set)
     Public Enum ItemErrorAction
         ShowMessage = 0
         ShowPrompt = 0
@@ -27,7 +24,6 @@ Namespace Sybase.DataWindow
         ShowPopupAfterAction = 0
         RevertDataValue = 0
         Reject = 1
-        Accept = 2
         RejectAndAllowFocusChange = 3
         AcceptText = 3
         AcceptDataValue = 3
@@ -53,7 +49,6 @@ Namespace Sybase.DataWindow
     End Enum
     ' flags: 1 horizontal, 4 vertical
     Public Enum DataWindowScrollBars
-        None = 0
         Horizontal = 1
         Vertical = 4
         VerticalOnly = 4
@@ -65,7 +60,6 @@ Namespace Sybase.DataWindow
     End Enum
     Public Enum DataWindowBorderStyle
         None = 0
-        FixedSingle = 1
         Fixed3D = 2
     End Enum
     Public Enum FileSaveAsType
@@ -74,12 +68,11 @@ Namespace Sybase.DataWindow
 
     Public Class DbErrorException
         Inherits Exception
-        Public Sub New(msg As String, Optional code As Integer = -1)
+        Public Sub New(msg As String)
             MyBase.New(msg)
-            SqlErrorText = msg : SqlDbCode = code
+            SqlErrorText = msg
         End Sub
         Public Property SqlErrorText As String
-        Public Property SqlDbCode As Integer
     End Class
 
     Public Class ItemEventArgs
@@ -120,12 +113,10 @@ Namespace Sybase.DataWindow
     End Class
     Public Class RowFocusChangingEventArgs
         Inherits EventArgs
-        Public Sub New(cur As Integer, nw As Integer)
-            CurrentRowNumber = cur : NewRowNumber = nw
+        Public Sub New(cur As Integer)
+            CurrentRowNumber = cur
         End Sub
         Public ReadOnly Property CurrentRowNumber As Integer
-        Public ReadOnly Property NewRowNumber As Integer
-        Public Property Cancel As Boolean
     End Class
     Public Class ButtonClickedEventArgs
         Inherits EventArgs
