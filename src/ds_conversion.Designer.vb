@@ -96,8 +96,6 @@ Partial Public Class ds_conversion
         Private columnHINMEI As Global.System.Data.DataColumn
         Private columnKIKAKU As Global.System.Data.DataColumn
 
-        Public Event HINMEIRowChanged As HINMEIRowChangeEventHandler
-
         Public Sub New()
             MyBase.New
             Me.TableName = "HINMEI"
@@ -118,14 +116,6 @@ Partial Public Class ds_conversion
             End Get
         End Property
 
-        Public Overloads Sub AddHINMEIRow(ByVal row As HINMEIRow)
-            Me.Rows.Add(row)
-        End Sub
-
-        Public Function NewHINMEIRow() As HINMEIRow
-            Return CType(Me.NewRow,HINMEIRow)
-        End Function
-
         Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
             Return Me.Rows.GetEnumerator
         End Function
@@ -145,11 +135,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(HINMEIRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent HINMEIRowChanged(Me, New HINMEIRowChangeEvent(CType(e.Row,HINMEIRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -195,28 +180,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class HINMEIRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As HINMEIRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As HINMEIRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As HINMEIRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -224,13 +187,10 @@ Partial Public Class ds_conversion
     '''</summary>
     Partial Public Class HINMEISQLDataTable
         Inherits Global.System.Data.DataTable
-        Implements Global.System.Collections.IEnumerable
 
         Private columnID As Global.System.Data.DataColumn
         Private columnHINMEI_ID As Global.System.Data.DataColumn
         Private columnHINSYU_NAME As Global.System.Data.DataColumn
-
-        Public Event HINMEISQLRowChanged As HINMEISQLRowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -266,10 +226,6 @@ Partial Public Class ds_conversion
             Return CType(Me.NewRow,HINMEISQLRow)
         End Function
 
-        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
-            Return Me.Rows.GetEnumerator
-        End Function
-
         Private Sub InitClass()
             Me.columnID = New Global.System.Data.DataColumn("ID", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnID)
@@ -286,11 +242,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(HINMEISQLRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent HINMEISQLRowChanged(Me, New HINMEISQLRowChangeEvent(CType(e.Row,HINMEISQLRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -319,26 +270,13 @@ Partial Public Class ds_conversion
             End Set
         End Property
 
-        Public Property HINMEI_ID() As Decimal
-            Get
-                Try 
-                    Return CType(Me(Me.tableHINMEISQL.HINMEI_IDColumn),Decimal)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("値は DBNull であるため、取得できません。", e)
-                End Try
-            End Get
+        Public WriteOnly Property HINMEI_ID() As Decimal
             Set
                 Me(Me.tableHINMEISQL.HINMEI_IDColumn) = value
             End Set
         End Property
 
-        Public Property HINSYU_NAME() As String
-            Get
-                If Me.IsNull(Me.tableHINMEISQL.HINSYU_NAMEColumn) Then
-                    Return String.Empty
-                End If
-                Return CType(Me(Me.tableHINMEISQL.HINSYU_NAMEColumn),String)
-            End Get
+        Public WriteOnly Property HINSYU_NAME() As String
             Set
                 Me(Me.tableHINMEISQL.HINSYU_NAMEColumn) = value
             End Set
@@ -350,28 +288,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class HINMEISQLRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As HINMEISQLRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As HINMEISQLRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As HINMEISQLRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -382,8 +298,6 @@ Partial Public Class ds_conversion
         Implements Global.System.Collections.IEnumerable
 
 
-        Public Event IRAI_NINRowChanged As IRAI_NINRowChangeEventHandler
-
         Public Sub New()
             MyBase.New
             Me.TableName = "IRAI_NIN"
@@ -391,14 +305,6 @@ Partial Public Class ds_conversion
             Me.InitClass
             Me.EndInit
         End Sub
-
-        Public Overloads Sub AddIRAI_NINRow(ByVal row As IRAI_NINRow)
-            Me.Rows.Add(row)
-        End Sub
-
-        Public Function NewIRAI_NINRow() As IRAI_NINRow
-            Return CType(Me.NewRow,IRAI_NINRow)
-        End Function
 
         Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
             Return Me.Rows.GetEnumerator
@@ -418,11 +324,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(IRAI_NINRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent IRAI_NINRowChanged(Me, New IRAI_NINRowChangeEvent(CType(e.Row,IRAI_NINRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -444,28 +345,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class IRAI_NINRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As IRAI_NINRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As IRAI_NINRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As IRAI_NINRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -476,8 +355,6 @@ Partial Public Class ds_conversion
         Implements Global.System.Collections.IEnumerable
 
         Private columnID As Global.System.Data.DataColumn
-
-        Public Event IRAI_NINSQLRowChanged As IRAI_NINSQLRowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -521,11 +398,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(IRAI_NINSQLRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent IRAI_NINSQLRowChanged(Me, New IRAI_NINSQLRowChangeEvent(CType(e.Row,IRAI_NINSQLRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -560,28 +432,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class IRAI_NINSQLRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As IRAI_NINSQLRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As IRAI_NINSQLRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As IRAI_NINSQLRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -592,8 +442,6 @@ Partial Public Class ds_conversion
         Implements Global.System.Collections.IEnumerable
 
         Private columnNIUKE_NAME As Global.System.Data.DataColumn
-
-        Public Event NIUKE_NINRowChanged As NIUKE_NINRowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -608,14 +456,6 @@ Partial Public Class ds_conversion
                 Return Me.columnNIUKE_NAME
             End Get
         End Property
-
-        Public Overloads Sub AddNIUKE_NINRow(ByVal row As NIUKE_NINRow)
-            Me.Rows.Add(row)
-        End Sub
-
-        Public Function NewNIUKE_NINRow() As NIUKE_NINRow
-            Return CType(Me.NewRow,NIUKE_NINRow)
-        End Function
 
         Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
             Return Me.Rows.GetEnumerator
@@ -637,11 +477,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(NIUKE_NINRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent NIUKE_NINRowChanged(Me, New NIUKE_NINRowChangeEvent(CType(e.Row,NIUKE_NINRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -675,28 +510,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class NIUKE_NINRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As NIUKE_NINRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As NIUKE_NINRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As NIUKE_NINRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -704,13 +517,10 @@ Partial Public Class ds_conversion
     '''</summary>
     Partial Public Class NIUKE_NINSQLDataTable
         Inherits Global.System.Data.DataTable
-        Implements Global.System.Collections.IEnumerable
 
         Private columnID As Global.System.Data.DataColumn
         Private columnIRAI_ID As Global.System.Data.DataColumn
         Private columnTODOKE_NAME As Global.System.Data.DataColumn
-
-        Public Event NIUKE_NINSQLRowChanged As NIUKE_NINSQLRowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -746,10 +556,6 @@ Partial Public Class ds_conversion
             Return CType(Me.NewRow,NIUKE_NINSQLRow)
         End Function
 
-        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
-            Return Me.Rows.GetEnumerator
-        End Function
-
         Private Sub InitClass()
             Me.columnID = New Global.System.Data.DataColumn("ID", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnID)
@@ -769,11 +575,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(NIUKE_NINSQLRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent NIUKE_NINSQLRowChanged(Me, New NIUKE_NINSQLRowChangeEvent(CType(e.Row,NIUKE_NINSQLRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -802,26 +603,13 @@ Partial Public Class ds_conversion
             End Set
         End Property
 
-        Public Property IRAI_ID() As Decimal
-            Get
-                Try 
-                    Return CType(Me(Me.tableNIUKE_NINSQL.IRAI_IDColumn),Decimal)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("値は DBNull であるため、取得できません。", e)
-                End Try
-            End Get
+        Public WriteOnly Property IRAI_ID() As Decimal
             Set
                 Me(Me.tableNIUKE_NINSQL.IRAI_IDColumn) = value
             End Set
         End Property
 
-        Public Property TODOKE_NAME() As String
-            Get
-                If Me.IsNull(Me.tableNIUKE_NINSQL.TODOKE_NAMEColumn) Then
-                    Return String.Empty
-                End If
-                Return CType(Me(Me.tableNIUKE_NINSQL.TODOKE_NAMEColumn),String)
-            End Get
+        Public WriteOnly Property TODOKE_NAME() As String
             Set
                 Me(Me.tableNIUKE_NINSQL.TODOKE_NAMEColumn) = value
             End Set
@@ -833,28 +621,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class NIUKE_NINSQLRowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As NIUKE_NINSQLRow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As NIUKE_NINSQLRow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As NIUKE_NINSQLRow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -867,8 +633,6 @@ Partial Public Class ds_conversion
         Private columnNIUKE_NAME As Global.System.Data.DataColumn
         Private columnHINMEI As Global.System.Data.DataColumn
         Private columnKIKAKU As Global.System.Data.DataColumn
-
-        Public Event URIAGERowChanged As URIAGERowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -895,14 +659,6 @@ Partial Public Class ds_conversion
                 Return Me.columnKIKAKU
             End Get
         End Property
-
-        Public Overloads Sub AddURIAGERow(ByVal row As URIAGERow)
-            Me.Rows.Add(row)
-        End Sub
-
-        Public Function NewURIAGERow() As URIAGERow
-            Return CType(Me.NewRow,URIAGERow)
-        End Function
 
         Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
             Return Me.Rows.GetEnumerator
@@ -931,11 +687,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(URIAGERow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent URIAGERowChanged(Me, New URIAGERowChangeEvent(CType(e.Row,URIAGERow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -993,28 +744,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Public Class URIAGERowChangeEvent
         Inherits Global.System.EventArgs
-
-        Private eventRow As URIAGERow
-
-        Private eventAction As Global.System.Data.DataRowAction
-
-        Public Sub New(ByVal row As URIAGERow, ByVal action As Global.System.Data.DataRowAction)
-            MyBase.New
-            Me.eventRow = row
-            Me.eventAction = action
-        End Sub
-
-        Public ReadOnly Property Row() As URIAGERow
-            Get
-                Return Me.eventRow
-            End Get
-        End Property
-
-        Public ReadOnly Property Action() As Global.System.Data.DataRowAction
-            Get
-                Return Me.eventAction
-            End Get
-        End Property
     End Class
 
     '''<summary>
@@ -1022,7 +751,6 @@ Partial Public Class ds_conversion
     '''</summary>
     Partial Public Class URIAGESQLDataTable
         Inherits Global.System.Data.DataTable
-        Implements Global.System.Collections.IEnumerable
 
         Private columnIRAI_ID As Global.System.Data.DataColumn
         Private columnGAPI As Global.System.Data.DataColumn
@@ -1038,8 +766,6 @@ Partial Public Class ds_conversion
         Private columnUP_DAY As Global.System.Data.DataColumn
         Private columnTODOKE_ID As Global.System.Data.DataColumn
         Private columnSYOHIN_ID As Global.System.Data.DataColumn
-
-        Public Event URIAGESQLRowChanged As URIAGESQLRowChangeEventHandler
 
         Public Sub New()
             MyBase.New
@@ -1141,10 +867,6 @@ Partial Public Class ds_conversion
             Return CType(Me.NewRow,URIAGESQLRow)
         End Function
 
-        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
-            Return Me.Rows.GetEnumerator
-        End Function
-
         Private Sub InitClass()
             Me.columnIRAI_ID = New Global.System.Data.DataColumn("IRAI_ID", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
             MyBase.Columns.Add(Me.columnIRAI_ID)
@@ -1183,11 +905,6 @@ Partial Public Class ds_conversion
         Protected Overrides Function GetRowType() As Global.System.Type
             Return GetType(URIAGESQLRow)
         End Function
-
-        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
-            MyBase.OnRowChanged(e)
-            RaiseEvent URIAGESQLRowChanged(Me, New URIAGESQLRowChangeEvent(CType(e.Row,URIAGESQLRow), e.Action))
-        End Sub
     End Class
 
     '''<summary>
@@ -1214,27 +931,13 @@ Partial Public Class ds_conversion
             End Set
         End Property
 
-        Public Property TODOKE_ID() As Decimal
-            Get
-                Try 
-                    Return CType(Me(Me.tableURIAGESQL.TODOKE_IDColumn),Decimal)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("値は DBNull であるため、取得できません。", e)
-                End Try
-            End Get
+        Public WriteOnly Property TODOKE_ID() As Decimal
             Set
                 Me(Me.tableURIAGESQL.TODOKE_IDColumn) = value
             End Set
         End Property
 
-        Public Property SYOHIN_ID() As Decimal
-            Get
-                Try 
-                    Return CType(Me(Me.tableURIAGESQL.SYOHIN_IDColumn),Decimal)
-                Catch e As Global.System.InvalidCastException
-                    Throw New Global.System.Data.StrongTypingException("値は DBNull であるため、取得できません。", e)
-                End Try
-            End Get
+        Public WriteOnly Property SYOHIN_ID() As Decimal
             Set
                 Me(Me.tableURIAGESQL.SYOHIN_IDColumn) = value
             End Set
