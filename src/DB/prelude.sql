@@ -2,10 +2,7 @@
 create domain datetime as timestamp(3) without time zone;
 create function year(timestamp) returns integer language sql immutable strict as $$ select extract(year from $1)::integer $$;
 create function month(timestamp) returns integer language sql immutable strict as $$ select extract(month from $1)::integer $$;
-create function day(timestamp) returns integer language sql immutable strict as $$ select extract(day from $1)::integer $$;
 create function getdate() returns timestamp language sql stable as $$ select localtimestamp(3) $$;
-create function isnull(anycompatible, anycompatible) returns anycompatible language sql immutable as $$ select coalesce($1, $2) $$;
-create function len(text) returns integer language sql immutable as $$ select length(rtrim($1)) $$;
 -- string concatenation with +
 create operator + (leftarg = text, rightarg = text, function = textcat);
 -- nvarchar(n): a domain can't take a length, so a base type sharing varchar's internal functions
