@@ -247,8 +247,8 @@ Partial Class frm_conversion
         'OleDbInsertCommand3
         '
         Me.OleDbInsertCommand3.CommandText = "INSERT INTO m_irainusi (irai_name, irai_kana, irai_zip, irai_add1, irai_add2, irai_tel, irai_fax, " & _
-        "memo, toroku_dt, koshin_dt) VALUES (?, ?, ?, ?, ?, ?, ?, ?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP) " & _
-        "RETURNING id"
+        "memo, toroku_dt, koshin_dt) VALUES (?, ?, ?, ?, ?, ?, ?, ?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP); " & _
+        "SELECT IDENT_CURRENT('m_irainusi') AS id"
         Me.OleDbInsertCommand3.Connection = Me.odb_sql
         Me.OleDbInsertCommand3.Parameters.AddRange(New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter("irai_name", System.Data.OleDb.OleDbType.VarWChar, 0, "IRAI_NAME"), _
         New System.Data.OleDb.OleDbParameter("irai_kana", System.Data.OleDb.OleDbType.VarWChar, 0, "IRAI_KANA"), _
@@ -268,7 +268,7 @@ Partial Class frm_conversion
         '
         Me.OleDbInsertCommand6.CommandText = "INSERT INTO m_todokesaki (irai_id, irai_kbn, todoke_name, todoke_kana, todoke_zip, todoke_add1, " & _
         "todoke_add2, todoke_tel, print_flg, toroku_dt, koshin_dt) VALUES (?, '0', ?, ?, ?, ?, ?, ?, '0', " & _
-        "CURRENT_TIMESTAMP, CURRENT_TIMESTAMP) RETURNING id"
+        "CURRENT_TIMESTAMP, CURRENT_TIMESTAMP); SELECT IDENT_CURRENT('m_todokesaki') AS id"
         Me.OleDbInsertCommand6.Connection = Me.odb_sql
         Me.OleDbInsertCommand6.Parameters.AddRange(New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter("irai_id", System.Data.OleDb.OleDbType.Numeric, 0, "IRAI_ID"), _
         New System.Data.OleDb.OleDbParameter("todoke_name", System.Data.OleDb.OleDbType.VarWChar, 0, "TODOKE_NAME"), _
@@ -286,7 +286,7 @@ Partial Class frm_conversion
         'OleDbInsertCommand7
         '
         Me.OleDbInsertCommand7.CommandText = "INSERT INTO m_hinsyu (hinmei_id, hinsyu_name, toroku_dt, koshin_dt) VALUES (?, ?, " & _
-        "CURRENT_TIMESTAMP, CURRENT_TIMESTAMP) RETURNING id"
+        "CURRENT_TIMESTAMP, CURRENT_TIMESTAMP); SELECT IDENT_CURRENT('m_hinsyu') AS id"
         Me.OleDbInsertCommand7.Connection = Me.odb_sql
         Me.OleDbInsertCommand7.Parameters.AddRange(New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter("hinmei_id", System.Data.OleDb.OleDbType.Numeric, 0, "HINMEI_ID"), _
         New System.Data.OleDb.OleDbParameter("hinsyu_name", System.Data.OleDb.OleDbType.VarWChar, 0, "HINSYU_NAME")})

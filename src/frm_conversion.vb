@@ -114,7 +114,7 @@ Partial Public Class frm_conversion
             If ds.HINMEI.Rows.Count > 0 Then
                 Dim cmd As OleDb.OleDbCommand = odb_sql.CreateCommand
                 cmd.Transaction = tr
-                cmd.CommandText = "INSERT INTO m_hinmei (hinmei_name, toroku_dt, koshin_dt) VALUES (?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP) RETURNING id"
+                cmd.CommandText = "INSERT INTO m_hinmei (hinmei_name, toroku_dt, koshin_dt) VALUES (?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP); SELECT IDENT_CURRENT('m_hinmei')"
                 cmd.Parameters.AddWithValue("@hinmei_name", "Ｖ３品名")
                 Dim ld_hinmei As Decimal = Convert.ToDecimal(cmd.ExecuteScalar)
                 For Each r As ds_conversion.HINMEIRow In ds.HINMEI
@@ -130,7 +130,7 @@ Partial Public Class frm_conversion
                 adp_hinsyusql.Update(ds)
 
                 cmd.CommandText = "INSERT INTO m_syohin (hinmei_id, hinsyu_id, tokyu_name, keitai_name, tanka, toroku_dt, koshin_dt) " & _
-                                  "VALUES (?, ?, ?, '', ?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP) RETURNING id"
+                                  "VALUES (?, ?, ?, '', ?, CURRENT_TIMESTAMP, CURRENT_TIMESTAMP); SELECT IDENT_CURRENT('m_syohin')"
                 For Each r As ds_conversion.HINMEIRow In ds.HINMEI
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@hinmei_id", ld_hinmei)

@@ -3,6 +3,7 @@ create domain datetime as timestamp(3) without time zone;
 create function year(timestamp) returns integer language sql immutable strict as $$ select extract(year from $1)::integer $$;
 create function month(timestamp) returns integer language sql immutable strict as $$ select extract(month from $1)::integer $$;
 create function getdate() returns timestamp language sql stable as $$ select localtimestamp(3) $$;
+create function ident_current(text) returns bigint language sql as $$ select currval(pg_get_serial_sequence($1, 'id')) $$;
 -- string concatenation with +
 create operator + (leftarg = text, rightarg = text, function = textcat);
 -- nvarchar(n): a domain can't take a length, so a base type sharing varchar's internal functions
