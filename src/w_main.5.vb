@@ -1005,7 +1005,11 @@ Partial Public Class w_main
     Private Sub dw_2_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs) Handles dw_2.ButtonClicked
         If e.RowNumber < 1 Then Exit Sub
         dw_2.SetRow(e.RowNumber)
-        Call syohin_select(If(e.ButtonName = "b_syohin2", 3, 1))
+        If e.ButtonName = "b_syohin2" Then
+            Call syohin_select(3)
+        Else
+            Call syohin_select(1)
+        End If
     End Sub
 
 End Class
