@@ -98,9 +98,56 @@ Module [Global]
         msg2.Dispose()
     End Sub
 
+    ' Mono's own (non-public) members through which its layout faults below are mended; Nothing elsewhere.
+    Private ReadOnly monoFormAdded As Reflection.EventInfo = GetType(Application).GetEvent("FormAdded", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+    Private ReadOnly monoClientSize As Reflection.FieldInfo = GetType(Form).GetField("clientsize_set", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+    Private ReadOnly monoButtonFlags As Reflection.FieldInfo = GetType(ButtonBase).GetField("text_format_flags", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+    Private ReadOnly monoMended As New Runtime.CompilerServices.ConditionalWeakTable(Of Form, Object)
+
+    ''' <summary>
+    ''' Under Mono, has each form mended as it loads (Mono raises FormAdded in OnLoad: after the handle and the
+    ''' autoscaling, before the Load handlers and the start position).
+    ''' </summary>
+    Friend Sub MonoForms()
+        If monoFormAdded Is Nothing OrElse monoClientSize Is Nothing OrElse monoButtonFlags Is Nothing Then Return
+        Dim h As New EventHandler(AddressOf MonoFormLoading)
+        monoFormAdded.GetRemoveMethod(True).Invoke(Nothing, New Object() {h})
+        monoFormAdded.GetAddMethod(True).Invoke(Nothing, New Object() {h})
+    End Sub
+
+    ' A form whose FormBorderStyle the designer sets while ControlBox is False and Text still empty gets from Mono
+    ' the outer size of a window without a caption; the caption that Text then brings takes its height from the
+    ' client area. The client height last given (clientsize_set) is set again; the width is as Mono's autoscaling
+    ' widened it for IPA Gothic. FormAdded comes again on each activation: once a form.
+    Private Sub MonoFormLoading(sender As Object, e As EventArgs)
+        Dim f As Form = CType(sender, Form), seen As Object = Nothing
+        If monoMended.TryGetValue(f, seen) Then Return
+        monoMended.Add(f, Nothing)
+        Dim designed As Size = CType(monoClientSize.GetValue(f), Size)
+        If Not f.IsMdiChild AndAlso f.WindowState = FormWindowState.Normal AndAlso designed.Height > f.ClientSize.Height Then
+            f.ClientSize = New Size(f.ClientSize.Width, designed.Height)
+        End If
+        MonoControls(f)
+    End Sub
+
+    ' Mono draws a button's text (in the themes Main's EnableVisualStyles selects) as a text box does, leaving out a
+    ' last line that does not fit whole, so two-line texts of the designs lost their second line. An up-down
+    ' control's text box is docked (Fill) before its spin buttons (Right) and lay under them: it goes after.
+    Private Sub MonoControls(parent As Control)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button Then
+                monoButtonFlags.SetValue(c, CType(monoButtonFlags.GetValue(c), TextFormatFlags) And Not TextFormatFlags.TextBoxControl)
+            ElseIf TypeOf c Is UpDownBase Then
+                c.Controls(c.Controls.Count - 1).BringToFront()
+            End If
+            MonoControls(c)
+        Next
+    End Sub
+
     Public Sub Main()
 
         Application.EnableVisualStyles()
+        MonoForms()
         Application.DoEvents()
 
 

@@ -1,7 +1,7 @@
 Imports System.Net
 
 ''' <summary>
-''' The MDI window's own jobs: 宅配伝票参照, the window menu and 終了; its modal windows disposed after use.
+''' The MDI window's own jobs: 宅配伝票参照, the window menu, バージョン情報 and 終了; its modal windows disposed after use.
 ''' </summary>
 Public Class MiscTests
 
@@ -63,6 +63,21 @@ Public Class MiscTests
         mdi.MenuItem38.PerformClick()   ' the main window still opens a menu window
         Assert.Equal(2, mdi.MdiChildren.Length)
         mdi.Close()
+    End Sub
+
+    <Fact>
+    Public Sub About_window_opened_after_Mains_Mono_set_up_holds_its_close_button()
+        takuhai_f.Global.MonoForms()
+        Dim mdi As New takuhai_f.frm_mdi
+        mdi.Show()
+        Dim inside As Boolean
+        WhenShown(Of takuhai_f.w_about)(Sub(f)
+                                            inside = f.ClientRectangle.Contains(f.Button1.Bounds)
+                                            f.Button1.PerformClick()
+                                        End Sub)
+        mdi.MenuItem5.PerformClick()    ' ヘルプ > バージョン情報
+        mdi.Close()
+        Assert.True(inside)
     End Sub
 
 End Class
