@@ -300,7 +300,7 @@ Namespace Sybase.DataWindow
             If Not _moving Then MyBase.OnGotFocus(e)
         End Sub
         Private Sub Edit_Mouse(sender As Object, e As MouseEventArgs) Handles _box.MouseDown, _combo.MouseDown
-            MouseRow = _edRow
+            MouseRow = _edRow : MouseObj = EdObj()
             MyBase.OnMouseDown(e)
             ' a double click whose first click opened this editor counts as the control's
             If e.Clicks = 2 OrElse (Date.Now - _downAt).TotalMilliseconds <= SystemInformation.DoubleClickTime Then _downAt = Date.MinValue : OnDoubleClick(e)
@@ -319,19 +319,20 @@ Namespace Sybase.DataWindow
             Return New DwHit
         End Function
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
-            MouseRow = HitAt(e.Location).Row
+            Dim h As DwHit = HitAt(e.Location)
+            MouseRow = h.Row : MouseObj = h.O
             MyBase.OnMouseMove(e)
         End Sub
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             Dim h As DwHit = HitAt(e.Location)
-            MouseRow = h.Row : _downAt = Date.Now
+            MouseRow = h.Row : MouseObj = h.O : _downAt = Date.Now
             If Not ContainsFocus Then _moving = True : Focus() : _moving = False : MyBase.OnGotFocus(e)
             If h.Row > 0 AndAlso e.Button = MouseButtons.Left AndAlso Not Preview AndAlso Commit() AndAlso (h.Row = Dw.CurrentRow OrElse MoveToRow(h.Row)) Then
                 If CanEdit(h.O) Then MoveToColumn(h.O.Index + 1)
                 AfterMove()
                 If CanEdit(h.O) AndAlso h.O.Attr("edit", "") = "checkbox" Then ToggleCheck()
             End If
-            If h.O IsNot Nothing AndAlso h.O.Kind = "button" Then RaiseButtonClicked(h.Row, h.O.Name)
+            If h.Row > 0 AndAlso h.O IsNot Nothing AndAlso h.O.Kind = "button" Then RaiseButtonClicked(h.Row, h.O.Name)
             MyBase.OnMouseDown(e)
         End Sub
         Protected Overrides Sub OnMouseWheel(e As MouseEventArgs)

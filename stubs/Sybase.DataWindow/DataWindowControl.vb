@@ -6,7 +6,7 @@
 '   MoveToRow(r) / MoveToColumn(c): change the current cell raising RowFocusChanging/RowFocusChanged/ItemFocusChanged
 '   ApplyEditText(r, col, text): validate and store typed text raising ItemError/ItemChanged (returns 0 stored, 1 rejected
 '     keep focus, 2 rejected focus may move, 3 rejected show the default message)
-'   RaiseButtonClicked(r, name), RaiseDataWindowKeyDown(e); set CurrentEdit.Box to the editor, MouseRow on mouse moves;
+'   RaiseButtonClicked(r, name), RaiseDataWindowKeyDown(e); set CurrentEdit.Box to the editor, MouseRow/MouseObj on mouse moves;
 '   EnsureVisible (set by ScrollToRow); a picked drop-down entry: child.SetCurrent(r) before ApplyEditText (callers read child.CurrentRow)
 '   Partial Subs to implement: AcceptTextHook(ByRef ok) (commit the open editor), ScrollHook(action), PrintHook(showDialog)
 '     (DataStore has PrintHook too)
@@ -16,7 +16,7 @@ Namespace Sybase.DataWindow
         Inherits Control
         Friend ReadOnly Dw As New DwData
         Friend FocusIndicator As Bitmap
-        Friend MouseRow As Integer
+        Friend MouseRow As Integer, MouseObj As DwObj
         Friend EnsureVisible As Boolean   ' ScrollToRow asked to bring the current row into view
         Private ReadOnly _edit As New EditControl
         Private _pend As Object()   ' {row, column, value} while ItemChanged is raised
@@ -68,7 +68,7 @@ Namespace Sybase.DataWindow
         End Property
         Public ReadOnly Property ObjectUnderMouse As ObjectAtPointer
             Get
-                Return New ObjectAtPointer(MouseRow)
+                Return New ObjectAtPointer(MouseRow, MouseObj)
             End Get
         End Property
         Public ReadOnly Property RowCount As Integer

@@ -241,7 +241,7 @@ Namespace Sybase.DataWindow
                 For Each c As DwCell In b.Cells
                     Dim r As Rectangle = c.R : r.Offset(x, y)
                     Dim o As DwObj = c.O, head As Boolean = (bn = "header")
-                    If hits IsNot Nothing Then hits.Add(New DwHit With {.R = r, .Row = If(head, 0, row), .O = If(head, Nothing, o)})
+                    If hits IsNot Nothing Then hits.Add(New DwHit With {.R = r, .Row = If(head, 0, row), .O = o})
                     If o IsNot Nothing AndAlso o.Kind = "button" AndAlso Not head Then
                         ControlPaint.DrawButton(g, r, ButtonState.Normal)
                         g.DrawString(o.Attr("text", ""), f, Brushes.Black, r, New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center})

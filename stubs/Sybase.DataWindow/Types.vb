@@ -142,11 +142,20 @@ Namespace Sybase.DataWindow
             If TypeOf Box Is ComboBox Then DirectCast(Box, ComboBox).Select(start, length)
         End Sub
     End Class
-    ' ObjectUnderMouse
+    ' ObjectUnderMouse: the row and the object (Gob) under the mouse; a grid column's heading is the text "<column>_t" in row 0
     Public Class ObjectAtPointer
-        Public Sub New(row As Integer)
+        Friend Sub New(row As Integer, o As DwObj)
             RowNumber = row
+            Gob = If(o Is Nothing, New GraphicObject("", ""), If(row = 0 AndAlso o.Kind = "column", New GraphicObject(o.Name & "_t", "text"), New GraphicObject(o.Name, o.Kind)))
         End Sub
         Public ReadOnly Property RowNumber As Integer
+        Public ReadOnly Property Gob As GraphicObject
+    End Class
+    Public Class GraphicObject
+        Friend Sub New(name As String, type As String)
+            Me.Name = name : Me.Type = type
+        End Sub
+        Public ReadOnly Property Name As String
+        Public ReadOnly Property Type As String   ' column | text | compute | button
     End Class
 End Namespace
