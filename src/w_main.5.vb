@@ -1000,6 +1000,51 @@ Partial Public Class w_main
     End Sub
 
     ''' <summary>
+    ''' 届け先名簿の項目名（見出し「列名_t」）のクリックでその列の昇順、右クリックで降順に並べ替える
+    ''' </summary>
+    Private Sub dw_2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dw_2.MouseDown
+        Dim ls_name As String
+
+        ls_name = dw_2.ObjectUnderMouse.Gob.Name
+        If dw_2.ObjectUnderMouse.RowNumber > 0 Or dw_2.ObjectUnderMouse.Gob.Type <> "text" Or Not ls_name.EndsWith("_t") Then
+            Exit Sub
+        End If
+
+        If e.Button = System.Windows.Forms.MouseButtons.Left Then
+            dw_2.SetSort(ls_name.Substring(0, ls_name.Length - 2) & " A")
+        ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
+            dw_2.SetSort(ls_name.Substring(0, ls_name.Length - 2) & " D")
+        Else
+            Exit Sub
+        End If
+        dw_2.Sort()
+    End Sub
+
+    ''' <summary>
+    ''' 届け先名簿の行のダブルクリックで、その届け先を届け先マスタで修正する
+    ''' </summary>
+    Private Sub dw_2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dw_2.DoubleClick
+        Dim ll_row As Integer
+        Dim lw_todoke As w_master_todokesaki
+
+        ll_row = dw_2.ObjectUnderMouse.RowNumber
+        If ll_row < 1 Then
+            Exit Sub
+        End If
+
+        lw_todoke = New w_master_todokesaki
+        lw_todoke.id = dw_2.GetItemDouble(ll_row, "id")
+        lw_todoke.irai_id = irai_id
+        lw_todoke.irai_name = lb_uke_irai_name.Text
+        lw_todoke.is_kbn = "2"
+        lw_todoke.if_main = Me
+
+        ' 登録後の閉じるで todoke_retrieve が dw_2 を読み直す
+        lw_todoke.ShowDialog()
+        lw_todoke.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' 届け先の行のボタンで、その届け先の商品１（b_syohin1）・商品２（b_syohin2）を選ぶ
     ''' </summary>
     Private Sub dw_2_ButtonClicked(ByVal sender As Object, ByVal e As Sybase.DataWindow.ButtonClickedEventArgs) Handles dw_2.ButtonClicked

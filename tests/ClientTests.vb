@@ -49,7 +49,7 @@ Public Class ClientTests
     Private Shared Failed As Exception
     Public Sub New(d As ClientData)
         Me.D = d
-        D.Q("update m_todokesaki set print_flg = '0', print_su = 0, biko = null, syohin_id1 = null, syohin_name1 = null, syohin_name2 = null, syohin_id2 = null " &
+        D.Q("update m_todokesaki set print_flg = '0', print_su = 0, biko = null, syohin_id1 = null, syohin_name1 = null, syohin_name2 = null, syohin_id2 = null, todoke_name2 = null " &
             "where todoke_name like '名簿届先%'; delete from m_todokesaki where irai_kbn = '1' and todoke_name like '名簿%'")
         mdi = New frm_mdi With {.WindowState = FormWindowState.Normal, .Size = New Drawing.Size(1280, 1000)}
         mdi.Show()
@@ -101,6 +101,17 @@ Public Class ClientTests
     Private Shared Sub Raise(dw As DataWindowControl, m As String, ParamArray a As Object())
         GetType(DataWindowControl).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dw, a)
     End Sub
+    ' moves the mouse over dw until what is under it passes over
+    Private Shared Function MouseTo(dw As DataWindowControl, over As Func(Of ObjectAtPointer, Boolean)) As Drawing.Point
+        dw.Refresh()
+        For y As Integer = 0 To dw.Height Step 4
+            For x As Integer = 0 To dw.Width Step 8
+                Raise(dw, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+                If over(dw.ObjectUnderMouse) Then Return New Drawing.Point(x, y)
+            Next
+        Next
+        Throw New Exception("nothing such under the mouse")
+    End Function
     Private Function Db(sql As String) As String
         Return Convert.ToString(D.Q(sql))
     End Function
@@ -310,6 +321,34 @@ Public Class ClientTests
         f2.cb_close.PerformClick()
         Assert.Equal("名簿メモ二改", Db("select memo from m_irainusi where irai_name = '名簿二郎'"))
         D.Q("update m_irainusi set memo = '名簿メモ二' where irai_name = '名簿二郎'")
+    End Sub
+
+    <Fact>
+    Public Sub A_click_on_a_heading_sorts_the_destinations_up_and_a_right_click_down()
+        Destinations("名簿一郎")
+        Dim p As Drawing.Point = MouseTo(W.dw_2, Function(o) o.Gob.Name = "todoke_tel_t")
+        Raise(W.dw_2, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, p.X, p.Y, 0))
+        Assert.Equal("092-2222,011-1111", Col(W.dw_2, "todoke_tel"))
+        Raise(W.dw_2, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Assert.Equal("011-1111,092-2222", Col(W.dw_2, "todoke_tel"))
+    End Sub
+
+    <Fact>
+    Public Sub Double_clicking_a_destination_opens_it_to_edit_and_the_list_shows_the_change()
+        Destinations("名簿一郎")
+        MouseTo(W.dw_2, Function(o) o.RowNumber = 2)
+        Dim shown As String = ""
+        WhenShown(Of w_master_todokesaki)(Sub(f)
+                                              shown = f.dw_1.GetItemString(1, "todoke_name") & "|" & f.dw_1.GetItemString(1, "irainusi")
+                                              Type(f.dw_1, "todoke_name2", "名簿様方")
+                                              f.cb_update.PerformClick()
+                                              f.cb_close.PerformClick()
+                                          End Sub)
+        Raise(W.dw_2, "OnDoubleClick", EventArgs.Empty)
+        Check()
+        Assert.Equal("名簿届先B|名簿一郎", shown)
+        Assert.Equal("名簿様方", Db("select todoke_name2 from m_todokesaki where todoke_name = '名簿届先B'"))
+        Assert.Equal("名簿届先B|名簿様方", W.dw_2.GetItemString(W.dw_2.CurrentRow, "todoke_name") & "|" & W.dw_2.GetItemString(W.dw_2.CurrentRow, "todoke_name2"))
     End Sub
 
 End Class
