@@ -1,7 +1,8 @@
 Imports System.Net
 
 ''' <summary>
-''' The MDI window's own jobs: 宅配伝票参照, the window menu, バージョン情報 and 終了; its modal windows disposed after use.
+''' The MDI window's own jobs: 宅配伝票参照, the window menu, バージョン情報, 終了, the backup read back by the restore tool; its
+''' modal windows disposed after use.
 ''' </summary>
 Public Class MiscTests
 
@@ -78,6 +79,39 @@ Public Class MiscTests
         mdi.MenuItem5.PerformClick()    ' ヘルプ > バージョン情報
         mdi.Close()
         Assert.True(inside)
+    End Sub
+
+    <Fact>
+    Public Sub Backup_then_restore_brings_a_changed_row_back()
+        ' frm_mdi's BACKUP statement names takuhai_f, the settings' database: the row is changed and the backup restored there.
+        ' The file goes in a folder of its own, which the file dialog lists at once; the folder stays, as Mono's file
+        ' dialogs open in the last one used.
+        Dim file As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "takuhaif-backup")).FullName, "backup.BAK")
+        Using db As Odbc.OdbcConnection = TestDb.Odbc()
+            db.Open()
+            Dim name As Object = OdbcScalar(db, "select company_name from m_company where company_cd = '00001'")
+            Dim mdi As New takuhai_f.frm_mdi
+            mdi.Show()
+            mdi.sfd.FileName = file
+            Application.DoEvents()          ' (Mono: with the new window's messages pending, a file dialog closes at once)
+            WhenShown(Of Form)(Sub(f)
+                                   f.AcceptButton.PerformClick()           ' 保存
+                                   WhenShown(Of Form)(Sub(m) m.Close())    ' 完了しました (or the error)
+                               End Sub)
+            mdi.MenuItem17.PerformClick()   ' ファイル > データのバックアップ
+            mdi.Close()
+            Try
+                Assert.True(IO.File.Exists(file))
+                OdbcScalar(db, "update m_company set company_name = 'バックアップ後' where company_cd = '00001'")
+                Recover.Restore(file, getoleserver(), getoledbname(), getoleuser(), getolepass())
+                Assert.Equal(name, OdbcScalar(db, "select company_name from m_company where company_cd = '00001'"))
+            Finally
+                Using c As New Odbc.OdbcCommand("update m_company set company_name = ? where company_cd = '00001'", db)
+                    c.Parameters.AddWithValue("n", name) : c.ExecuteNonQuery()   ' when the restore failed
+                End Using
+                IO.File.Delete(file)
+            End Try
+        End Using
     End Sub
 
 End Class

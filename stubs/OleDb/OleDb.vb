@@ -135,6 +135,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
+            If Backup.Run(CommandText, conn) Then Return -1
             Return Prep().ExecuteNonQuery()
         End Function
 
@@ -304,5 +305,31 @@ Namespace Global.System.Data.OleDb
     Public Enum OleDbType
         [Date] = 7 : BigInt = 20 : Numeric = 131 : VarWChar = 202
     End Enum
+
+    ' SQL Server's BACKUP DATABASE [name] TO DISK = N'file' ..., which PostgreSQL has no statement for: pg_dump writes
+    ' the named database to the file (custom format, read back by pg_restore) with the connection's server, user and
+    ' password; a failure comes back as an OleDbException with pg_dump's message.
+    Friend Module Backup
+        Private ReadOnly Statement As New Text.RegularExpressions.Regex(
+            "^\s*BACKUP\s+DATABASE\s+\[?([^\]\s]+)\]?\s+TO\s+DISK\s*=\s*N?'((?:[^']|'')*)'", Text.RegularExpressions.RegexOptions.IgnoreCase)
+
+        Friend Function Run(ByVal sql As String, ByVal connection As OleDbConnection) As Boolean
+            Dim m As Text.RegularExpressions.Match = Statement.Match(sql)
+            If Not m.Success Then Return False
+            Dim b As New DbConnectionStringBuilder With {.ConnectionString = connection.ConnectionString}
+            Dim err As String = Postgres.Client.Run("pg_dump", CStr(b("Data Source")), CStr(b("User ID")), CStr(b("Password")),
+                String.Format("-Fc -f ""{0}"" ""{1}""", m.Groups(2).Value.Replace("''", "'"), m.Groups(1).Value))
+            If err IsNot Nothing Then Throw New OleDbException(err)
+            Return True
+        End Function
+    End Module
+
+    Public NotInheritable Class OleDbException
+        Inherits DbException
+
+        Friend Sub New(ByVal message As String)
+            MyBase.New(message)
+        End Sub
+    End Class
 
 End Namespace

@@ -1,5 +1,5 @@
-' Plain stand-in for an outside program the menu starts (taFrecover.exe: restore of a backup;
-' SystemBit.DBEInit.v10.exe: setup of the phone directory). Neither can be had here: it says so and ends.
+' Plain stand-in for an outside program the menu starts (SystemBit.DBEInit.v10.exe: setup of the phone directory),
+' which can't be had here: it says so and ends.
 Module Standin
     Sub Main()
         Dim name As String = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe"
