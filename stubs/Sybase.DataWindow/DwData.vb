@@ -478,7 +478,8 @@ Namespace Sybase.DataWindow
         End Function
 
         ' ---- groups and pages
-        Private Function SameGroup(level As Integer, a As Integer, b As Integer) As Boolean
+        ' rows a and b agree on the "by" columns of the groups 1 to level (group breaks on screen, in print and by page)
+        Friend Function SameGroup(level As Integer, a As Integer, b As Integer) As Boolean
             For l As Integer = 0 To Math.Min(level, Def.Groups.Count) - 1
                 For Each c As String In Def.Groups(l).Attr("by", "").Split(","c)
                     If c.Trim() = "" Then Continue For

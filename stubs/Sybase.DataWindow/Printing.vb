@@ -156,18 +156,6 @@ Namespace Sybase.DataWindow
             Return L
         End Function
 
-        Private Shared Function GroupKey(d As DwData, lv As Integer, row As Integer) As String
-            Dim sb As New Text.StringBuilder
-            For l As Integer = 0 To lv - 1
-                For Each c As String In d.Def.Groups(l).Attr("by", "").Split(","c)
-                    Try
-                        If c.Trim() <> "" Then sb.Append(DwData.ToStr(d.Value(row, c.Trim()))).Append(ChrW(1))
-                    Catch ex As ArgumentException
-                    End Try
-                Next
-            Next
-            Return sb.ToString()
-        End Function
         ' group headers, detail rows, group trailers and the summary in order, with their tops
         Friend Sub BuildLines(d As DwData)
             Lines.Clear() : LineY.Clear() : RowLine.Clear()
@@ -178,21 +166,17 @@ Namespace Sybase.DataWindow
                           LineY.Add(Height) : Lines.Add(New KeyValuePair(Of String, Integer)(b, r)) : Height += Bands(b).H
                       End Sub
             Height = 0
-            Dim prev(g) As String, cur(g) As String
             For r As Integer = 1 To n Step Across
-                Dim brk As Boolean = (r = 1)
                 For lv As Integer = 1 To g
-                    cur(lv) = GroupKey(d, lv, r)
-                    If brk OrElse cur(lv) <> prev(lv) Then brk = True : add("header." & lv, r)
+                    If r = 1 OrElse Not d.SameGroup(lv, r - 1, r) Then add("header." & lv, r)
                 Next
                 add("detail", r)
                 For k As Integer = 1 To Across - 1
                     RowLine(r + k) = Lines.Count - 1
                 Next
                 For lv As Integer = g To 1 Step -1
-                    If r = n OrElse GroupKey(d, lv, r + 1) <> cur(lv) Then add("trailer." & lv, r)
+                    If r = n OrElse Not d.SameGroup(lv, r, r + 1) Then add("trailer." & lv, r)
                 Next
-                prev = CType(cur.Clone(), String())
             Next
             If n > 0 Then add("summary", n)
         End Sub
