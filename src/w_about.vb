@@ -37,7 +37,12 @@ Partial Public Class w_about
         ' Marks the link as visited so it is drawn in the visited color.
         LinkLabel1.LinkVisited = True
         ' Process.Start with a URL opens it in the default browser.
-        System.Diagnostics.Process.Start("http://www.synemex.com")
+        Try
+            System.Diagnostics.Process.Start("http://www.synemex.com")
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono on Linux opens no address by itself: xdg-open hands it to the desktop's browser.
+            System.Diagnostics.Process.Start("xdg-open", "http://www.synemex.com")
+        End Try
 
     End Sub
 End Class

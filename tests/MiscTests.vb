@@ -67,18 +67,35 @@ Public Class MiscTests
     End Sub
 
     <Fact>
-    Public Sub About_window_opened_after_Mains_Mono_set_up_holds_its_close_button()
+    Public Sub About_window_opened_after_Mains_Mono_set_up_holds_its_close_button_and_its_link_reaches_the_browser()
         takuhai_f.Global.MonoForms()
-        Dim mdi As New takuhai_f.frm_mdi
-        mdi.Show()
-        Dim inside As Boolean
-        WhenShown(Of takuhai_f.w_about)(Sub(f)
-                                            inside = f.ClientRectangle.Contains(f.Button1.Bounds)
-                                            f.Button1.PerformClick()
-                                        End Sub)
-        mdi.MenuItem5.PerformClick()    ' ヘルプ > バージョン情報
-        mdi.Close()
-        Assert.True(inside)
+        Dim listener As New HttpListener
+        listener.Prefixes.Add("http://*:8089/")
+        listener.Start()
+        Try
+            ' The browser's curl asks the listener here, as a proxy, instead of the address's own server.
+            Environment.SetEnvironmentVariable("BROWSER", "curl -s -o /dev/null %s")
+            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:8089")
+            Dim mdi As New takuhai_f.frm_mdi
+            mdi.Show()
+            Dim inside As Boolean, ctx As IAsyncResult = listener.BeginGetContext(Nothing, Nothing)
+            WhenShown(Of takuhai_f.w_about)(Sub(f)
+                                                inside = f.ClientRectangle.Contains(f.Button1.Bounds)
+                                                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.LinkLabel1, {New LinkLabelLinkClickedEventArgs(f.LinkLabel1.Links(0))})
+                                                f.Button1.PerformClick()
+                                            End Sub)
+            mdi.MenuItem5.PerformClick()    ' ヘルプ > バージョン情報
+            Assert.True(mdi.Visible)
+            mdi.Close()
+            Assert.True(inside)
+            Assert.True(ctx.AsyncWaitHandle.WaitOne(10000))
+            Dim req = listener.EndGetContext(ctx)
+            Assert.Equal("http://www.synemex.com/", req.Request.RawUrl)
+            req.Response.Close()
+        Finally
+            Environment.SetEnvironmentVariable("http_proxy", Nothing)
+            listener.Close()
+        End Try
     End Sub
 
     <Fact>
