@@ -8,8 +8,11 @@ dotnet build tests/takuhaif.Tests.vbproj -nologo -v q
 rm -f tests/bin/results-*.xml
 # One runner process per test class: the program keeps its connections and windows in shared state.
 classes=$(cd tests && ls *Tests.vb | sed 's/\.vb$//')
+run() { (cd tests/bin/Debug/net48 && timeout 600 mono xunit.console.exe takuhaif.Tests.dll -noshadow -class "$c" -xml ../../results-$c.xml "$@") 2>&1 | tee tests/bin/log-$c.txt || true; }
 for c in $classes; do
-  (cd tests/bin/Debug/net48 && timeout 600 mono xunit.console.exe takuhaif.Tests.dll -noshadow -class "$c" -xml ../../results-$c.xml "$@") || true
+  run "$@"
+  # Mono 6.8 fault: its timer thread, aborted at exit while sorting its timers (Timer+Scheduler), can crash a runner before it writes results: run that class once more.
+  [ -e tests/bin/results-$c.xml ] || ! grep -q 'Timer+Scheduler.RunSchedulerLoop' tests/bin/log-$c.txt || run "$@"
 done
 # A class whose runner crashed or timed out has no readable results file: it counts as one failure, named.
 python3 - $classes <<'PY'
