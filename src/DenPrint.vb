@@ -8,8 +8,11 @@ Module DenPrint
 	Public Function getpapersize(ByVal printername As String, ByVal printerport As String) As String
 		Dim oObj As Object
 		oObj = CreateObject("DENPRINT.DENPRIN")
-        getpapersize = oObj.getpapersize(printername, printerport)
-        Call MRComObject(oObj)
+        Try
+            getpapersize = oObj.getpapersize(printername, printerport)
+        Finally
+            Call MRComObject(oObj)
+        End Try
 	End Function
 	
 	'COMｵﾌﾞｼﾞｪｸﾄ開放
@@ -163,6 +166,7 @@ Module DenPrint
         Dim thep As Short
 
         oObj = CreateObject("DENPRINT.DENPRIN")
+        Try
         ' The query uses the numeric value, so a leading zero is dropped: "051" looks up "51".
         dentype2 = CShort(dentype)
 
@@ -392,7 +396,9 @@ Module DenPrint
                     f_get_print_exe = oObj.DenpyoPrint(dentype2, hpprint, thep, maisu.ToString, ma, maa, irai.id, irai.name1, sirai_zip, irai.address1, irai.address2, irai.yagou, irai.tel, niuke.id, niuke.name1, sniuke_zip, niuke.address1, niuke.address2, niuke.yagou, niuke.tel, syohin.memo, syohin.hinmei, syohin.suryo, syohin.juryo, s_kibo2, s_kibo3, s_kibo4, syohin.lcd, syohin.rcd, syohin.kikaku, syohin.tanka, "1", s_daihyo_name, s_company_name, s_company_zip, s_company_address1 & s_company_address2, s_company_tel)
             End Select
         End If
-        Call MRComObject(oObj)
+        Finally
+            Call MRComObject(oObj)
+        End Try
     End Function
 
 End Module
