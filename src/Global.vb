@@ -237,12 +237,14 @@ Module [Global]
             MessageBox.Show(MyException.Message)
         End Try
         dbcheck = False
-        For Each MyRow In MyDataSet.Tables(0).Rows
-            ' The = comparison is exact and case-sensitive under the default binary comparison.
-            If MyRow("name").ToString = getoledbname() Then
-                dbcheck = True
-            End If
-        Next
+        If MyDataSet.Tables.Count > 0 Then
+            For Each MyRow In MyDataSet.Tables(0).Rows
+                ' The = comparison is exact and case-sensitive under the default binary comparison.
+                If MyRow("name").ToString = getoledbname() Then
+                    dbcheck = True
+                End If
+            Next
+        End If
         MyCommand.Dispose()
         MyDataSet.Dispose()
         Return dbcheck
@@ -254,9 +256,9 @@ Module [Global]
     ''' startup folder. Errors are only shown, and Main goes on.
     ''' </summary>
     Private Sub attachdb()
+        ' 新たにデータベース作成
+        Dim SlipConnection As OleDbConnection = New OleDbConnection
         Try
-            ' 新たにデータベース作成
-            Dim SlipConnection As OleDbConnection = New OleDbConnection
             SlipConnection.ConnectionString = "Data Source=" & getoleserver() & ";Provider=SQLOLEDB;Initial Catalog=master;User ID=" + getoleuser() + ";Password=" + getolepass() + ";"
             SlipConnection.Open()
             Dim SlipCmd As OleDbCommand = New OleDbCommand
@@ -273,6 +275,8 @@ Module [Global]
 
         Catch e As Exception
             MessageBox.Show(e.Message)
+        Finally
+            SlipConnection.Dispose()
         End Try
 
     End Sub
