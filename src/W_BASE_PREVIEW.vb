@@ -85,7 +85,6 @@ Public Class w_base_preview
     Private Sub ue_preview()
 
         ' プレビュー表示
-        Dim ii As Integer
 
         If ib_preview = True Then
             'テキストに戻す 
@@ -93,7 +92,7 @@ Public Class w_base_preview
             ib_preview = False
         Else
             'プレビューに戻す　
-            Call setpreview(ii, 0)
+            Call setpreview(ii_magnification, 0)
             ib_preview = True
         End If
 
@@ -115,8 +114,6 @@ Public Class w_base_preview
 
         w_win.ShowDialog()
 
-        ii_magnification = w_win.ii_zoom
-
         '倍率変更をしていなければリターン
         '↓x=True 呼ばれて次の動作 x=False 何もせず抜けた。
         If w_win.ib_rt = False Then
@@ -124,6 +121,8 @@ Public Class w_base_preview
             w_win.Dispose()
             Exit Sub
         End If
+
+        ii_magnification = w_win.ii_zoom
 
         'nullのとき  '0
         If IsNothing(ii_magnification) Then
@@ -142,6 +141,7 @@ Public Class w_base_preview
 
         'プレビューに戻す
         Call setpreview(ii_magnification, 0)
+        ib_preview = True
 
     End Sub
 	
@@ -246,11 +246,19 @@ Public Class w_base_preview
 			
 			' 印刷処理
 			Try 
-                ' Errors from printing are caught and no message is shown. By this point the flags
-                ' have already been saved.
+                ' Errors from printing are caught and shown. By this point the flags have already
+                ' been saved, so they are set back to "0" and saved again.
                 dw_1.Print(True)
             Catch exp3
                 '例外が発生したときの処理
+                MessageBox.Show(exp3.Message & vbCrLf & "印刷に失敗しました。", _
+                        "印刷エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                If is_prt_flg = "0" Then
+                    For i_rowcount = 1 To dw_1.RowCount
+                        dw_1.SetItemString(i_rowcount, "nohin_prt_flg", "0")
+                    Next
+                    Call ue_update()
+                End If
             End Try
 		End If
 		
