@@ -52,19 +52,20 @@ Public Class c_irai
 
         ds = cn.GetDataSet(strSQL, "m_irainusi")
 
+        irai_name_ = ""
+        irai_kana_ = ""
+        irai_zip_ = ""
+        irai_add1_ = ""
+        irai_add2_ = ""
+        irai_name2_ = ""
+        irai_tel_ = ""
+        irai_fax_ = ""
+        irai_keitai_ = ""
+        irai_email_ = ""
+        memo_ = ""
+
         '/// 検索処理
         If ds.Tables(0).Rows.Count <= 0 Then
-            irai_name_ = ""
-            irai_kana_ = ""
-            irai_zip_ = ""
-            irai_add1_ = ""
-            irai_add2_ = ""
-            irai_name2_ = ""
-            irai_tel_ = ""
-            irai_fax_ = ""
-            irai_keitai_ = ""
-            irai_email_ = ""
-            memo_ = ""
             Return False
         End If
 
