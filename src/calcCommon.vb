@@ -227,6 +227,7 @@ Module calcCommon
         '終了日
         edt = sdt.AddDays(daycnt - 1)
 
+        Return True
     End Function
     '年度期間取得
     Function calcnensime(ByVal kijun As Date, ByRef sdt As Date, ByRef edt As Date) As Boolean
