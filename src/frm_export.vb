@@ -35,10 +35,10 @@ Public Class frm_export
         Dim dba As New GetDb
         Dim msg As String
         Dim viewName As String
-        viewName = dw_1.GetItemString(dw_1.CurrentRow, "view_title")
 
 
         Try
+            viewName = dw_1.GetItemString(dw_1.CurrentRow, "view_title")
             ' The name is pasted into the SQL text unchanged, so a name holding a space, quote,
             ' dash, slash, star, bracket, semicolon, tab or line break is refused before any query
             ' runs.
@@ -97,9 +97,9 @@ Public Class frm_export
             For Each dr In .Rows
                 w_str = ""
                 For Each dc In ds.Tables(0).Columns
-                    ' Values go out through ToString without quoting; a DBNull field becomes an
-                    ' empty field.
-                    w_str &= dr(dc.ColumnName).ToString
+                    ' Values go out through ToString and csvfield; a DBNull field becomes an empty
+                    ' field.
+                    w_str &= csvfield(dr(dc.ColumnName).ToString)
                     w_str &= ","
                 Next
                 PrintLine(1, w_str)

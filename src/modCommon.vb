@@ -295,6 +295,14 @@ ll_count = ll_count + ldw_obj.DeletedCount
 Return ll_count
 
 End Function
+
+    ' A CSV field holding a comma, quote or line break is quoted, with inner quotes doubled.
+    Public Function csvfield(ByVal value As String) As String
+        If value.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then
+            Return """" & value.Replace("""", """""") & """"
+        End If
+        Return value
+    End Function
 End Module
 
 ''' <summary>
