@@ -103,7 +103,7 @@ Public Class frm_exportcsv
             ls_sibori_key = "4"
         End If
 
-        ls_sibori_value = Me.txt_iraival.Text + "%"
+        ls_sibori_value = Me.txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") + "%"
         Select Case ls_sibori_key
             Case "0"
                 ls_filter = ""
@@ -147,7 +147,7 @@ Public Class frm_exportcsv
 
         ' The typed text gets a trailing %, which makes it a prefix match: "03" becomes like
         ' '03%'. Empty text gives like '%'.
-        ls_sibori_value = Me.txt_iraival.Text + "%"
+        ls_sibori_value = Me.txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") + "%"
         Select Case ls_sibori_key
             Case "0"
                 ls_filter = ""
@@ -284,6 +284,7 @@ Public Class frm_exportcsv
 
         ' Code page 932 is Shift-JIS; False overwrites any existing file.
         Dim swCSV As New System.IO.StreamWriter(filename, False, System.Text.Encoding.GetEncoding(932))
+        Try
         swCSV.Write(csvline & ControlChars.CrLf)
         swCSV.Flush()
 
@@ -306,12 +307,12 @@ Public Class frm_exportcsv
                     Dim decTmp As Decimal
 
                     ' Only the first three letters of coltype decide the format: "char(20)" gives
-                    ' "cha" and "decimal(2)" gives "dec". Types such as long or time fall to Case
+                    ' "cha" and "decimal(2)" gives "dec". Types such as time fall to Case
                     ' Else and are written as empty quotes.
                     Select Case coltype.ToLower.Substring(0, 3)
                         Case "str", "cha"
-                            csvline = csvline & """" & Dw_1.GetItemString(column_count, tagname) & """"
-                        Case "int", "dec", "dou"
+                            csvline = csvline & """" & Dw_1.GetItemString(column_count, tagname).Replace("""", """""") & """"
+                        Case "int", "dec", "dou", "lon", "num", "rea", "ulo"
                             decTmp = Dw_1.GetItemDecimal(column_count, tagname)
                             csvline = csvline & """" & decTmp.ToString & """"
                         Case "dat"
@@ -331,7 +332,9 @@ Public Class frm_exportcsv
             swCSV.Flush()
         Next
 
-        swCSV.Close()
+        Finally
+            swCSV.Close()
+        End Try
 
     End Sub
 
@@ -450,6 +453,8 @@ Public Class frm_exportcsv
                 ag_dw.Print(True)
 
             Catch exc
+
+                MessageBox.Show(exc.Message)
 
             End Try
 

@@ -30,7 +30,7 @@ Namespace Sybase.DataWindow
                 Dim c As Char = s(i), j As Integer = i + 1
                 If Char.IsWhiteSpace(c) Then i += 1 : Continue While
                 If c = "'"c Then
-                    While j < s.Length AndAlso s(j) <> c : j += 1 : End While
+                    While j < s.Length AndAlso s(j) <> c : j += If(s(j) = "~"c, 2, 1) : End While
                     j += 1
                 ElseIf Char.IsDigit(c) Then
                     While j < s.Length AndAlso (Char.IsDigit(s(j)) OrElse s(j) = "."c) : j += 1 : End While
@@ -92,7 +92,7 @@ Namespace Sybase.DataWindow
             If t = "(" Then
                 Dim n As DwNode = POr() : Take(")") : Return n
             End If
-            If c = "'"c Then Return New DwNode("lit", t.Substring(1, Math.Max(0, t.Length - 2)))
+            If c = "'"c Then Return New DwNode("lit", System.Text.RegularExpressions.Regex.Replace(t.Substring(1, Math.Max(0, t.Length - 2)), "~(.)", "$1"))
             If Char.IsDigit(c) Then Return New DwNode("lit", Decimal.Parse(t, Globalization.CultureInfo.InvariantCulture))
             If Not (Char.IsLetter(c) OrElse c = "_"c) Then Throw New ArgumentException("unexpected " & t)
             If Peek() = "(" Then
