@@ -41,7 +41,9 @@ Partial Public Class frm_import_zip
             lzhfile = unlzhdir & "\ken_all.lzh"
 
             Try
-                downloadfile(lzhfile)
+                If Not downloadfile(lzhfile) Then
+                    Exit Sub
+                End If
 
                 unlzh.LhaExtractArchive(lzhfile, unlzhdir)
 
@@ -177,7 +179,8 @@ Partial Public Class frm_import_zip
             End While
 
         Catch exp2 As Exception
-
+            MessageBox.Show("郵便番号データ取り込みに失敗しました。" & exp2.Message)
+            Exit Sub
         Finally
             reader.Close()
 
@@ -190,8 +193,9 @@ Partial Public Class frm_import_zip
     Public Function downloadfile(ByVal filenames As String) As Boolean
         Try
             lbl_SYORI.Text = "ファイルをダウンロードしています。"
-            Dim myWebClient As New System.Net.WebClient
-            myWebClient.DownloadFile(ConfigurationSettings.AppSettings.Get("zipurl"), filenames)
+            Using myWebClient As New System.Net.WebClient
+                myWebClient.DownloadFile(ConfigurationSettings.AppSettings.Get("zipurl"), filenames)
+            End Using
 
         Catch exp As Exception
             MessageBox.Show("ファイルのダウンロードに失敗しました。" & vbNewLine & exp.Message)
