@@ -166,7 +166,7 @@ Partial Public Class frm_mdi
         Try
             If sfd.ShowDialog() = DialogResult.Cancel Then Exit Sub
 
-            Dim ocn As New OleDb.OleDbConnection
+            Using ocn As New OleDb.OleDbConnection
             ' Connects to the master catalog; the database to back up is named explicitly in the
             ' BACKUP statement.
             ocn.ConnectionString = "Data Source=" & getoleserver() & _
@@ -174,7 +174,7 @@ Partial Public Class frm_mdi
             getoleuser() & ";Password=" & getolepass() & ";"
             ocn.Open()
 
-            Dim ocmd As New OleDb.OleDbCommand
+            Using ocmd As New OleDb.OleDbCommand
             Dim sql As String
             ' The path is opened by the SQL Server service, not by this program, so the chosen
             ' file must be reachable from the server machine. Single quotes are doubled so a path
@@ -186,9 +186,11 @@ Partial Public Class frm_mdi
             ocmd.Connection = ocn
             ocmd.ExecuteNonQuery()
             ocmd.Dispose()
+            End Using
 
             ocn.Close()
             ocn.Dispose()
+            End Using
         Catch ex As Exception
             ' Any failure, including a cancelled or failed connection, ends here and returns
             ' before the completion message is shown.
