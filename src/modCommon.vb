@@ -108,7 +108,7 @@ Do While li_idx <= ll_colmax
 ' Column numbers start at 1, so #1 is the first column.
 ls_describe = "#" + li_idx.ToString() + ".name"
 ls_work = ag_dw.Describe(ls_describe)
-li_work = ls_work.Length - 2
+li_work = Math.Max(ls_work.Length - 2, 0)
 'ノンインプットチェック列の抽出
 If ls_work.Substring(li_work) = "_x" Then
 	lal_ninputchk.Add(ls_work)
@@ -185,7 +185,7 @@ ll_colmax = CLng(ag_dw.GetProperty("DataWindow.Column.Count"))
 Do While li_idx <= ll_colmax
 ls_describe = "#" + li_idx.ToString() + ".name"
 ls_work = ag_dw.Describe(ls_describe)
-li_work = ls_work.Length - 2
+li_work = Math.Max(ls_work.Length - 2, 0)
 'ノンインプットチェック列の抽出
 If ls_work.Substring(li_work) = "_x" Then
 	lal_ninputchk.Add(ls_work)
