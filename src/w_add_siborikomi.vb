@@ -5,8 +5,8 @@ Imports Sybase.DataWindow
 ''' </summary>
 Public Class w_add_siborikomi
     ''' <summary>
-    ''' Each condition has the form "( id in (...) )" with requester IDs. The string is empty when
-    ''' no condition applies.
+    ''' Each condition has the form "( id in (...) )" with requester IDs, or "( 1 = 0 )" when no
+    ''' requester matches. The string is empty when no condition applies.
     ''' </summary>
     Public is_filter As String
     ''' <summary>
@@ -70,13 +70,13 @@ Public Class w_add_siborikomi
                          dt_e.ToString & "') " & _
                          " GROUP BY irai_id "
                 Call wf_add_joken(ls_sql, ls_joken_1)
-                ls_joken_1 = "( id in (" & ls_joken_1 & ") )"
+                ls_joken_1 = If(ls_joken_1 = "", "( 1 = 0 )", "( id in (" & ls_joken_1 & ") )")
             Else
                 ls_sql = " SELECT irai_id FROM buy " & _
                          "Where ( uketuke_dt >= '" & dt_s.ToString & "') " & _
                          " GROUP BY irai_id "
                 Call wf_add_joken(ls_sql, ls_joken_1)
-                ls_joken_1 = "( id in (" & ls_joken_1 & ") )"
+                ls_joken_1 = If(ls_joken_1 = "", "( 1 = 0 )", "( id in (" & ls_joken_1 & ") )")
             End If
         Else
             ls_joken_1 = ""
@@ -96,7 +96,7 @@ Public Class w_add_siborikomi
                      " GROUP BY irai_id " & _
                      " HAVING ( count(*) >= " & ll_kaisu.ToString & ") "
             Call wf_add_joken(ls_sql, ls_joken_2)
-            ls_joken_2 = "( id in (" & ls_joken_2 & ") )"
+            ls_joken_2 = If(ls_joken_2 = "", "( 1 = 0 )", "( id in (" & ls_joken_2 & ") )")
         Catch ex As Exception
             ls_joken_2 = ""
         End Try
@@ -121,7 +121,7 @@ Public Class w_add_siborikomi
                      " GROUP BY irai_id " & _
                      " HAVING ( sum(syohin_amount) >= " & ll_kingaku.ToString & ") "
             Call wf_add_joken(ls_sql, ls_joken_3)
-            ls_joken_3 = "( id in (" & ls_joken_3 & ") )"
+            ls_joken_3 = If(ls_joken_3 = "", "( 1 = 0 )", "( id in (" & ls_joken_3 & ") )")
         Catch ex As Exception
             ls_joken_3 = ""
         End Try
@@ -139,14 +139,15 @@ Public Class w_add_siborikomi
         ' 商品区分
         '********************************
         Try
-            If dw_1.IsItemNull(ll_row, "syohin") Then Exit Try ' no product chosen: no condition
             ls_syohin = dw_1.GetItemString(ll_row, "syohin")
-            ls_sql = " SELECT v_syohin_detail.irai_id FROM m_syohin, v_syohin_detail " & _
-                     " WHERE ( v_syohin_detail.syohin_id = m_syohin.id ) and " & _
-                               " ( ( m_syohin.hinsyu_id = '" & Replace(ls_syohin, "'", "''") & " ' ) ) " & _
-                     " GROUP BY v_syohin_detail.irai_id "
-            Call wf_add_joken(ls_sql, ls_joken_4)
-            ls_joken_4 = "( id in (" & ls_joken_4 & ") )"
+            If Trim(ls_syohin) <> "" Then
+                ls_sql = " SELECT v_syohin_detail.irai_id FROM m_syohin, v_syohin_detail " & _
+                         " WHERE ( v_syohin_detail.syohin_id = m_syohin.id ) and " & _
+                                   " ( ( m_syohin.hinsyu_id = '" & Replace(ls_syohin, "'", "''") & "' ) ) " & _
+                         " GROUP BY v_syohin_detail.irai_id "
+                Call wf_add_joken(ls_sql, ls_joken_4)
+                ls_joken_4 = If(ls_joken_4 = "", "( 1 = 0 )", "( id in (" & ls_joken_4 & ") )")
+            End If
         Catch ex As Exception
             ls_joken_4 = ""
         End Try
@@ -206,17 +207,14 @@ Public Class w_add_siborikomi
 
         If ds.Tables(0).Rows.Count > 0 Then
             For Each dr In ds.Tables(0).Rows
-                If dr("irai_id").ToString <> Nothing Then
-                    ls_irai = dr("irai_id").ToString
-                End If
+                If IsDBNull(dr("irai_id")) Then Continue For
+                ls_irai = dr("irai_id").ToString
                 If joken = "" Then
                     joken = ls_irai.ToString
                 Else
                     joken = joken & "," & ls_irai.ToString
                 End If
             Next
-        Else
-            joken = "0" ' no requester matches: "id in ()" would not narrow at all
         End If
 
     End Sub
