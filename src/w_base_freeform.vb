@@ -178,9 +178,13 @@ Public Class w_base_freeform
                 Catch ex As DbErrorException
                     MessageBox.Show(ex.SqlErrorText() & vbCrLf & "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     [Global].SQLCA.Rollback()
+                    ' 削除が拒否された行を画面に戻す
+                    dw_1.RowsMove(1, 1, DataBuffer.Delete, dw_1, 1, DataBuffer.Primary)
 
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString & vbCrLf & "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    [Global].SQLCA.Rollback()
+                    dw_1.RowsMove(1, 1, DataBuffer.Delete, dw_1, 1, DataBuffer.Primary)
                 End Try
                 dw_1.ResumeLayout(True)
 

@@ -104,6 +104,9 @@ Namespace Sybase.DataWindow
         Public Function DeleteRow(row As Integer) As Boolean
             Return Dw.DeleteRow(row)
         End Function
+        Public Function RowsMove(first As Integer, last As Integer, from As DataBuffer, target As DataWindowControl, before As Integer, into As DataBuffer) As Integer
+            Return Dw.RowsMove(first, last, from, target.Dw, before, into)
+        End Function
         Public Function GetItemString(row As Integer, column As String) As String
             Return Dw.GetItemString(row, column)
         End Function

@@ -273,6 +273,21 @@ Namespace Sybase.DataWindow
             RaiseEvent Changed()
             Return True
         End Function
+        ' moves rows first..last of a buffer to before row 'before' of the target's buffer
+        Public Function RowsMove(first As Integer, last As Integer, from As DataBuffer, target As DwData, before As Integer, into As DataBuffer) As Integer
+            Dim src As List(Of DwRow) = If(from = DataBuffer.Delete, B.Deleted, B.Primary), dst As List(Of DwRow) = If(into = DataBuffer.Delete, target.B.Deleted, target.B.Primary)
+            If Def Is Nothing OrElse first < 1 OrElse last > src.Count OrElse first > last Then Return -1
+            Dim rows As List(Of DwRow) = src.GetRange(first - 1, last - first + 1)
+            src.RemoveRange(first - 1, rows.Count)
+            dst.InsertRange(Math.Max(0, Math.Min(before, dst.Count + 1) - 1), rows)
+            If Cur > RowCount Then SetCurrent(RowCount)
+            If target.Cur <= 0 AndAlso target.RowCount > 0 Then target.SetCurrent(1)
+            RaiseEvent Changed() : target.RaiseChanged()
+            Return 1
+        End Function
+        Friend Sub RaiseChanged()
+            RaiseEvent Changed()
+        End Sub
 
         Public Function GetItemString(row As Integer, column As String) As String
             Dim v As Object = Value(row, column)

@@ -8,6 +8,7 @@ Namespace Sybase.DataWindow
     End Enum
     Public Enum DataBuffer
         Primary = 0
+        Delete = 1
     End Enum
     ' 0 accept, 1 reject and keep focus, 2 reject but let focus move
     Public Enum ItemChangedAction
