@@ -291,19 +291,25 @@ Public Class w_base_header_detail
                         MessageBox.Show(e_db.SqlErrorText + vbCrLf + _
                                         "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         SQLCA.Rollback()        'dw_2　：　ロールバック
+                        Return False
                     Catch e As Exception
                         MessageBox.Show(e.ToString + vbCrLf + _
                                         "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        SQLCA.Rollback()
+                        Return False
                     End Try
                 Catch e_db As Sybase.DataWindow.DbErrorException
                     MessageBox.Show(e_db.SqlErrorText + vbCrLf + _
                                     "データベースは更新されませんでした。", _
                                     "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()        'dw_1：　ロールバック
+                    Return False
                 Catch e As Exception
                     MessageBox.Show(e.ToString + vbCrLf + _
                                     "データベースは更新されませんでした。", _
                                     "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    Return False
                 End Try
                 'データベースへの更新終了
             Else
