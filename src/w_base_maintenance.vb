@@ -316,6 +316,7 @@ Public Class w_base_maintenance
                     MessageBoxIcon.Stop)
 
                     SQLCA.Rollback()
+                    Return False
 
                 Catch ex As Exception
                     MessageBox.Show( _
@@ -325,6 +326,8 @@ Public Class w_base_maintenance
                     MessageBoxButtons.OK, _
                     MessageBoxIcon.Stop)
 
+                    SQLCA.Rollback()
+                    Return False
                 End Try
             Else
                 ue_update = False
