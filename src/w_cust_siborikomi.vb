@@ -24,6 +24,7 @@ Public Class w_cust_siborikomi
         copt = New c_option
 
         If Not copt.SearchKey Then
+            rb_todoke.Select()
             Exit Sub
         End If
 
