@@ -68,13 +68,12 @@ Public Class w_kaisyujokyo
         Call ue_preview()
     End Sub
     Private Sub ue_preview()
-        Dim li_zoom As Integer
 
         If ib_preview = True Then
             Me.dw_1.Modify("datawindow.Print.Preview = No")
             ib_preview = False
         Else
-            Call setpreview(li_zoom, 0)
+            Call setpreview(ii_magnification, 0)
             ib_preview = True
         End If
     End Sub
@@ -92,13 +91,11 @@ Public Class w_kaisyujokyo
         lw_win = New w_zoom
         lw_win.ShowDialog()
 
-        ' This is read before ib_rt is checked, so the dialog's value is kept even when the dialog
-        ' returns false.
-        ii_magnification = lw_win.ii_zoom
         If lw_win.ib_rt = False Then
             lw_win.Dispose()
             Exit Sub
         End If
+        ii_magnification = lw_win.ii_zoom
         '倍率が入力されていない場合
         If IsNothing(ii_magnification) Then
             ii_magnification = 0
@@ -112,6 +109,7 @@ Public Class w_kaisyujokyo
         '倍率設定
         lw_win.Dispose()
         Call setpreview(ii_magnification, 0)
+        ib_preview = True
     End Sub
 
     Private Sub cb_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_print.Click
@@ -180,7 +178,7 @@ Public Class w_kaisyujokyo
             Try
                 Me.dw_1.Print(True)
             Catch ex As Exception
-
+                System.Windows.Forms.MessageBox.Show("印刷に失敗しました。" & vbCrLf & ex.Message)
             End Try
 
         End If
