@@ -48,7 +48,7 @@ Public Class w_label_preview
 				ll_rtn = dw_1.Retrieve()
 				If ll_rtn <= 0 Then
 					MessageBox.Show("指定された条件に該当するデータが存在しません。")
-					Call ue_query()
+					Return
 				End If
 		End Select
 
@@ -59,14 +59,13 @@ Public Class w_label_preview
 	End Sub
 
 	Private Sub ue_preview()
-		Dim rt As Integer
 
 		' ib_preview starts True because loading always turns preview on.
 		If ib_preview Then
 			dw_1.Modify("datawindow.Print.Preview = No")
 			ib_preview = False
 		Else
-			setpreview(rt, 0)
+			setpreview(ii_magnification, 0)
 			ib_preview = True
 		End If
 	End Sub
@@ -80,12 +79,12 @@ Public Class w_label_preview
 
 		dlg_zoom.ShowDialog()
 
-		ii_magnification = dlg_zoom.ii_zoom
-
 		If dlg_zoom.ib_rt = False Then
 			dlg_zoom.Dispose()
 			Exit Sub
 		End If
+
+		ii_magnification = dlg_zoom.ii_zoom
 
 		If IsNothing(ii_magnification) Then
 			ii_magnification = 0
@@ -99,6 +98,7 @@ Public Class w_label_preview
 		dlg_zoom.Dispose()
 
 		setpreview(ii_magnification, 0)
+		ib_preview = True
 
 	End Sub
 
@@ -213,6 +213,7 @@ Public Class w_label_preview
 			Try
 				dw_1.Print(True)
 			Catch ex1 As Exception
+				MessageBox.Show(ex1.Message)
 			End Try
 		End If
 
