@@ -108,6 +108,9 @@ Public Class w_label_print
 
     Private Sub rb_todoke_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
+        '追加条件クリア
+        Me.is_add_filter = ""
+
         '検索結果クリア
         Me.txt_iraival.Text = ""
 
@@ -250,7 +253,7 @@ Public Class w_label_print
 
         ''値段の確定
         If txt_iraival.Text <> Nothing Then
-            ls_value = "%" & txt_iraival.Text & "%"
+            ls_value = "%" & txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") & "%"
         Else
             ls_value = "%"
         End If
