@@ -112,7 +112,7 @@ Public Class w_lookup_cmn_b
         Dim ls_types As String
 
         ls_colnm = e.ColumnName
-        ls_types = dw_1.Describe(ls_colnm + ".coltype")
+        ls_types = dw_2.Describe(ls_colnm + ".coltype")
 
         If Trim(e.Data) <> "" Then
             ' 誤入力
@@ -121,12 +121,12 @@ Public Class w_lookup_cmn_b
             ' データ未入力、項目タイプ別の初期値をセット
             Select Case ls_types
                 Case "int", "long", "number"
-                    dw_1.SetItemDecimal(e.RowNumber, ls_colnm, 0)
+                    dw_2.SetItemDecimal(e.RowNumber, ls_colnm, 0)
                     ' 初期値セット後、次項目へカーソル移動
                     e.Action = ItemErrorAction.RejectAndAllowFocusChange
                 Case Else
                     If Strings.Left(ls_types, 7) = "decimal" Then
-                        dw_1.SetItemDecimal(e.RowNumber, ls_colnm, 0)
+                        dw_2.SetItemDecimal(e.RowNumber, ls_colnm, 0)
                         e.Action = ItemErrorAction.RejectWithMessage
                     End If
             End Select
