@@ -223,14 +223,14 @@ Partial Public Class w_main
 
 					ll_syohinrec = CType(lds_data.GetItemDouble(ll_row, "syohin_id1"), Long)
 
-					' A failed product lookup ends the whole run, including for rows not yet
-					' printed. For kbn "2" the save after the loop is then skipped, so denpyo_flg
-					' changes on earlier rows stay unsaved. An exception in this block only blanks
+					' A failed product lookup stops the loop, including for rows not yet
+					' printed. For kbn "2" the save after the loop still runs, so denpyo_flg
+					' changes on earlier rows are kept. An exception in this block only blanks
 					' the product fields.
 					If lc_syohin.searchkey(ll_syohinrec) Then
 					Else
 						MessageBox.Show("商品情報の取得に失敗しました。")
-						Return
+						Exit For
 					End If
 					lstr_syohin.hinmei = lc_syohin.hinsyu_name & lc_syohin.tokyu_name & lc_syohin.keitai_name
 					lstr_syohin.tanka = ""
@@ -250,7 +250,7 @@ Partial Public Class w_main
 					If lc_syohin.searchkey(ll_syohinrec) Then
 					Else
 						MessageBox.Show("商品情報の取得に失敗しました。")
-						Return
+						Exit For
 					End If
 					lstr_syohin.hinmei2 = lc_syohin.hinsyu_name & lc_syohin.tokyu_name & lc_syohin.keitai_name
 					lstr_syohin.tanka2 = ""
@@ -291,7 +291,7 @@ Partial Public Class w_main
 				' printed and have had their flags changed.
 				If ls_result <> "ok" Then
 					MessageBox.Show("印刷発行の呼び出しに失敗しました。", "確認")
-					Return
+					Exit For
 				End If
 
 				' History rows are written only when printing recipients (kbn "1") with op1 = "1".
@@ -376,8 +376,8 @@ Partial Public Class w_main
 			End If
 
 		Next
-		' Saves the denpyo_flg marks set in the loop. It is reached only when every selected row
-		' printed without an early return.
+		' Saves the denpyo_flg marks set in the loop. It is also reached when the loop stops
+		' early, so rows already printed keep their marks.
 		If kbn = "2" Then
 			dw_3.AcceptText()
 
@@ -542,7 +542,7 @@ Partial Public Class w_main
 		If txt_iraival.Text = "" Then
 			ls_val = "%"
 		Else
-			ls_val = "%" & txt_iraival.Text & "%"
+			ls_val = "%" & txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") & "%"
 		End If
 		Select Case ls_kbn
 			Case "0"
@@ -591,7 +591,7 @@ Partial Public Class w_main
 		If txt_todoval.Text = "" Then
 			ls_val = "%"
 		Else
-			ls_val = "%" & txt_todoval.Text & "%"
+			ls_val = "%" & txt_todoval.Text.Replace("~", "~~").Replace("'", "~'") & "%"
 		End If
 		Select Case ls_kbn
 			Case "0"
@@ -622,7 +622,7 @@ Partial Public Class w_main
 		Dim ll_row As Integer
 		ll_row = dw_1.CurrentRow
 
-		If ll_row = 1 Then
+		If ll_row <= 1 Then
 			MessageBox.Show("最前行です。")
 			Return
 		End If

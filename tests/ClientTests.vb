@@ -140,6 +140,9 @@ Public Class ClientTests
             W.txt_iraival.Text = s.Item2
             Assert.Equal("名簿二郎", Col(W.dw_1, "irai_name"))
         Next
+        W.rb_irainame.Checked = True
+        W.txt_iraival.Text = "名簿'"   ' an apostrophe is searched for like any other character
+        Assert.Equal("", Col(W.dw_1, "irai_name"))
         W.rb_iraiall.Checked = True
         Assert.Contains("名簿一郎", Col(W.dw_1, "irai_name"))
         Assert.Equal("", W.txt_iraival.Text)
