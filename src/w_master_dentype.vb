@@ -170,9 +170,12 @@ Public Class w_master_dentype
                         err = ex
                         MessageBox.Show(err.SqlErrorText + vbCrLf + "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         SQLCA.Rollback()
+                        Return False
 
                     Catch ex As Exception
                         MessageBox.Show(ex.ToString + vbCrLf + "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        SQLCA.Rollback()
+                        Return False
                     End Try
                 Else
                     Return False
@@ -207,9 +210,11 @@ Public Class w_master_dentype
         ' Pending edits are committed before printing. A failed save is rolled back, but printing
         ' still goes ahead.
         Try
-            dw_1.UpdateData(True, False)
-            SQLCA.Commit()
-            dw_1.ResetUpdateStatus()
+            If ue_preupdate() Then
+                dw_1.UpdateData(True, False)
+                SQLCA.Commit()
+                dw_1.ResetUpdateStatus()
+            End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString, "更新エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             SQLCA.Rollback()
