@@ -11,6 +11,7 @@ Public Class w_master_irainusi
     End Sub
 
     Dim ib_itemerrormsg As Boolean
+    Dim ib_tel_itemchanged As Boolean
     Public id As Int64
     Public is_kbn As String
     Public if_main As w_main
@@ -107,8 +108,11 @@ Public Class w_master_irainusi
             Catch duex As DbErrorException
                 MessageBox.Show(duex.SqlErrorText + vbCrLf + "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 SQLCA.Rollback()
+                Return False
             Catch oExcept As Exception
                 MessageBox.Show(oExcept.ToString() + vbCrLf + "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                SQLCA.Rollback()
+                Return False
             End Try
         Else
             MessageBox.Show("更新の対象となるデータはありません。", "確認")
@@ -169,8 +173,11 @@ Public Class w_master_irainusi
                 Catch duex As DbErrorException
                     MessageBox.Show(duex.SqlErrorText + vbCrLf + "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    dw_1.RowsMove(1, 1, DataBuffer.Delete, dw_1, 1, DataBuffer.Primary)
                 Catch oExcept As Exception
                     MessageBox.Show(oExcept.ToString() + vbCrLf + "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    dw_1.RowsMove(1, 1, DataBuffer.Delete, dw_1, 1, DataBuffer.Primary)
                 End Try
                 dw_1.ResumeLayout(True)
         End Select
@@ -396,11 +403,17 @@ Public Class w_master_irainusi
                 dw_1.SetItemString(1, "irai_add1", add1 & add2)
                 dw_1.SetItemString(1, "irai_add2", add3)
             Case "irai_tel"
-                ' The typed number is not accepted as entered. irai_tel is rewritten by
+                ' The typed number is stored first. irai_tel is rewritten by
                 ' wf_get_teldata from the first match it finds.
                 e.Action = Sybase.DataWindow.ItemChangedAction.RejectAndAllowFocusChange
+                dw_1.SetItemString(1, "irai_tel", e.Data)
                 '市外市内検索
-                Call wf_get_teldata(e.Data)
+                ib_tel_itemchanged = True
+                Try
+                    Call wf_get_teldata(e.Data)
+                Finally
+                    ib_tel_itemchanged = False
+                End Try
             Case "irai_zip"
 
                 Dim add1_line As String = ""
@@ -544,7 +557,7 @@ Public Class w_master_irainusi
         Next
 
         ' Commit the values set above so the next update sees them as entered data.
-        dw_1.AcceptText()
+        If Not ib_tel_itemchanged Then dw_1.AcceptText()
 
     End Sub
 
