@@ -220,11 +220,14 @@ Public Class w_master_maintenance
                        "データベース エラー", MessageBoxButtons.OK, _
                        MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    Exit Function
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString & vbCrLf & _
                        "データベースは更新されませんでした。", _
                        "予期しない例外", MessageBoxButtons.OK, _
                        MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    Exit Function
                 End Try
 
             Else
