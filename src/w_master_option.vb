@@ -118,10 +118,13 @@ Public Class w_master_option
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
                 '接続先DBへUpdateの取り消しを行う。
                 SQLCA.Rollback()
+                Return False
 
             Catch e As Exception
                 MessageBox.Show(e.ToString + vbCrLf + "データベースは更新されませんでした。", "予期しない例外", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
+                SQLCA.Rollback()
+                Return False
             End Try
         Else
             MessageBox.Show("更新の対象となるデータはありません。", "確認")
@@ -208,10 +211,13 @@ Public Class w_master_option
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
                     '接続先DBへUpdateの取り消しを行う。
                     SQLCA.Rollback()
+                    ue_query()
 
                 Catch e As Exception
                     MessageBox.Show(e.ToString + vbCrLf + "データベースは更新されませんでした。", "予期しない例外", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    ue_query()
                 End Try
 
                 dw_1.ResumeLayout(True)
