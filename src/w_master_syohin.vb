@@ -333,11 +333,13 @@ Public Class w_master_syohin
                     , "データベース エラー 品名" _
                     , MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    Return False
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString & vbCrLf & _
                    "データベースは更新されませんでした。" _
                    , "予期しない例外 品名" _
                    , MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return False
                 End Try
             Else
                 Return False
@@ -498,11 +500,14 @@ Public Class w_master_syohin
                     , "データベース エラー 品種" _
                     , MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    Return False
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString & vbCrLf & _
                    "データベースは更新されませんでした。" _
                    , "予期しない例外 品種" _
                    , MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    Return False
                 End Try
 
             Else
@@ -681,11 +686,14 @@ Public Class w_master_syohin
                     , "データベース エラー 商品" _
                     , MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    Return False
                 Catch ex As Exception
                     MessageBox.Show(ex.ToString & vbCrLf & _
                    "データベースは更新されませんでした。" _
                    , "予期しない例外 商品" _
                    , MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    Return False
                 End Try
             Else
                 Return False
