@@ -197,7 +197,11 @@ Public Class w_master_todokesaki
                     MessageBox.Show(excpt.ToString() & vbNewLine & _
                         "データベースは更新されませんでした。", "予期しない例外", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
                 End Try
+                If dw_1.DeletedCount > 0 Then
+                    dw_1.RowsMove(1, 1, Sybase.DataWindow.DataBuffer.Delete, dw_1, 1, Sybase.DataWindow.DataBuffer.Primary)
+                End If
                 Me.dw_1.ResumeLayout(True)
         End Select
 
