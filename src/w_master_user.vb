@@ -89,8 +89,11 @@ Partial Public Class w_master_user
                 Catch dbe As Sybase.DataWindow.DbErrorException
                     System.Windows.Forms.MessageBox.Show(dbe.SqlErrorText & vbNewLine & "データベースは更新されませんでした。", "データベース エラー", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
                     SQLCA.Rollback()
+                    Return False
                 Catch ex As System.Exception
                     System.Windows.Forms.MessageBox.Show(ex.ToString() & vbNewLine & "データベースは更新されませんでした。", "予期しない例外", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Stop)
+                    SQLCA.Rollback()
+                    Return False
                 End Try
             Else
                 Return False
