@@ -86,6 +86,7 @@ Public Class w_print_denpyo
         li_seq = dw_1.CurrentRow
         If li_seq <= 0 Then
             MessageBox.Show("宅配伝票を選択してください。")
+            Return
         End If
         is_dentype = dw_1.GetItemString(dw_1.CurrentRow, "dentype")
         If dw_2.RowCount > 0 Then
