@@ -90,6 +90,12 @@ Public Class w_seikyu_kakidasi
             dw_1.Select()
             Exit Sub
         End Try
+        If filepath = "" Then
+            MessageBox.Show("保存先を指定してください。")
+            dw_1.SetColumn("save_path")
+            dw_1.Select()
+            Exit Sub
+        End If
 
 
         ProgressBar1.Value = 0
@@ -226,7 +232,7 @@ Public Class w_seikyu_kakidasi
 
         '列名書き込み
         For Each dc In ds.Tables(0).Columns
-            wrt = wrt + dc.ColumnName.ToString
+            wrt = wrt + csvfield(dc.ColumnName.ToString)
             wrt = wrt + ","
         Next
         PrintLine(1, wrt)
@@ -234,7 +240,7 @@ Public Class w_seikyu_kakidasi
         For Each r In ds.Tables(0).Rows
             wrt = ""
             For Each dc In ds.Tables(0).Columns
-                wrt = wrt + r(dc.ColumnName).ToString
+                wrt = wrt + csvfield(r(dc.ColumnName).ToString)
                 wrt = wrt + ","
             Next
             PrintLine(1, wrt)
