@@ -117,6 +117,12 @@ Public Class w_uri_nyu_kakidasi
             dw_1.Select()
             Exit Sub
         End Try
+        If filepath = "" Then
+            MessageBox.Show("保存先を指定してください。")
+            dw_1.SetColumn("save_path")
+            dw_1.Select()
+            Exit Sub
+        End If
         targetflg = dw_1.GetItemString(1, "taisyo_flg")
 
         '処理開始
@@ -203,9 +209,11 @@ Public Class w_uri_nyu_kakidasi
                         "売上H.回収予定日 between '" & uriage_dts.Date.ToString & _
                         "' and '" & uriage_dte.Date.ToString & "'"
                     End If
-                    ' The result is ignored. An empty 売上D writes no file but is still reported as
-                    ' done.
-                    Call exporttab(filename, sql, "売上D")
+                    ' An empty 売上D writes no file, so an older 売上D.CSV is removed; it is still
+                    ' reported as done.
+                    If exporttab(filename, sql, "売上D") = False Then
+                        System.IO.File.Delete(filename)
+                    End If
                 Catch exc As Exception
                     MessageBox.Show(exc.Message)
                     Label2.Text = "売上Dデータ出力...失敗"
@@ -348,7 +356,7 @@ Public Class w_uri_nyu_kakidasi
             result = ""
             For Each col In ds.Tables(0).Columns
                 ' DBNull values come out as empty fields.
-                result &= row.Item(col.ColumnName).ToString
+                result &= csvfield(row.Item(col.ColumnName).ToString)
                 result &= ","
             Next
 
