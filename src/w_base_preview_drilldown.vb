@@ -304,7 +304,6 @@ Public Class w_base_preview_drilldown
     ''' </summary>
     Private Sub ue_preview() 'プレビュー
         Dim li_rtn As Integer           'setpreview用戻り
-        Dim ldec_zoom As Decimal        'setpreview用
 
         If ib_preview = True Then
             '通常表示に戻す
@@ -314,7 +313,7 @@ Public Class w_base_preview_drilldown
 
         Else
             'プレビュー
-            li_rtn = setpreview(ldec_zoom, 0)               'プレビュー
+            li_rtn = setpreview(ii_magnification, 0)               'プレビュー
             If dw_1.RowCount > 0 Then
                 dw_1.SelectRow(1, True)         '選択行変更
             End If
@@ -331,22 +330,21 @@ Public Class w_base_preview_drilldown
     End Sub
 
     ''' <summary>
-    ''' ii_magnification takes the dialog's value before ib_rt is checked, so it changes even when
-    ''' the dialog returns False. A value of 0 leaves the current zoom as it is. The dialog is
-    ''' disposed on every path.
+    ''' ii_magnification keeps its value when the dialog returns False. A value of 0 leaves the
+    ''' current zoom as it is. The dialog is disposed on every path.
     ''' </summary>
     Private Sub ue_zoom() '倍率変更ボタンをクリックした時
         Dim w_zoom As New w_zoom
         Dim li_rtn As Integer           'setpreview用戻り
 
         w_zoom.ShowDialog()
-        ii_magnification = w_zoom.ii_zoom
 
         '戻りコード : FALSEの場合は何もしない
         If w_zoom.ib_rt = False Then
             w_zoom.Dispose()                        '閉じる
             Return
         End If
+        ii_magnification = w_zoom.ii_zoom
 
         '0%の場合は何もしない
         If IsNothing(ii_magnification) = True Then          'Null時0クリア
@@ -362,6 +360,7 @@ Public Class w_base_preview_drilldown
 
         ' Passes the kept magnification, e.g. 150 gives a 150% preview zoom.
         li_rtn = setpreview(ii_magnification, 0)        '倍率変更
+        ib_preview = True
 
     End Sub
 

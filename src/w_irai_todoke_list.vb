@@ -57,12 +57,11 @@ Public Class w_irai_todoke_list
     End Sub
 
     Private Sub ue_preview()
-        Dim ai_zoom As Integer
         If ib_preview Then
             dw_1.Modify("datawindow.Print.Preview = No")
             ib_preview = False
         Else
-            setpreview(ai_zoom, 0)
+            setpreview(Me.ii_magnification, 0)
             ib_preview = True
         End If
     End Sub
@@ -77,12 +76,12 @@ Public Class w_irai_todoke_list
         Dim lw_zoom As New w_zoom             '倍率変更ウィンドウオブジェクト
         '倍率変更ウィンドウオープン
         lw_zoom.ShowDialog()
-        Me.ii_magnification = lw_zoom.ii_zoom            '倍率を取得
 
         If lw_zoom.ib_rt = False Then                            '処理を続行するかどうかをチェック
             lw_zoom.Dispose()                        'ウィンドウの変数破棄
             Exit Sub                                 '処理終了
         End If
+        Me.ii_magnification = lw_zoom.ii_zoom            '倍率を取得
 
         If IsNothing(Me.ii_magnification) Then                   '倍率がNULLかどうかをチェック
             Me.ii_magnification = 0
@@ -99,6 +98,7 @@ Public Class w_irai_todoke_list
 
         'データウィンドウ表示制御
         setpreview(Me.ii_magnification, 0)
+        ib_preview = True
     End Sub
 
     Private Sub cb_print_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_print.Click

@@ -106,7 +106,6 @@ Public Class w_seikyusyo
 
     Private Sub ue_preview()
         '印刷プレビュー
-        Dim l_int As Integer
         Dim l_str As String
 
         If ib_preview = True Then
@@ -114,7 +113,7 @@ Public Class w_seikyusyo
             dw_1.Modify(l_str)
             ib_preview = False
         Else
-            setpreview(l_int)
+            setpreview(ii_magnification)
             ib_preview = True
         End If
     End Sub
@@ -129,14 +128,12 @@ Public Class w_seikyusyo
 
         luo_wind.ShowDialog()
 
-        ' The dialog's zoom is stored even when it is cancelled. The preview changes only on OK
-        ' with a nonzero value.
-        ii_magnification = luo_wind.ii_zoom
-
+        ' The preview changes only on OK with a nonzero value.
         If luo_wind.ib_rt = False Then
             luo_wind.Dispose()
             Exit Sub
         End If
+        ii_magnification = luo_wind.ii_zoom
 
         If IsNothing(ii_magnification) Then
             ii_magnification = 0
@@ -151,6 +148,7 @@ Public Class w_seikyusyo
 
         'zoom値取得
         setpreview(ii_magnification)
+        ib_preview = True
 
     End Sub
 

@@ -166,14 +166,13 @@ Public Class w_syukei
     End Sub
 
     Private Sub ue_preview()
-        Dim zoomValue As Integer
         ' ib_preview starts True, so the first click turns preview off and the next turns it back
         ' on.
         If ib_preview Then
             dw_1.Modify("datawindow.Print.Preview = No")
             ib_preview = False
         Else
-            setpreview(zoomValue, 0)
+            setpreview(ii_magnification, 0)
             ib_preview = True
         End If
     End Sub
@@ -191,14 +190,11 @@ Public Class w_syukei
 
         w_zoom_.ShowDialog()
 
-        ' ii_zoom is read before ib_rt is checked, so a cancelled dialog still overwrites
-        ' ii_magnification.
-        ii_magnification = w_zoom_.ii_zoom
-
         If w_zoom_.ib_rt = False Then
             w_zoom_.Dispose()
             Exit Sub
         End If
+        ii_magnification = w_zoom_.ii_zoom
 
         If IsNothing(ii_magnification) Then
             ii_magnification = 0
@@ -212,6 +208,7 @@ Public Class w_syukei
 
         w_zoom_.Dispose()
         setpreview(ii_magnification, 0)
+        ib_preview = True
     End Sub
 
     '-----------------------------------------------------------------------

@@ -211,6 +211,8 @@ Public Class ReportTests
                              End Sub)
         w.cb_zoom.PerformClick()
         Assert.Equal("150", w.dw_1.Describe("datawindow.Print.Preview.Zoom"))
+        w.cb_preview.PerformClick() : w.cb_preview.PerformClick()   ' preview off and on again keeps the zoom
+        Assert.Equal("150", w.dw_1.Describe("datawindow.Print.Preview.Zoom"))
         w.dw_1.Modify("DataWindow.rowsperpage = 2")
         Dim page = Function() w.dw_1.Describe("Evaluate('page()', " & w.dw_1.Describe("DataWindow.LastRowOnPage") & ")")
         w.cb_last.PerformClick()
