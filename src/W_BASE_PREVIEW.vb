@@ -509,20 +509,26 @@ Public Class w_base_preview
                         vbCrLf & "納品書発行フラグの更新に失敗しました。", _
                         "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 SQLCA.Rollback()
+                Return False
             Catch ex As Exception
                 MessageBox.Show(ex.ToString & _
                         vbCrLf & "納品書発行フラグの更新に失敗しました。", _
                         "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                SQLCA.Rollback()
+                Return False
             End Try
         Catch db As Sybase.DataWindow.DbErrorException
             MessageBox.Show(db.SqlErrorText & _
                     vbCrLf & "納品書発行フラグの更新に失敗しました。", _
                     "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
             SQLCA.Rollback()
+            Return False
         Catch ex As Exception
             MessageBox.Show(ex.ToString & _
                     vbCrLf & "納品書発行フラグの更新に失敗しました。", _
                     "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            SQLCA.Rollback()
+            Return False
         End Try
 
         Return True

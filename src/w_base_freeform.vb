@@ -96,11 +96,13 @@ Public Class w_base_freeform
                         ue_new()
 
                     Catch ex As DbErrorException
-                        ' Only database errors are rolled back here.
                         MessageBox.Show(ex.SqlErrorText() & vbCrLf & "データベースは更新されませんでした。", "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         [Global].SQLCA.Rollback()
+                        Return False
                     Catch ex As Exception
                         MessageBox.Show(ex.ToString & vbCrLf & "データベースは更新されませんでした。", "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        [Global].SQLCA.Rollback()
+                        Return False
                     End Try
 
                 Else

@@ -150,9 +150,12 @@ Partial Public Class w_main
                     lmsgstr = e.SqlErrorText & vbCrLf & "データベースは更新されませんでした。"
                     MessageBox.Show(lmsgstr, "データベース エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     SQLCA.Rollback()
+                    Return False
                 Catch ex As Exception
                     lmsgstr = ex.ToString & vbCrLf & "データベースは更新されませんでした。"
                     MessageBox.Show(lmsgstr, "予期しない例外", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.Rollback()
+                    Return False
                 End Try
             Else
                 Return False

@@ -110,10 +110,13 @@ Public Class w_master_todokesaki
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
                     ' Recover from the error.
                     SQLCA.[Rollback]()
+                    Return (False)
                 Catch excpt As Exception
                     MessageBox.Show(excpt.ToString() & vbNewLine & _
                         "データベースは更新されませんでした。", "予期しない例外", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    SQLCA.[Rollback]()
+                    Return (False)
                 End Try
             Else
                 ' Failed validation returns focus to the entry form and reports False.
