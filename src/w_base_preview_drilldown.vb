@@ -463,7 +463,7 @@ Public Class w_base_preview_drilldown
             Try
                 dw_1.Print(True)
             Catch ex As Exception
-                '何もしない
+                MessageBox.Show("印刷に失敗しました。" & vbCrLf & ex.Message)
             End Try
 
         End If

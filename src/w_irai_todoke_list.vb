@@ -178,6 +178,7 @@ Public Class w_irai_todoke_list
             Try
                 dw_1.Print(True)
             Catch ex As Exception
+                MessageBox.Show("印刷に失敗しました。" & vbCrLf & ex.Message)
             End Try
         End If
 

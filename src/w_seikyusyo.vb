@@ -263,6 +263,7 @@ Public Class w_seikyusyo
             Try
                 dw_1.Print(prt_type)
             Catch ex As Exception
+                MessageBox.Show("印刷に失敗しました。" & vbCrLf & ex.Message)
                 Exit Sub
             End Try
             ' The invoiced flag is offered only after Print returns without an exception.

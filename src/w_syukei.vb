@@ -295,7 +295,7 @@ Public Class w_syukei
                 ' Print errors are swallowed, and the window stays open.
                 dw_1.Print(True)
             Catch ex As Exception
-
+                MessageBox.Show("印刷に失敗しました。" & vbCrLf & ex.Message)
             End Try
 
         End If
