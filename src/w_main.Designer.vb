@@ -1195,4 +1195,8 @@ Partial Public Class w_main
     End Sub
 #End Region
 
+#Region " Windows フォーム デザイナによって生成されたコード "
+
+#End Region
+
 End Class
