@@ -97,7 +97,6 @@ Public Class w_select_2syohin_kiroku
         ByVal e As System.EventArgs) _
         Handles cb_clear.Click
 
-        Dim ll_rc As Integer
 
         dw_1.Reset()
         dw_1.InsertRow(0)
@@ -252,7 +251,6 @@ Public Class w_select_2syohin_kiroku
     ''' </summary>
     Private Sub wf_calc_amount(ByVal row As Integer)
 
-        Dim ls_work As String
         Dim ll_suryo, ll_tanka As Double
         Dim r As Integer = row
         Dim ld_amount As Double

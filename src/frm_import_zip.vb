@@ -104,7 +104,7 @@ Partial Public Class frm_import_zip
 
         lbl_SYORI.Text = "郵便番号データを読み込みを開始します。"
 
-        Dim strKen, strCity, strAddr, strAddress, strTown, strZip, buf As String
+        Dim strKen, strCity, strAddr, strTown, strZip, buf As String
 
         Dim cArray() As String
 

@@ -52,7 +52,6 @@ Public Class w_base_header_detail
     End Sub
 
     Public Sub ue_delete()
-        Dim li_rowpos As Integer    '選択行
         Dim l_apples As DialogResult     '返答、選択
         Dim e_row As Exception
         Dim status_r As Sybase.DataWindow.RowStatus

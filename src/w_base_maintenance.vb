@@ -417,7 +417,6 @@ Public Class w_base_maintenance
     Private Sub dw_1_ItemChanged(ByVal sender As Object, ByVal e As Sybase.DataWindow.ItemChangedEventArgs) Handles dw_1.ItemChanged
         Dim llrow As Long
         Dim ls_column As String
-        Dim lS_msg As String
         Dim ldr_chkact As DialogResult
 
         ' Without a key column this leaves right away, which also skips the d_m_sime date check

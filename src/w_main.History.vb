@@ -360,7 +360,6 @@ Partial Public Class w_main
                 ii_kiroku_kbn = "4"
             End If
         End If
-        Dim ii_filterstr As String
         Dim st_date, ed_date As DateTime
         st_date = Convert.ToDateTime(dt_kiroku_s.Value.Date)
         ed_date = Convert.ToDateTime(dt_kiroku_e.Value.Date)

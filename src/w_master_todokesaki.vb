@@ -84,7 +84,7 @@ Public Class w_master_todokesaki
     End Sub
     Friend Overridable Function ue_update() As Boolean
         'DataWindow集計更新
-        Dim currentRow As Integer, Kensu As Integer
+        Dim Kensu As Integer
         If dw_1.AcceptText() = False Then
             Return (False)
         End If
@@ -363,7 +363,7 @@ Public Class w_master_todokesaki
         Dim childName As Sybase.DataWindow.DataWindowChild
         dw_1.AcceptText()
         Dim add1 As String, add2 As String, add3 As String, name1 As String, name2 As String, zip As String
-        Dim retrow As Integer, mycnt As Long
+        Dim mycnt As Long
         Select Case dw_1.GetColumnName
             ' The name dropdown holds the phone matches loaded by wf_get_teldata. Picking one
             ' copies its name, postal code and address into the record.
