@@ -436,9 +436,9 @@ Public Class w_master_dentype
                     End If
                     Select Case rtn
                         Case DialogResult.Yes
-                            e.Action = CType(1, ItemChangedAction)
+                            e.Action = ItemChangedAction.Reject
                         Case DialogResult.No
-                            e.Action = CType(2, ItemChangedAction)
+                            e.Action = ItemChangedAction.RejectAndAllowFocusChange
                     End Select
                 End If
         End Select
@@ -480,21 +480,21 @@ Public Class w_master_dentype
 
         'スペースのみは空で返す
         If Trim(e.Data) <> "" Then
-            e.Action = CType(1, ItemErrorAction)
+            e.Action = ItemErrorAction.Reject
             Return
         End If
 
         Select Case coltype
             Case "int", "long", "number"
                 dw_1.SetItemDecimal(e.RowNumber, colname, 0)
-                e.Action = CType(3, ItemErrorAction)
+                e.Action = ItemErrorAction.RejectAndAllowFocusChange
                 Return
             Case Else
                 ' Decimal column types carry a precision suffix, so only the prefix is compared.
                 ' The length test keeps Substring from throwing on shorter type names.
                 If coltype.Length >= 7 AndAlso coltype.Substring(0, 7) = "decimal" Then
                     dw_1.SetItemDecimal(e.RowNumber, colname, 0)
-                    e.Action = CType(1, ItemErrorAction)
+                    e.Action = ItemErrorAction.Reject
                     Return
                 End If
         End Select
