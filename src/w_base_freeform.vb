@@ -210,14 +210,14 @@ Public Class w_base_freeform
         ' 0 but still show the message.
         Select Case item_type
             Case "int", "long", "number"
-                Me.dw_1.SetItemDecimal(e.RowNumber, colname, CType(0, Decimal))
+                Me.dw_1.SetItemDecimal(e.RowNumber, colname, 0)
                 e.Action = ItemErrorAction.RejectData
 
             Case Else
                 ' coltype carries the precision, e.g. "decimal(2)", so only the first 7 characters
                 ' are compared.
                 If Microsoft.VisualBasic.Left(item_type, 7) = "decimal" Then
-                    Me.dw_1.SetItemDecimal(e.RowNumber, colname, CType(0, Decimal))
+                    Me.dw_1.SetItemDecimal(e.RowNumber, colname, 0)
                     e.Action = ItemErrorAction.ShowMessage
                 End If
 

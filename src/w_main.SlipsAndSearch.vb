@@ -303,7 +303,7 @@ Partial Public Class w_main
 							lc_dwdat = dw_2.GetItemDateTime(ll_row, "uketuke_dt")
 							' Only the date part is kept, so the time of day is not sent to
 							' create_rireki.
-							lc_dwdat = CType(lc_dwdat.Date, Date)
+							lc_dwdat = lc_dwdat.Date
 						Catch ex As Exception
 							lc_dwdat = DateTime.Parse("1900/01/01")
 						End Try
@@ -343,15 +343,15 @@ Partial Public Class w_main
 						lc_cmd.Parameters.Clear()
 						lc_cmd.Parameters.Add("@irai_id", CType(irai_id, Long))
 						lc_cmd.Parameters.Add("@todoke_id", CType(dw_2.GetItemDouble(ll_row, "id"), Long))
-						lc_cmd.Parameters.Add("@uke_dt", CType(lc_dwdat, Date))
+						lc_cmd.Parameters.Add("@uke_dt", lc_dwdat)
 						lc_cmd.Parameters.Add("@syo_id1", CType(ll_edp1, Long))
 						lc_cmd.Parameters.Add("@syo_su1", CType(dw_2.GetItemDouble(ll_row, "syohin_su1"), Double))
 						lc_cmd.Parameters.Add("@syo_id2", CType(ll_edp2, Long))
 						lc_cmd.Parameters.Add("@syo_su2", CType(dw_2.GetItemDouble(ll_row, "syohin_su2"), Double))
 						lc_cmd.Parameters.Add("@w_flg", dw_2.GetItemString(ll_row, "w_flg"))
-						lc_cmd.Parameters.Add("@biko", CType(ls_mid, String))
-						lc_cmd.Parameters.Add("@syohin_name1", CType(ls_syo1, String))
-						lc_cmd.Parameters.Add("@syohin_name2", CType(ls_syo2, String))
+						lc_cmd.Parameters.Add("@biko", ls_mid)
+						lc_cmd.Parameters.Add("@syohin_name1", ls_syo1)
+						lc_cmd.Parameters.Add("@syohin_name2", ls_syo2)
 
 						' A failed insert rolls back only this row's record and ends the run.
 						' Slips already issued and earlier history rows are kept.
