@@ -361,7 +361,7 @@ Public Class w_master_dentype
     End Sub
 
     Private Sub dw_1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dw_1.KeyDown
-        Dim neworw As Integer
+        Dim newrow As Integer
         If e.KeyCode = Keys.Enter Then
             Select Case dw_name
                 Case "d_m_soryo"
@@ -370,9 +370,9 @@ Public Class w_master_dentype
                         ' column 1 scrolled fully left. The d_m_soryo screen uses its soryo column
                         ' as the last one.
                         If dw_1.CurrentRow = dw_1.RowCount Then
-                            neworw = dw_1.InsertRow(0)
+                            newrow = dw_1.InsertRow(0)
                             dw_1.ResumeLayout(False)
-                            dw_1.ScrollToRow(neworw)
+                            dw_1.ScrollToRow(newrow)
                             dw_1.SetColumn(1)
                             dw_1.Modify("DataWindow.HorizontalScrollPosition=0")
                             dw_1.ResumeLayout(True)
@@ -382,9 +382,9 @@ Public Class w_master_dentype
                 Case Else
                     If dw_1.GetColumnNumber = CLng(dw_1.GetProperty("DataWindow.Column.Count")) Then
                         If dw_1.CurrentRow = dw_1.RowCount Then
-                            neworw = dw_1.InsertRow(0)
+                            newrow = dw_1.InsertRow(0)
                             dw_1.ResumeLayout(False)
-                            dw_1.ScrollToRow(neworw)
+                            dw_1.ScrollToRow(newrow)
                             dw_1.SetColumn(1)
                             dw_1.Modify("DataWindow.HorizontalScrollPosition=0")
                             dw_1.ResumeLayout(True)
