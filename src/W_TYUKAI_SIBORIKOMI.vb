@@ -29,7 +29,7 @@ Public Class w_tyukai_siborikomi
         If tx_value.Text = "" Then
             is_value = "%"
         Else
-            is_value = "%" + tx_value.Text.Replace("~", "~~").Replace("'", "~'") + "%"
+            is_value = "%" + dwescape(tx_value.Text) + "%"
         End If
 
         ib_rc = True

@@ -103,7 +103,7 @@ Public Class frm_exportcsv
             ls_sibori_key = "4"
         End If
 
-        ls_sibori_value = Me.txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") + "%"
+        ls_sibori_value = dwescape(Me.txt_iraival.Text) + "%"
         Select Case ls_sibori_key
             Case "0"
                 ls_filter = ""
@@ -147,7 +147,7 @@ Public Class frm_exportcsv
 
         ' The typed text gets a trailing %, which makes it a prefix match: "03" becomes like
         ' '03%'. Empty text gives like '%'.
-        ls_sibori_value = Me.txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") + "%"
+        ls_sibori_value = dwescape(Me.txt_iraival.Text) + "%"
         Select Case ls_sibori_key
             Case "0"
                 ls_filter = ""

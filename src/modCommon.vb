@@ -296,6 +296,11 @@ Return ll_count
 
 End Function
 
+    ' Escapes text for a quoted literal in a DataWindow expression, e.g. O'Neil gives O~'Neil.
+    Public Function dwescape(ByVal value As String) As String
+        Return value.Replace("~", "~~").Replace("'", "~'")
+    End Function
+
     ' A CSV field holding a comma, quote or line break is quoted, with inner quotes doubled.
     Public Function csvfield(ByVal value As String) As String
         If value.IndexOfAny(New Char() {","c, """"c, ControlChars.Cr, ControlChars.Lf}) >= 0 Then

@@ -302,7 +302,7 @@ Public Class w_irai_todoke_list
         Else
             ' Example: "yama" becomes "%yama%", a substring match; empty text gives "%", which
             ' matches any value.
-            fil_name = "%" + tx1.Text.Replace("~", "~~").Replace("'", "~'") + "%"
+            fil_name = "%" + dwescape(tx1.Text) + "%"
         End If
 
         Select Case opt

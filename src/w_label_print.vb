@@ -253,7 +253,7 @@ Public Class w_label_print
 
         ''値段の確定
         If txt_iraival.Text <> Nothing Then
-            ls_value = "%" & txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") & "%"
+            ls_value = "%" & dwescape(txt_iraival.Text) & "%"
         Else
             ls_value = "%"
         End If

@@ -223,7 +223,7 @@ Partial Public Class w_main
 
         ' Example: name radio with "山田" gives " irai_name like '%山田%'". Code 0 gives "", which
         ' clears the filter and checks rb_iraiall.
-        ls_data = ls_data.Replace("~", "~~").Replace("'", "~'")
+        ls_data = dwescape(ls_data)
         Select Case ls_radio
             Case "0"
                 ls_data = ""
@@ -594,7 +594,7 @@ Partial Public Class w_main
             txt_todoval.Text = ls_data.Replace("%", "")
         End If
 
-        ls_data = ls_data.Replace("~", "~~").Replace("'", "~'")
+        ls_data = dwescape(ls_data)
         Select Case ls_radio
             Case "0"
                 ls_data = ""

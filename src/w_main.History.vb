@@ -305,7 +305,7 @@ Partial Public Class w_main
                 ' The tilde is the DataWindow escape character, so it is doubled first and quotes
                 ' are escaped with it. For example, O'Neil becomes %O~'Neil%, which keeps the
                 ' value inside the quoted like pattern.
-                value = "%" & value.Replace("~", "~~").Replace("'", "~'") & "%"
+                value = "%" & dwescape(value) & "%"
             End If
             Select Case kbn
                 Case "1"

@@ -542,7 +542,7 @@ Partial Public Class w_main
 		If txt_iraival.Text = "" Then
 			ls_val = "%"
 		Else
-			ls_val = "%" & txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") & "%"
+			ls_val = "%" & dwescape(txt_iraival.Text) & "%"
 		End If
 		Select Case ls_kbn
 			Case "0"
@@ -591,7 +591,7 @@ Partial Public Class w_main
 		If txt_todoval.Text = "" Then
 			ls_val = "%"
 		Else
-			ls_val = "%" & txt_todoval.Text.Replace("~", "~~").Replace("'", "~'") & "%"
+			ls_val = "%" & dwescape(txt_todoval.Text) & "%"
 		End If
 		Select Case ls_kbn
 			Case "0"

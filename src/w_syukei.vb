@@ -624,7 +624,7 @@ Public Class w_syukei
         Else
             ' This is a contains match; for example, "abc" becomes "%abc%". Empty text matches
             ' every row.
-            filterval = "%" & txt_iraival.Text.Replace("~", "~~").Replace("'", "~'") & "%"
+            filterval = "%" & dwescape(txt_iraival.Text) & "%"
         End If
         If rb_irai_all.Checked Then
             ' An empty filter string removes the filter.
