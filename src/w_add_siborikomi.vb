@@ -70,13 +70,11 @@ Public Class w_add_siborikomi
                          dt_e.ToString & "') " & _
                          " GROUP BY irai_id "
                 Call wf_add_joken(ls_sql, ls_joken_1)
-                ls_joken_1 = If(ls_joken_1 = "", "( 1 = 0 )", "( id in (" & ls_joken_1 & ") )")
             Else
                 ls_sql = " SELECT irai_id FROM buy " & _
                          "Where ( uketuke_dt >= '" & dt_s.ToString & "') " & _
                          " GROUP BY irai_id "
                 Call wf_add_joken(ls_sql, ls_joken_1)
-                ls_joken_1 = If(ls_joken_1 = "", "( 1 = 0 )", "( id in (" & ls_joken_1 & ") )")
             End If
         Else
             ls_joken_1 = ""
@@ -96,7 +94,6 @@ Public Class w_add_siborikomi
                      " GROUP BY irai_id " & _
                      " HAVING ( count(*) >= " & ll_kaisu.ToString & ") "
             Call wf_add_joken(ls_sql, ls_joken_2)
-            ls_joken_2 = If(ls_joken_2 = "", "( 1 = 0 )", "( id in (" & ls_joken_2 & ") )")
         Catch ex As Exception
             ls_joken_2 = ""
         End Try
@@ -121,7 +118,6 @@ Public Class w_add_siborikomi
                      " GROUP BY irai_id " & _
                      " HAVING ( sum(syohin_amount) >= " & ll_kingaku.ToString & ") "
             Call wf_add_joken(ls_sql, ls_joken_3)
-            ls_joken_3 = If(ls_joken_3 = "", "( 1 = 0 )", "( id in (" & ls_joken_3 & ") )")
         Catch ex As Exception
             ls_joken_3 = ""
         End Try
@@ -146,7 +142,6 @@ Public Class w_add_siborikomi
                                    " ( ( m_syohin.hinsyu_id = '" & Replace(ls_syohin, "'", "''") & "' ) ) " & _
                          " GROUP BY v_syohin_detail.irai_id "
                 Call wf_add_joken(ls_sql, ls_joken_4)
-                ls_joken_4 = If(ls_joken_4 = "", "( 1 = 0 )", "( id in (" & ls_joken_4 & ") )")
             End If
         Catch ex As Exception
             ls_joken_4 = ""
@@ -190,8 +185,8 @@ Public Class w_add_siborikomi
     End Sub
 
     ''' <summary>
-    ''' Runs sql and joins the irai_id values with commas and no quotes, e.g. rows 3, 7 and 12 give
-    ''' "3,7,12". joken is reset first and stays empty when there are no rows.
+    ''' Runs sql and makes the condition on its irai_id values, e.g. rows 3, 7 and 12 give
+    ''' "( id in (3,7,12) )", and no rows give "( 1 = 0 )".
     ''' </summary>
     Private Sub wf_add_joken(ByVal sql As String, ByRef joken As String)
         Dim oDb As GetDb
@@ -216,6 +211,7 @@ Public Class w_add_siborikomi
                 End If
             Next
         End If
+        joken = If(joken = "", "( 1 = 0 )", "( id in (" & joken & ") )")
 
     End Sub
 
