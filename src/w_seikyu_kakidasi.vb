@@ -85,10 +85,7 @@ Public Class w_seikyu_kakidasi
         Try
             filepath = dw_1.GetItemString(1, "save_path")
         Catch ex As Exception
-            MessageBox.Show("保存先を指定してください。")
-            dw_1.SetColumn("save_path")
-            dw_1.Select()
-            Exit Sub
+            filepath = ""
         End Try
         If filepath = "" Then
             MessageBox.Show("保存先を指定してください。")

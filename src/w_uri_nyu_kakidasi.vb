@@ -112,10 +112,7 @@ Public Class w_uri_nyu_kakidasi
             ' A failed read is treated as no save folder given.
             filepath = dw_1.GetItemString(1, "save_path")
         Catch exc As Exception
-            MessageBox.Show("保存先を指定してください。")
-            dw_1.SetColumn("save_path")
-            dw_1.Select()
-            Exit Sub
+            filepath = ""
         End Try
         If filepath = "" Then
             MessageBox.Show("保存先を指定してください。")
