@@ -282,7 +282,7 @@ Namespace Sybase.DataWindow
             dst.InsertRange(Math.Max(0, Math.Min(before, dst.Count + 1) - 1), rows)
             If Cur > RowCount Then SetCurrent(RowCount)
             If target.Cur <= 0 AndAlso target.RowCount > 0 Then target.SetCurrent(1)
-            RaiseEvent Changed() : target.RaiseChanged()
+            RaiseEvent Changed() : If target IsNot Me Then target.RaiseChanged()
             Return 1
         End Function
         Friend Sub RaiseChanged()
