@@ -37,20 +37,10 @@ Public Class w_label_preview
 		Dim ll_rtn As Integer
 
 
-		Select Case dw_name
-			Case Is = "d_list_customer_label"
-				ll_rtn = dw_1.Retrieve()
-				If ll_rtn <= 0 Then
-					MessageBox.Show("指定された条件に該当するデータが存在しません。")
-					Return
-				End If
-			Case Else
-				ll_rtn = dw_1.Retrieve()
-				If ll_rtn <= 0 Then
-					MessageBox.Show("指定された条件に該当するデータが存在しません。")
-					Return
-				End If
-		End Select
+		ll_rtn = dw_1.Retrieve()
+		If ll_rtn <= 0 Then
+			MessageBox.Show("指定された条件に該当するデータが存在しません。")
+		End If
 
 	End Sub
 
