@@ -11,7 +11,6 @@ Public Class w_master_irainusi
     End Sub
 
     Dim ib_itemerrormsg As Boolean
-    Dim ib_tel_itemchanged As Boolean
     Public id As Int64
     Public is_kbn As String
     Public if_main As w_main
@@ -288,6 +287,9 @@ Public Class w_master_irainusi
         '市外市内検索
         'アクセスを使い、SVから取得
         Call wf_get_teldata(str_tel)
+        ' Commit the values it set so the next update sees them as entered data. ItemChanged
+        ' does not do this, as AcceptText there would raise ItemChanged again.
+        dw_1.AcceptText()
 
     End Sub
 
@@ -408,12 +410,7 @@ Public Class w_master_irainusi
                 e.Action = Sybase.DataWindow.ItemChangedAction.RejectAndAllowFocusChange
                 dw_1.SetItemString(1, "irai_tel", e.Data)
                 '市外市内検索
-                ib_tel_itemchanged = True
-                Try
-                    Call wf_get_teldata(e.Data)
-                Finally
-                    ib_tel_itemchanged = False
-                End Try
+                Call wf_get_teldata(e.Data)
             Case "irai_zip"
 
                 Dim add1_line As String = ""
@@ -555,9 +552,6 @@ Public Class w_master_irainusi
                 dw_1.SetItemString(1, "irai_add2", str_add2)
             End If
         Next
-
-        ' Commit the values set above so the next update sees them as entered data.
-        If Not ib_tel_itemchanged Then dw_1.AcceptText()
 
     End Sub
 
