@@ -218,9 +218,13 @@ Public Class w_select_2syohin_kiroku
         ii_id3 = lw_window.ii_id3
         lw_window.Dispose()
 
-        ' Retrieve replaces row 1, so quantity, price and amount are those loaded for the new
-        ' product.
+        ' Retrieve replaces row 1, so the price is the one loaded for the new product. The quantity
+        ' typed so far is kept and the amount worked out again.
+        dw_1.AcceptText()
+        Dim ld_su As Decimal = dw_1.GetItemDecimal(1, "suryo")
         ll_rc = dw_1.Retrieve(ii_id3)
+        dw_1.SetItemDecimal(1, "suryo", ld_su)
+        wf_calc_amount(1)
 
         dw_1.SetColumn("suryo")
         dw_1.CurrentEdit.SelectText(0, -1)

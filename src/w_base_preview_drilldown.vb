@@ -211,46 +211,46 @@ Public Class w_base_preview_drilldown
                 If suiiquery() = False Then Return
 
                 ' This is the same name-to-object selection as in ue_retrieve; keep the two lists
-                ' in step.
+                ' in step. The report-name slot keeps the "_z" that ue_retrieve already added.
                 Select Case dw_name
                     Case "d_suii_course", "d_suii_tokubun", "d_suii_tokui"
                         dw_1.DataWindowObject = "d_suii_meisai"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(9).ToString.EndsWith("_z") Then
                             a(9) = a(9)
                         Else
                             a(9) = (a(9).ToString + "_z")
                         End If
                     Case "d_suii_course_tokui", "d_suii_course_tokubun", "d_suii_tokubun_course", "d_suii_tokubun_tokui"
                         dw_1.DataWindowObject = "d_suii_bun1_meisai"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(9).ToString.EndsWith("_z") Then
                             a(9) = a(9)
                         Else
                             a(9) = (a(9).ToString + "_z")
                         End If
                     Case "d_suii_course_tokubun_tokui", "d_suii_tokubun_course_tokui"
                         dw_1.DataWindowObject = "d_suii_bun1_bun2_meisai"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(9).ToString.EndsWith("_z") Then
                             a(9) = a(9)
                         Else
                             a(9) = (a(9).ToString + "_z")
                         End If
                     Case "d_suii_kojo", "d_suii_syobun", "d_suii_syohin"
                         dw_1.DataWindowObject = "d_suii_meisai_syohin"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(11).ToString.EndsWith("_z") Then
                             a(11) = a(11)
                         Else
                             a(11) = (a(11).ToString + "_z")
                         End If
                     Case "d_suii_kojo_syobun", "d_suii_kojo_syohin", "d_suii_syobun_kojo", "d_suii_syobun_syohin", "d_suii_tokui_syohin"
                         dw_1.DataWindowObject = "d_suii_bun1_meisai_syohin"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(11).ToString.EndsWith("_z") Then
                             a(11) = a(11)
                         Else
                             a(11) = (a(11).ToString + "_z")
                         End If
                     Case "d_suii_kojo_syobun_syohin", "d_suii_syobun_kojo_syohin", "d_suii_tokui_syobun_syohin"
                         dw_1.DataWindowObject = "d_suii_bun1_bun2_meisai_syohin"
-                        If is_type = "1" Then
+                        If is_type = "1" OrElse a(11).ToString.EndsWith("_z") Then
                             a(11) = a(11)
                         Else
                             a(11) = (a(11).ToString + "_z")
@@ -282,8 +282,7 @@ Public Class w_base_preview_drilldown
         ' failure both lead to the same message.
         If li_rowcount <= 0 Then
             MessageBox.Show("指定された条件に該当するデータが存在しません。")
-
-            ue_query()
+            Return
         End If
         'マスタ用紙設定に基づいて帳票を出力する
         yousi()
@@ -1831,6 +1830,8 @@ Public Class w_base_preview_drilldown
     ''' flg chooses which drill-down routine runs. Values other than 1, 2 and 3 do nothing.
     ''' </summary>
     Private Sub dw_1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dw_1.DoubleClick
+        ' No row has focus at 0 or below, so nothing opens.
+        If dw_1.CurrentRow <= 0 Then Exit Sub
         Select Case flg
             Case 1
                 syukeiretrieve()

@@ -609,9 +609,6 @@ Partial Public Class w_main
         'DB更新
         Dim cm As New OleDbCommand()
         cm.Connection = theConnection
-        ' The update is committed only after the procedure succeeds. On failure it is rolled back
-        ' and the user is told.
-        cm.Transaction = cm.Connection.BeginTransaction()
         cm.CommandType = CommandType.StoredProcedure
         cm.CommandText = "rowchange_todokeupd"
 
@@ -628,6 +625,9 @@ Partial Public Class w_main
         cm.Parameters.Add("@syohin_su1", syohin_su1)
         cm.Parameters.Add("@syohin_su2", syohin_su2)
 
+        ' The update is committed only after the procedure succeeds. On failure it is rolled back
+        ' and the user is told. It begins after the row is read, so a failed read leaves none open.
+        cm.Transaction = cm.Connection.BeginTransaction()
         Try
             cm.ExecuteNonQuery()
         Catch ex As Exception

@@ -158,9 +158,12 @@ Public Class w_select_2syohin
         li_id3 = lw_syohin.ii_id3
         lw_syohin.Dispose()
 
-        ' Retrieve replaces row 1, so the names and quantity shown come from the row found for the
-        ' returned id.
+        ' Retrieve replaces row 1, so the names shown come from the row found for the returned id.
+        ' The quantity typed so far is kept, as at load.
+        dw_1.AcceptText()
+        Dim ld_su As Decimal = dw_1.GetItemDecimal(1, "suryo")
         dw_1.Retrieve(li_id3)
+        dw_1.SetItemDecimal(1, "suryo", ld_su)
         dw_1.SetColumn("suryo")
         dw_1.CurrentEdit.SelectText(0, -1)
         dw_1.Select()

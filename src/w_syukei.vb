@@ -21,8 +21,8 @@ Public Class w_syukei
     Public idt_e As DateTime
     Private is_currentSQL As String
     ''' <summary>
-    ''' Set True once a customer grouping is queried, and never reset here. It is passed on to every
-    ''' drill-down window opened from this one.
+    ''' ue_query sets it True for a customer grouping and False for the others. It is passed on to
+    ''' every drill-down window opened from this one.
     ''' </summary>
     Public ib_iraidrill As Boolean = False
     ''' <summary>

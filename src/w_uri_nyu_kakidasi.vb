@@ -179,9 +179,8 @@ Public Class w_uri_nyu_kakidasi
                 Try
                     Dim filename As String = filepath & "\売上D.CSV"
                     If targetflg = "1" Then
-                        ' SELECT * over both tables, so the CSV holds the 売上D and 売上H columns
-                        ' together.
-                        sql = "SELECT * FROM 売上D, 売上H WHERE " & _
+                        ' Only the 売上D columns, as in the 回収予定日 case.
+                        sql = "SELECT 売上D.* FROM 売上D, 売上H WHERE " & _
                         "売上H.自社CD = 売上D.自社CD and " & _
                         "売上H.[伝票№] = 売上D.[伝票№] and " & _
                         "売上H.伝票登録日 = 売上D.伝票登録日 and " & _
@@ -189,8 +188,7 @@ Public Class w_uri_nyu_kakidasi
                         "売上H.取引日付 between '" & uriage_dts.Date.ToString & _
                         "' and '" & uriage_dte.Date.ToString & "'"
                     Else
-                        ' Only 売上D columns are listed, so this file has a different layout from
-                        ' the 取引日付 case.
+                        ' Only 売上D columns are listed.
                         sql = "SELECT 売上D.自社CD, 売上D.[伝票№], 売上D.伝票登録日, " & _
                         "売上D.[行№], 売上D.[ソート№], 売上D.取引区分CD, 売上D.商品CD, " & _
                         "売上D.[バラ・ケース区分], 売上D.課税区分, 売上D.単位CD, 売上D.入数, " & _
